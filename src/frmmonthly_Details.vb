@@ -1,0 +1,225 @@
+Option Explicit On 
+Partial Public Class frmmonthly_Details
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+    Dim dsmonth As New DataSet("Head_Details")
+    Dim monthTable As New DataTable
+    Dim ledger_name As String
+    Private Sub frmtrial_balance_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        monthTable = dsmonth.Tables.Add("month_wise")
+        monthTable.Columns.Add("month", Type.GetType("System.String"))
+        monthTable.Columns.Add("debit", Type.GetType("System.Decimal"))
+        monthTable.Columns.Add("credit", Type.GetType("System.Decimal"))
+        monthTable.Columns.Add("Balance", Type.GetType("System.Decimal"))
+        monthTable.Columns.Add("type", Type.GetType("System.String"))
+
+    End Sub
+    Private Sub chkmonthly_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkmonthly.CheckedChanged
+        Dim r As Boolean = True
+        ' Unchecked shows months; the caption names the view a click switches to.
+        If chkmonthly.Checked = False Then
+            chkmonthly.Text = "Quarterly    F5"
+            monthly()
+        ElseIf chkmonthly.Checked = r Then
+            chkmonthly.Text = "Monthly      F5"
+            monthly()
+        End If
+    End Sub
+    Public Sub extract(ByVal name As String)
+        Dim q As Boolean = True
+        ledger_name = name
+        monthTable.Clear()
+        Dim todate As Date
+        Dim cr, dr, obj, crtotal As Object
+        Dim i As Object
+        Dim acls As New accountcls
+        Dim r As DataRow
+        Dim openbal As Decimal = 0
+        Dim tbldr As String = "CR"
+        Dim dr1 As OleDb.OleDbDataReader
+        acls.getheadob(name, fyear, openbal, tbldr)
+        r = monthTable.NewRow
+        r.Item("month") = "Opening Balance"
+        r.Item("debit") = 0
+        r.Item("credit") = 0
+        r.Item("balance") = openbal
+        r.Item("type") = tbldr
+        monthTable.Rows.Add(r)
+        crtotal = 0
+        cr = 0
+        For i = 0 To 11
+            ' Adding i + 1 months and going back one day gives the last day of month i. For
+            ' example, if fyear is 1 April and i is 0, todate is 30 April.
+            todate = fyear.AddMonths(CInt(i + 1))
+            todate = todate.AddDays(-1)
+            dr1 = acls.stpr_getledger(fyear.AddMonths(CInt(i)), todate, name, True)
+            ' A month gets a row only when the reader returns one, so months without a result are
+            ' left out of the table.
+            If dr1.Read = q Then
+                If IsDBNull(dr1.Item("debit")) = q Then
+                    dr = 0
+                Else
+                    dr = dr1.Item("debit")
+                End If
+                If IsDBNull(dr1.Item("credit")) = q Then
+                    obj = 0
+                Else
+                    obj = dr1.Item("credit")
+                End If
+                acls.cr_dr_calculate(CDec(obj), CDec(dr), openbal, tbldr)
+                r = monthTable.NewRow
+                r.Item("month") = Format(todate, "MMMM")
+                cr += dr
+                r.Item("debit") = dr
+                crtotal += obj
+                r.Item("credit") = obj
+                ' openbal and tbldr are stored after cr_dr_calculate, so each row holds the values
+                ' as that call left them.
+                r.Item("balance") = openbal
+                r.Item("type") = tbldr
+                monthTable.Rows.Add(r)
+            End If
+        Next
+
+        monthly()
+    End Sub
+    Private Sub monthly()
+        dstask.Monthwise_repo.Clear()
+        Dim i As Object
+        Dim x As taskschema.Monthwise_repoRow
+        x = dstask.Monthwise_repo.NewMonthwise_repoRow
+        ' Row 0 of month_wise is always the opening balance, so extract must have filled the table
+        ' before this runs.
+        x.month = CStr(dsmonth.Tables("month_wise").Rows(0)("month"))
+        x.debit = 0
+        x.credit = 0
+        x.closing_balance = CDec(dsmonth.Tables("month_wise").Rows(0)("balance"))
+        x.type = CStr(dsmonth.Tables("month_wise").Rows(0)("type"))
+        dstask.Monthwise_repo.AddMonthwise_repoRow(x)
+
+        If chkmonthly.Checked = False Then
+            For i = 1 To monthTable.Rows.Count - 1
+                x = dstask.Monthwise_repo.NewMonthwise_repoRow
+                x.month = CStr(dsmonth.Tables("month_wise").Rows(CInt(i))("month"))
+                x.debit = CDec(dsmonth.Tables("month_wise").Rows(CInt(i))("debit"))
+                x.credit = CDec(dsmonth.Tables("month_wise").Rows(CInt(i))("credit"))
+                x.closing_balance = CDec(dsmonth.Tables("month_wise").Rows(CInt(i))("balance"))
+                x.type = CStr(dsmonth.Tables("month_wise").Rows(CInt(i))("type"))
+                dstask.Monthwise_repo.AddMonthwise_repoRow(x)
+            Next
+        Else
+            Dim v As Object
+            Dim c As Object
+            v = 0
+            c = 0
+            ' Reads rows 1 to 12, so the quarterly view needs all twelve month rows.
+            For i = 1 To 12
+                v += dsmonth.Tables("month_wise").Rows(CInt(i))("debit")
+                c += dsmonth.Tables("month_wise").Rows(CInt(i))("credit")
+                ' Debit and credit are summed over three months. The balance and type come from
+                ' the quarter's last month, then the sums reset.
+                If CBool(i = 3 Or i = 6 Or i = 9 Or i = 12) Then
+                    x = dstask.Monthwise_repo.NewMonthwise_repoRow
+                    ' These labels assume the financial year starts in April.
+                    If i = 3 Then x.month = "Apr-Jun"
+                    If i = 6 Then x.month = "Jul-Sep"
+                    If i = 9 Then x.month = "Oct-Dec"
+                    If i = 12 Then x.month = "Jan-Mar"
+                    x.debit = CDec(v)
+                    x.credit = CDec(c)
+                    x.closing_balance = CDec(dsmonth.Tables("month_wise").Rows(CInt(i))("balance"))
+                    x.type = CStr(dsmonth.Tables("month_wise").Rows(CInt(i))("type"))
+                    dstask.Monthwise_repo.AddMonthwise_repoRow(x)
+
+                    v = 0
+                    c = 0
+                End If
+            Next
+        End If
+        lstviewupdate()
+    End Sub
+    Private Sub lstviewupdate()
+
+        Dim total_debit, total_credit As Decimal
+        Dim i As Integer
+        total_credit = 0
+        total_debit = 0
+        ' Keeps only the header row before refilling.
+        flexgrid.Rows.Count = 1
+        For i = 0 To dstask.Monthwise_repo.Count - 1
+            flexgrid.Rows.Add()
+            flexgrid(flexgrid.Rows.Count - 1, 0) = CStr(dstask.Monthwise_repo(i).month)
+            flexgrid(flexgrid.Rows.Count - 1, 1) = Format$(dstask.Monthwise_repo(i).debit, "n")
+            flexgrid(flexgrid.Rows.Count - 1, 2) = Format$(dstask.Monthwise_repo(i).credit, "n")
+            flexgrid(flexgrid.Rows.Count - 1, 3) = Format$(dstask.Monthwise_repo(i).closing_balance, "n")
+
+            flexgrid(flexgrid.Rows.Count - 1, 4) = dstask.Monthwise_repo(i).type
+            total_credit += dstask.Monthwise_repo(i).credit
+            total_debit += dstask.Monthwise_repo(i).debit
+        Next
+        ' Two blank rows go before the Total row. The opening balance row adds zero to both
+        ' totals.
+        flexgrid.Rows.Add()
+        flexgrid.Rows.Add()
+        flexgrid.Rows.Add()
+        flexgrid(flexgrid.Rows.Count - 1, 0) = "Total"
+        flexgrid(flexgrid.Rows.Count - 1, 1) = Format(total_debit, "n")
+        flexgrid(flexgrid.Rows.Count - 1, 2) = Format(total_credit, "n")
+        flexgrid.Rows(flexgrid.Rows.Count - 1).StyleNew.BackColor = Color.BurlyWood
+        flexgrid.Rows(flexgrid.Rows.Count - 1).StyleNew.Font = New System.Drawing.Font("tahoma", 10, FontStyle.Bold)
+    End Sub
+    Private Sub Accept()
+        Dim todate, fromdate As Date
+        If flexgrid.Row = -1 Then Exit Sub
+        If flexgrid(flexgrid.Row, 0) = "Total" Then Exit Sub
+        ' Skips rows with no debit and no credit, which includes the opening balance row and the
+        ' blank rows before Total.
+        If Val(flexgrid(flexgrid.Row, 1)) + Val(flexgrid(flexgrid.Row, 2)) <= 0 Then
+            Exit Sub
+        End If
+        If chkmonthly.Checked = False Then
+            ' Grid row 0 is the header and row 1 the opening balance, so row 2 is the first
+            ' period. For example, row 2 runs from fyear to one day before fyear plus one month.
+            ' This holds only when every month produced a row.
+            fromdate = fyear.AddMonths(flexgrid.Row - 2)
+            todate = fyear.AddMonths(flexgrid.Row - 1)
+            todate = todate.AddDays(-1)
+        Else
+            ' Each quarterly row covers three months. For example, row 3 runs from fyear plus 3
+            ' months to one day before fyear plus 6 months.
+            fromdate = fyear.AddMonths((flexgrid.Row - 2) * 3)
+            todate = fyear.AddMonths(((flexgrid.Row - 2) * 3) + 3)
+            todate = todate.AddDays(-1)
+        End If
+        openform(frm_main.frm_gledger_repo)
+        frm_main.frm_gledger_repo.setvalue(ledger_name, fromdate, todate)
+    End Sub
+    Private Sub flexgrid_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles flexgrid.DoubleClick
+        Accept()
+    End Sub
+    Private Sub flexgrid_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles flexgrid.KeyDown
+        If e.KeyCode = Keys.Enter Then
+            Accept()
+        End If
+    End Sub
+    Private Sub btnexport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnexport.Click
+        On Error Resume Next
+
+        flexgrid.SaveExcel("monthly_details.xls", "Monthly_details", C1.Win.C1FlexGrid.FileFlags.IncludeFixedCells)
+        Process.Start("monthly_details.xls")
+
+    End Sub
+    Private Sub frmmonthly_Details_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+
+        lbltoday.Text = Format$(Microsoft.VisualBasic.Now, "Long Date")
+    End Sub
+End Class
