@@ -1,0 +1,2 @@
+Public Class frmsales_info
+End Class

@@ -1,0 +1,3 @@
+Partial Public Class taskschema
+    Inherits DataSet
+End Class
