@@ -108,6 +108,10 @@ Namespace Global.System.Data.OleDb
         ''' Runs the statement and reads all its rows at once, so no statement stays open on the file
         ''' (the code leaves readers open while it writes through other connections).
         ''' </summary>
+        Public Function ExecuteReader() As OleDbDataReader
+            Return ExecuteReader(CommandBehavior.Default)
+        End Function
+
         Public Function ExecuteReader(ByVal behavior As CommandBehavior) As OleDbDataReader
             Dim result As OleDbDataReader
             Try
