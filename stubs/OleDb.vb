@@ -104,14 +104,14 @@ Namespace Global.System.Data.OleDb
             Me.Connection = connection
         End Sub
 
-        ''' <summary>
-        ''' Runs the statement and reads all its rows at once, so no statement stays open on the file
-        ''' (the code leaves readers open while it writes through other connections).
-        ''' </summary>
         Public Function ExecuteReader() As OleDbDataReader
             Return ExecuteReader(CommandBehavior.Default)
         End Function
 
+        ''' <summary>
+        ''' Runs the statement and reads all its rows at once, so no statement stays open on the file
+        ''' (the code leaves readers open while it writes through other connections).
+        ''' </summary>
         Public Function ExecuteReader(ByVal behavior As CommandBehavior) As OleDbDataReader
             Dim result As OleDbDataReader
             Try
