@@ -863,8 +863,10 @@ Namespace Global.C1.Win.C1FlexGrid
             e.Handled = True : e.SuppressKeyPress = True
         End Sub
 
+        ''' <summary>Focus left the editor for another control: the edit is kept once the editor's own
+        ''' Validating/Validated handlers have run (they follow Leave).</summary>
         Private Sub EditorLeave(ByVal sender As Object, ByVal e As EventArgs)
-            If sender Is _editor Then FinishEdit(False, KeyActionEnum.None, True)
+            If sender Is _editor AndAlso IsHandleCreated Then BeginInvoke(New MethodInvoker(Sub() If sender Is _editor AndAlso Not _editor.ContainsFocus Then FinishEdit(False, KeyActionEnum.None, True)))
         End Sub
 
         ''' <summary>Ends editing. A kept value goes into the cell (converted to the column's type; text that does not
