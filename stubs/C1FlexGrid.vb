@@ -318,7 +318,7 @@ Namespace Global.C1.Win.C1FlexGrid
         Public Event AfterEdit As RowColEventHandler
 
         Private Const Indent As Integer = 12
-        Private _row As Integer = -1, _col As Integer = -1, _top, _left As Integer, _init As Boolean
+        Private _row As Integer = -1, _col As Integer = -1, _top, _left As Integer, _init, _dirty As Boolean
         Private ReadOnly vbar As New VScrollBar(), hbar As New HScrollBar()
         Private ReadOnly _box As New EditBox()
         Private _editor As Control, _editRow, _editCol As Integer, _enterDone As Boolean
@@ -490,9 +490,8 @@ Namespace Global.C1.Win.C1FlexGrid
             If _row < Rows.Fixed Then _row = If(Rows.Count > Rows.Fixed, Rows.Fixed, -1)
             If _col >= Cols.Count Then _col = Cols.Count - 1
             If _col < Cols.Fixed Then _col = If(Cols.Count > Cols.Fixed, Cols.Fixed, -1)
-            If _init Then Return
-            UpdateScroll()
-            Invalidate()
+            _dirty = True
+            If Not _init Then Invalidate()
         End Sub
 
         Private ReadOnly Property RowH As Integer
@@ -568,15 +567,16 @@ Namespace Global.C1.Win.C1FlexGrid
         End Function
 
         Private Sub UpdateScroll()
-            If Not IsHandleCreated AndAlso ClientSize.Height = 0 Then Return
+            _dirty = False
             Dim n As Integer = ShownRows().Count, total As Integer = 0
             For Each c As Integer In VisibleCols()
                 total += Cols(c).Width
             Next
-            hbar.Visible = total > ClientSize.Width
+            vbar.Visible = n > FitRows
+            hbar.Visible = total > ViewW
             vbar.Visible = n > FitRows
             _top = Math.Max(0, Math.Min(_top, n - FitRows))
-            _left = Math.Max(0, Math.Min(_left, total - ViewW))
+            _left = If(hbar.Visible, Math.Max(0, Math.Min(_left, total - ViewW)), 0)
             vbar.Maximum = Math.Max(0, n - 1) : vbar.LargeChange = FitRows : vbar.Value = Math.Min(_top, vbar.Maximum)
             hbar.Maximum = Math.Max(0, total - FixedWidth) : hbar.LargeChange = Math.Max(1, ViewW - FixedWidth) : hbar.Value = Math.Min(_left, hbar.Maximum)
         End Sub
@@ -589,6 +589,7 @@ Namespace Global.C1.Win.C1FlexGrid
         End Sub
 
         Private Sub EnsureVisible(ByVal r As Integer, ByVal c As Integer)
+            If _dirty Then UpdateScroll()
             Dim top As Integer = _top, left As Integer = _left
             Dim i As Integer = ShownRows().IndexOf(r)
             If i >= 0 AndAlso i < top Then top = i
@@ -908,6 +909,7 @@ Namespace Global.C1.Win.C1FlexGrid
         End Function
 
         Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            If _dirty Then UpdateScroll()
             Dim g As Graphics = e.Graphics, h As Integer = RowH
             g.Clear(BackColor)
             Dim y As Integer = 0, list As New List(Of Integer)
