@@ -409,7 +409,6 @@ Namespace Global.C1.Win.C1FlexGrid
         Public Function GetDataDisplay(ByVal row As Integer, ByVal col As Integer) As String
             Dim v As Object = GetData(row, col), f As String = Cols(col).Format
             If TypeOf v Is IFormattable AndAlso Not String.IsNullOrEmpty(f) Then Return DirectCast(v, IFormattable).ToString(f, Nothing)
-            If TypeOf v Is Date AndAlso Cols(col).DataType Is GetType(Date) Then Return CDate(v).ToString("d")
             Return Convert.ToString(v)
         End Function
 
