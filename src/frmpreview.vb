@@ -1,0 +1,3 @@
+Public Class frmpreview
+
+End Class
