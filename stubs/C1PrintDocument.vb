@@ -1,5 +1,6 @@
 ' Stand-in for ComponentOne's C1.C1PrintDocument (served by no registry here): a plain document
-' that lays text blocks and table rows out on A4 pages (units of 1/100 inch) and prints them.
+' that lays text blocks and table rows out on A4 pages (units of 1/96 inch, screen pixels) and
+' prints them.
 Namespace Global.C1.C1PrintDocument
     Public Enum AlignHorzEnum
         Near
@@ -32,7 +33,7 @@ Namespace Global.C1.C1PrintDocument
         ' A height such as "5mm".
         Public WriteOnly Property HeightStr() As String
             Set(ByVal value As String)
-                Height = Val(value) * 100 / 25.4
+                Height = Val(value) * 96 / 25.4
             End Set
         End Property
     End Class
@@ -52,9 +53,9 @@ Namespace Global.C1.C1PrintDocument
         Public ReadOnly PageHeader As New C1DocHeaderFooter
         Public ReadOnly PageFooter As New C1DocHeaderFooter
         Public ReadOnly Pages As New List(Of List(Of DocItem))
-        Public ReadOnly PageWidth As Single = 827
-        Public ReadOnly PageHeight As Single = 1169
-        Public ReadOnly Margin As Single = 50
+        Public ReadOnly PageWidth As Single = 794
+        Public ReadOnly PageHeight As Single = 1123
+        Public ReadOnly Margin As Single = 48
         Private y As Single
         Private printIndex As Integer
         Private Shared measure As Graphics
@@ -104,8 +105,6 @@ Namespace Global.C1.C1PrintDocument
         Friend Sub RenderRow(ByVal texts() As String, ByVal widths() As Single, ByVal aligns() As AlignHorzEnum, ByVal font As Font, ByVal rule As Boolean)
             If measure Is Nothing Then
                 measure = Graphics.FromImage(New Bitmap(1, 1))
-                measure.PageUnit = GraphicsUnit.Inch
-                measure.PageScale = 0.01
             End If
             Dim total As Single = 0
             For Each w As Single In widths
@@ -126,7 +125,7 @@ Namespace Global.C1.C1PrintDocument
             y += h
         End Sub
 
-        ' Draws page index with its header; g is in units of 1/100 inch.
+        ' Draws page index with its header; g is in units of 1/96 inch.
         Public Sub DrawPage(ByVal g As Graphics, ByVal index As Integer)
             Dim sf As New StringFormat
             If PageHeader.Height > 0 AndAlso PageHeader.RenderText.Text <> "" Then
@@ -154,8 +153,8 @@ Namespace Global.C1.C1PrintDocument
 
         Protected Overrides Sub OnPrintPage(ByVal e As System.Drawing.Printing.PrintPageEventArgs)
             MyBase.OnPrintPage(e)
-            e.Graphics.PageUnit = GraphicsUnit.Inch
-            e.Graphics.PageScale = 0.01
+            e.Graphics.PageUnit = GraphicsUnit.Pixel
+            e.Graphics.ScaleTransform(e.Graphics.DpiX / 96, e.Graphics.DpiY / 96)
             DrawPage(e.Graphics, printIndex)
             printIndex += 1
             e.HasMorePages = printIndex < Pages.Count

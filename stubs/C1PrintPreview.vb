@@ -18,9 +18,7 @@ Namespace Global.C1.Win.C1PrintPreview
             End Get
             Set(ByVal value As C1.C1PrintDocument.C1PrintDocument)
                 doc = value
-                Using g As Graphics = CreateGraphics()
-                    AutoScrollMinSize = New Size(CInt((doc.PageWidth + 2 * Gap) * g.DpiX / 100), CInt(doc.Pages.Count * (doc.PageHeight + Gap) * g.DpiY / 100 + Gap))
-                End Using
+                AutoScrollMinSize = New Size(CInt(doc.PageWidth + 2 * Gap), CInt(doc.Pages.Count * (doc.PageHeight + Gap) + Gap))
                 Invalidate()
             End Set
         End Property
@@ -28,9 +26,7 @@ Namespace Global.C1.Win.C1PrintPreview
         ' Scrolls to the top of the page.
         Public WriteOnly Property StartPage() As Integer
             Set(ByVal value As Integer)
-                Using g As Graphics = CreateGraphics()
-                    AutoScrollPosition = New Point(0, CInt(value * (doc.PageHeight + Gap) * g.DpiY / 100))
-                End Using
+                AutoScrollPosition = New Point(0, CInt(value * (doc.PageHeight + Gap)))
             End Set
         End Property
 
@@ -42,9 +38,7 @@ Namespace Global.C1.Win.C1PrintPreview
             MyBase.OnPaint(e)
             If doc Is Nothing Then Exit Sub
             Dim g As Graphics = e.Graphics
-            g.TranslateTransform(AutoScrollPosition.X * 100 / g.DpiX, AutoScrollPosition.Y * 100 / g.DpiY)
-            g.PageUnit = GraphicsUnit.Inch
-            g.PageScale = 0.01
+            g.TranslateTransform(AutoScrollPosition.X, AutoScrollPosition.Y)
             For i As Integer = 0 To doc.Pages.Count - 1
                 Dim state As Drawing2D.GraphicsState = g.Save()
                 g.TranslateTransform(Gap, Gap + i * (doc.PageHeight + Gap))
