@@ -256,6 +256,43 @@ Public Class frmproperty
         btnpasswordapply.Focus()
     End Sub
 
+    ''' <summary>
+    ''' Writes the new password into company.adminpassword, which open_company asks for; an empty
+    ''' new password removes it. A wrong old password is refused here without a message, as its
+    ''' Validating has already reported it.
+    ''' </summary>
+    Private Sub btnpasswordapply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim lststr As String = ""
+        Dim newpassword As String = Trim(txtnewpassword.Text)
+        Dim obj As New accountcls
+        Dim dr As OleDb.OleDbDataReader = obj.selectsql("select * from company")
+        If dr.Read() = True Then
+            If Not IsDBNull(dr("adminpassword")) Then lststr = Trim(dr("adminpassword"))
+        End If
+        dr.Close()
+        dr = Nothing
+        obj = Nothing
+        If Trim(txtoldpassword.Text) <> lststr Then Exit Sub
+        If txtnewpassword.Text <> txtconfirmpassword.Text Then
+            MsgBox("New Password and Confirm Password do not match", MsgBoxStyle.Critical, "Message")
+            Exit Sub
+        End If
+        If file_is_readonly(capfile_location) = True Then Exit Sub
+        Dim cn As New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & capfile_location & ";Jet OLEDB:Encrypt Database=True;Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
+        Dim cmd As New OleDb.OleDbCommand("update company set adminpassword = ?", cn)
+        cmd.Parameters.Add("[adminpassword]", OleDb.OleDbType.Char, 20).Value = newpassword
+        cn.Open()
+        cmd.ExecuteNonQuery()
+        cn.Close()
+        ' The fields start over as frmproperty_Load leaves them for the password now stored.
+        txtoldpassword.Text = ""
+        txtnewpassword.Text = ""
+        txtconfirmpassword.Text = ""
+        txtoldpassword.Enabled = newpassword.Length > 0
+        txtnewpassword.Enabled = Not txtoldpassword.Enabled
+        txtconfirmpassword.Enabled = Not txtoldpassword.Enabled
+    End Sub
+
     Private Sub btnsettingapply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsettingapply.Click
         Dim chres As FileAttribute
         Dim lstfile As String
