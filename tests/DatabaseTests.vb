@@ -1,35 +1,12 @@
-Imports System.IO
-Imports System.Reflection
 Imports Accounting
 
 ''' <summary>
 ''' The database jobs through the program's own accountcls and DBhandle, on a company made from the
-''' template the build writes next to the program (copied under a .cap name, as Create_Company does).
+''' template (TestCompany).
 ''' </summary>
 Public Class DatabaseTests
-    Implements IDisposable
-    Private ReadOnly company As String
-    Private ReadOnly day As New Date(2024, 6, 10)
-
-    Public Sub New()
-        ' tests/bin/<configuration>/net48 -> src/bin/<configuration>/net48/accounting.dll
-        Dim net48 As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        Dim template As String = Path.Combine(net48.Parent.Parent.Parent.Parent.FullName, "src", "bin", net48.Parent.Name, "net48", "accounting.dll")
-        company = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".cap")
-        File.Copy(template, company)
-        SetProcedure("capfile_location", company)
-        SetProcedure("fyear", New Date(2024, 4, 1))
-        SetProcedure("login_date", day)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        File.Delete(company)
-    End Sub
-
-    ''' <summary>Sets one of the Friend fields of module procedure, which the data classes read.</summary>
-    Private Shared Sub SetProcedure(ByVal name As String, ByVal value As Object)
-        GetType(accountcls).Assembly.GetType("Accounting.procedure").GetField(name, BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(Nothing, value)
-    End Sub
+    Private ReadOnly company As String = NewCompany()
+    Private ReadOnly day As Date = procedure.login_date
 
     <Fact>
     Public Sub CompanyFromTemplateOpens()
@@ -99,8 +76,7 @@ Public Class DatabaseTests
     Public Sub CompactKeepsTheCompany()
         ' backup's CompactDB: CreateObject("JRO.JetEngine") writes a compacted copy, the date of the
         ' compaction is stored in it, and the copy replaces the company file.
-        Dim compact As MethodInfo = GetType(accountcls).Assembly.GetType("Accounting.procedure").GetMethod("CompactDB", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public)
-        Assert.Equal(True, compact.Invoke(Nothing, New Object() {company}))
+        Assert.True(procedure.CompactDB(company))
         Dim r = New accountcls().selectsql("select * from Propertyes")
         Assert.True(r.Read())
         Assert.Equal(Date.Today, CDate(r("lst_compac_date")).Date)

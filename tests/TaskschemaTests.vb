@@ -1,28 +1,12 @@
-Imports System.IO
-Imports System.Reflection
 Imports Accounting
-
-' The program keeps its company file and dates in module procedure, shared by every test class.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
 ''' The day book built by accountcls.getcashbook into the typed DataSet, from cash vouchers posted
 ''' through the typed vra table, on a company copied from the template next to the program.
 ''' </summary>
 Public Class TaskschemaTests
-    Implements IDisposable
-    Private ReadOnly company As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".cap")
-
     Public Sub New()
-        Dim net48 As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
-        File.Copy(Path.Combine(net48.Parent.Parent.Parent.Parent.FullName, "src", "bin", net48.Parent.Name, "net48", "accounting.dll"), company)
-        Dim procedure As Type = GetType(accountcls).Assembly.GetType("Accounting.procedure")
-        procedure.GetField("capfile_location", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, company)
-        procedure.GetField("fyear", BindingFlags.Static Or BindingFlags.NonPublic).SetValue(Nothing, New Date(2024, 4, 1))
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        File.Delete(company)
+        NewCompany()
     End Sub
 
     <Fact>
