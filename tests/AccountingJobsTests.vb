@@ -1,0 +1,534 @@
+Imports System.IO
+Imports System.Linq
+Imports System.Reflection
+Imports Accounting
+
+''' <summary>
+''' Answers the program's modal dialogs while a job runs: message boxes get Answer (their captions and
+''' texts are kept in Seen), file dialogs get FileName, other modal forms go to OnForm (or are closed).
+''' A message box captioned StopAt raises Stopped, so a job that ends the program with End can be
+''' stopped at its last message.
+''' </summary>
+Friend Class Dialogs
+    Public Answer As DialogResult = DialogResult.Yes
+    Public FileName As String
+    Public StopAt As String
+    Public OnForm As Action(Of Form)
+    Public ReadOnly Seen As New List(Of String)
+    Private ReadOnly done As New HashSet(Of Form)
+
+    Friend Class Stopped
+        Inherits Exception
+    End Class
+
+    Public Sub Run(ByVal job As Action)
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, AddressOf Tick
+        t.Start()
+        Try
+            job()
+        Finally
+            t.Dispose()
+        End Try
+    End Sub
+
+    Private Shared Iterator Function Controls(ByVal c As Control) As IEnumerable(Of Control)
+        For Each k As Control In c.Controls
+            Yield k
+            For Each g In Controls(k)
+                Yield g
+            Next
+        Next
+    End Function
+
+    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In New ArrayList(Application.OpenForms)
+            If Not f.Modal OrElse Not f.Visible OrElse done.Contains(f) Then Continue For
+            done.Add(f)
+            If f.GetType().Name = "MessageBoxForm" Then
+                Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Seen.Add(f.Text & ": " & If(text Is Nothing, "", CStr(text.GetValue(f))))
+                If f.Text = StopAt Then Throw New Stopped
+                f.DialogResult = Answer
+            ElseIf f.GetType().Name = "DialogForm" Then
+                Controls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = FileName
+                Controls(f).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+            ElseIf OnForm IsNot Nothing Then
+                OnForm(f)
+            Else
+                Seen.Add(f.GetType().Name)
+                f.Close()
+            End If
+        Next
+    End Sub
+End Class
+
+''' <summary>
+''' The accounting jobs through the program's forms and classes as it joins them: companies, ledgers,
+''' vouchers, login date, financial year, backup and the accounting reports; then the rules they rest on.
+''' </summary>
+Public Class AccountingJobsTests
+    Private ReadOnly company As String = NewCompany()
+    Private ReadOnly ac As New accountcls
+
+    Public Sub New()
+        ' The report forms load their definitions (account.xml, voucher.xml) from the working folder,
+        ' as the program does from its own folder; drafts and REPORTS.MDB copies go to work_place.
+        Environment.CurrentDirectory = ProgramFolder
+        procedure.work_place = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
+        Directory.CreateDirectory(procedure.work_place)
+        ac.executenonquery("update company set name='Test Traders'")
+        ac.executenonquery("update defaults set vraprintpreview=-1")
+        ac.executenonquery("INSERT into heads (head,ob,obtype,group_name) VALUES ('Sales',0,'CR','SALES')")
+        ac.executenonquery("INSERT into heads (head,ob,obtype,group_name) VALUES ('Rent',0,'DB','Expenses (Indirect)')")
+        ac.executenonquery("INSERT into heads (head,ob,obtype,group_name) VALUES ('Bank',1000,'DB','Bank Accounts')")
+        ac.executenonquery("INSERT into heads (head,ob,obtype,group_name) VALUES ('Capital',1000,'CR','Capital Account')")
+    End Sub
+
+    ''' <summary>Runs a form's private handler as its control would.</summary>
+    Private Shared Sub Click(ByVal target As Object, ByVal handler As String)
+        Try
+            target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, New Object() {target, EventArgs.Empty})
+        Catch ex As TargetInvocationException
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+        End Try
+    End Sub
+
+    Private Function Value(ByVal sql As String, Optional ByVal cn As String = Nothing) As Object
+        Dim r = If(cn Is Nothing, New accountcls().selectsql(sql), New DBhandle(cn).selectsql(sql))
+        Value = If(r.Read(), r(0), Nothing)
+        r.Close()
+    End Function
+
+    Private Sub Receipt(ByVal no As Integer, ByVal day As Date, ByVal by As String, ByVal head As String, ByVal amount As Decimal)
+        Dim d As New taskschema
+        Dim line As taskschema.vraRow = d.vra.NewRow()
+        line.Head = head : line.Particular = " " : line.debit = 0 : line.amount = amount
+        d.vra.AddvraRow(line)
+        ac.vra_receipt(False, by, no, day, "receipt " & no, d)
+    End Sub
+
+    Private Sub Payment(ByVal no As Integer, ByVal day As Date, ByVal by As String, ByVal head As String, ByVal amount As Decimal)
+        Dim d As New taskschema
+        Dim line As taskschema.vraRow = d.vra.NewRow()
+        line.Head = head : line.Particular = " " : line.debit = 0 : line.amount = amount
+        d.vra.AddvraRow(line)
+        ac.vra_payment(False, by, no, day, "payment " & no, d)
+    End Sub
+
+    ' ---------------------------------------------------------------- the jobs
+
+    <Fact>
+    Public Sub CompanyCreateListOpenDelete()
+        ' The start-up list and Create_Company look for config.ini and the template next to the
+        ' program, which for the tests is the runner's folder; they are placed there for this job.
+        Dim placed = {Path.Combine(Application.StartupPath, "config.ini"), Path.Combine(Application.StartupPath, "accounting.dll")}
+        File.Copy(Path.Combine(ProgramFolder, "config.ini"), placed(0), True)
+        File.Copy(Path.Combine(ProgramFolder, "accounting.dll"), placed(1), True)
+        Try
+            Dim file = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".cap")
+            Dim st As New frmstartup
+            Dim dlg As New Dialogs With {.FileName = file}
+            dlg.Run(Sub() Click(st, "btnNew_Click"))
+            Assert.Equal(file, procedure.capfile_location)
+            Assert.Contains(dlg.Seen, Function(s) s.StartsWith("Welcome"))
+            ' A new company starts its year on the 1st of April before today.
+            Dim start As New Date(If(Now.Month >= 4, Now.Year, Now.Year - 1), 4, 1)
+            Assert.Equal(start, CDate(Value("select period from company")))
+            Assert.Equal(start, procedure.fyear)
+
+            ' open_company recorded it in config.ini, so the list shows it; opening it from there
+            ' and deleting it from the list work on that row.
+            st = New frmstartup
+            st.load_company()
+            Assert.Equal(2, st.flexgrid.Rows.Count)
+            Assert.Equal(file, Trim(CStr(st.flexgrid(1, 1))))
+            st.flexgrid.Row = 1
+            Click(st, "flexgrid_DoubleClick")
+            Assert.Equal(file, procedure.capfile_location)
+            st = New frmstartup
+            st.load_company()
+            st.flexgrid.Row = 1
+            Click(st, "Menudelete_Click")
+            Assert.Equal(1, st.flexgrid.Rows.Count)
+            Assert.Null(Value("select name from company", procedure.configstring))
+
+            ' Hiding the open company from the start-up list (company properties) takes its row out.
+            procedure.open_company(file)
+            Assert.Equal(file, Value("select path from company", procedure.configstring))
+            Dim pr As New frmproperty
+            pr.chkshow_in_startup_page.Checked = True
+            Click(pr, "chkshow_in_startup_page_Click")
+            Assert.Null(Value("select path from company", procedure.configstring))
+        Finally
+            For Each f In placed
+                IO.File.Delete(f)
+            Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LedgerAddEditDelete()
+        Dim info As New frmaccount_info
+        info.Show()
+        ' New: the heads dialog is filled and saved; the list is reloaded after it closes.
+        Dim dlg As New Dialogs With {.OnForm = Sub(f)
+                                                   Dim h = DirectCast(f, frmheads)
+                                                   h.txthead.Text = "Telephone"
+                                                   h.cmbunder.Text = "Expenses (Indirect)"
+                                                   h.txtob.Text = "1250.75"
+                                                   h.cmbob.Text = "DB"
+                                                   h.BeginInvoke(New Action(AddressOf h.btnsave.PerformClick))
+                                               End Sub}
+        dlg.Run(Sub() Click(info, "btnnew_Click"))
+        Assert.Contains("Message: Save New Ledger", dlg.Seen)
+        Dim r = ac.stpr_head_find_name("Telephone")
+        Assert.True(r.Read())
+        Assert.Equal(1250.75D, r("ob"))
+        Assert.Equal("DB", r("obtype"))
+        Assert.Equal("Expenses (Indirect)", r("group_name"))
+        r.Close()
+        Dim row = Enumerable.Range(1, info.flexgrid.Rows.Count - 1).First(Function(i) CStr(info.flexgrid(i, 0)) = "Telephone")
+
+        ' Edit: the dialog opens on the chosen ledger with its record loaded.
+        info.flexgrid.Row = row
+        Dim loaded As String = ""
+        dlg = New Dialogs With {.OnForm = Sub(f)
+                                              Dim h = DirectCast(f, frmheads)
+                                              loaded = h.txthead.Text & "|" & h.txtob.Text & "|" & h.cmbob.Text & "|" & h.cmbunder.Text
+                                              h.txtob.Text = "100"
+                                              h.BeginInvoke(New Action(AddressOf h.btnsave.PerformClick))
+                                          End Sub}
+        dlg.Run(Sub() Click(info, "btnedit_Click"))
+        Assert.Equal("Telephone|1250.75|DB|Expenses (Indirect)", loaded)
+        Assert.Equal(100D, Value("select ob from heads where head='Telephone'"))
+
+        ' Delete: refused while postings exist, done once they are gone.
+        Payment(1, procedure.login_date, "CASH", "Telephone", 40)
+        info.flexgrid.Row = row
+        dlg = New Dialogs
+        dlg.Run(Sub() Click(info, "btndelete_Click"))
+        Assert.Contains(dlg.Seen, Function(s) s.StartsWith("Not Deleted"))
+        ac.stpr_cashbook_delete_voucher(1, "P").Close()
+        info.flexgrid.Row = row
+        dlg.Run(Sub() Click(info, "btndelete_Click"))
+        Assert.Null(Value("select head from heads where head='Telephone'"))
+        Assert.DoesNotContain("Telephone", Enumerable.Range(0, info.flexgrid.Rows.Count).Select(Function(i) CStr(info.flexgrid(i, 0))))
+    End Sub
+
+    <Fact>
+    Public Sub ReceiptSavePrintFindModifyDelete()
+        Dim v As New frmvra
+        v.Show()
+        v.update_cmb()
+        Assert.Equal("1", v.txtno.Text)
+        v.flexGrid_rp.Rows.Add()
+        v.flexGrid_rp(1, 0) = "Sales"
+        v.flexGrid_rp(1, 1) = 250
+        v.caltamt()
+        v.cmbby.Text = "CASH"
+        v.txtparticular.Text = "Counter sale"
+        Dim dlg As New Dialogs
+        dlg.Run(Sub() Click(v, "btnsave_Click"))
+        Assert.Contains("Message: Save Receipt ", dlg.Seen)
+        Assert.Contains("frmpreview", dlg.Seen)
+        ' Saved as a cash receipt, the counter moved on, and the printed voucher carries the words.
+        Assert.Equal(250D, Value("select credit from cashbook where vratype='R' and vrano=1 and head='Sales' and type='C'"))
+        Assert.Equal("2", v.txtno.Text)
+        Assert.Equal("Two Hundred Fifty Only", Value("select inword from vra", procedure.cinistring))
+        Assert.Equal("Receipt", Value("select type from vra", procedure.cinistring))
+
+        ' Find brings it back, modify replaces its lines, delete removes it.
+        v.extract("Receipt", 1)
+        Assert.Equal("CASH", v.cmbby.Text)
+        Assert.Equal(2, v.flexGrid_rp.Rows.Count)
+        Assert.Equal(250D, CDec(v.flexGrid_rp(1, 1)))
+        v.flexGrid_rp(1, 1) = 300
+        v.caltamt()
+        dlg = New Dialogs
+        dlg.Run(Sub() Click(v, "btnsave_Click"))
+        Assert.Contains("Warning: Modify Existing Receipt ", dlg.Seen)
+        Assert.Equal(300D, Value("select sum(credit) from cashbook where vratype='R' and vrano=1"))
+        v.extract("Receipt", 1)
+        dlg.Run(Sub() Click(v, "Menudeletevoucher_Click"))
+        Assert.Equal(0L, Value("select count(*) from cashbook where vratype='R'"))
+    End Sub
+
+    <Fact>
+    Public Sub PaymentByBankAndJournal()
+        Dim v As New frmvra
+        v.Show()
+        v.update_cmb()
+        Click(v, "chkvoucher_Click")
+        v.flexGrid_rp.Rows.Add()
+        v.flexGrid_rp(1, 0) = "Rent"
+        v.flexGrid_rp(1, 1) = 400
+        v.caltamt()
+        v.cmbby.Text = "Bank"
+        Dim dlg As New Dialogs
+        dlg.Run(Sub() Click(v, "btnsave_Click"))
+        ' A payment by bank is balanced by a credit on the bank; found again, the bank is the "by".
+        Assert.Equal(400D, Value("select credit from cashbook where vratype='P' and head='Bank' and type='B'"))
+        Assert.Equal("Payment Voucher", Value("select type from vra", procedure.cinistring))
+        v.extract("Payment", 1)
+        Assert.Equal("Bank", v.cmbby.Text)
+        Assert.Equal("Rent", v.flexGrid_rp(1, 0))
+
+        Click(v, "chkjournal_Click")
+        v.flexGrid_j.Rows.Add()
+        v.flexGrid_j(1, 0) = 150 : v.flexGrid_j(1, 1) = "Rent" : v.flexGrid_j(1, 2) = "accrued" : v.flexGrid_j(1, 3) = 0
+        v.flexGrid_j.Rows.Add()
+        v.flexGrid_j(2, 0) = 0 : v.flexGrid_j(2, 1) = "Capital" : v.flexGrid_j(2, 2) = "" : v.flexGrid_j(2, 3) = 150
+        v.caltamt()
+        dlg = New Dialogs
+        dlg.Run(Sub() Click(v, "btnsave_Click"))
+        Assert.Contains("Message: Save Journal ", dlg.Seen)
+        Assert.Equal(150D, Value("select debit from cashbook where vratype='J' and head='Rent'"))
+        Assert.Equal("One Hundred Fifty Only", Value("select inword from vra where head='Capital'", procedure.cinistring))
+        v.extract("Journal", 1)
+        Assert.Equal(3, v.flexGrid_j.Rows.Count)
+        Assert.Equal("accrued", v.flexGrid_j(1, 2))
+    End Sub
+
+    <Fact>
+    Public Sub LoginDateSetWithEnter()
+        Dim f As New frmlogin_date
+        f.Show()
+        f.login_dt.Value = New Date(2024, 9, 2)
+        f.GetType().GetMethod("login_dt_KeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {f.login_dt, New KeyPressEventArgs(ChrW(Keys.Enter))})
+        Assert.Equal(New Date(2024, 9, 2), procedure.login_date)
+        Assert.Equal("Login Date " & Format(New Date(2024, 9, 2), "short date"), procedure.frm_main.StatusBar.Panels(1).Text)
+        Assert.Equal(New Date(2025, 3, 31), f.login_dt.MaxDate)
+    End Sub
+
+    <Fact>
+    Public Sub FinancialYearChangeCarriesClosingBalances()
+        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
+        Payment(1, New Date(2024, 7, 1), "Bank", "Rent", 200)
+        procedure.login_date = New Date(2025, 3, 31)
+        Dim newfile = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".cap")
+        Dim pr As New frmproperty
+        pr.Show()
+        Dim dlg As New Dialogs With {.StopAt = "Closing Application", .OnForm = Sub(f)
+                                                                                  Dim w = DirectCast(f, frmfinancial_year_change)
+                                                                                  w.txtfilename.Text = newfile
+                                                                                  w.BeginInvoke(New Action(Sub()
+                                                                                                               w.step1next.PerformClick()
+                                                                                                               w.step2next.PerformClick()
+                                                                                                               w.btnfinish.PerformClick()
+                                                                                                           End Sub))
+                                                                              End Sub}
+        ' The wizard ends the program after its last message; the test stops it there.
+        Assert.Throws(Of Dialogs.Stopped)(Sub() dlg.Run(Sub() Click(pr, "btnyearsetting_Click")))
+        procedure.capfile_location = newfile
+        Assert.Equal(New Date(2025, 4, 1), CDate(Value("select period from company")))
+        Assert.Equal(0L, Value("select count(*) from cashbook"))
+        Assert.Equal(500D, Value("select ob from heads where head='CASH'"))
+        Assert.Equal("DB", Value("select obtype from heads where head='CASH'"))
+        Assert.Equal(800D, Value("select ob from heads where head='Bank'"))
+        Assert.Equal(0D, Value("select ob from heads where head='Sales'"))
+        Assert.Equal(300D, Value("select capitalob from defaults"))
+        ' The year that was closed keeps its postings.
+        procedure.capfile_location = company
+        Assert.Equal(3L, Value("select count(*) from cashbook"))
+    End Sub
+
+    <Fact>
+    Public Sub OpeningBalancesUpdatedFromPreviousYear()
+        ' Last year's file: same company, year from 1 April 2024, with postings; this year's file
+        ' from 1 April 2025, logged in on its first day.
+        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
+        Payment(1, New Date(2024, 7, 1), "Bank", "Rent", 200)
+        Dim lastyear = company
+        Dim thisyear = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".cap")
+        File.Copy(lastyear, thisyear)
+        procedure.capfile_location = thisyear
+        ac.executenonquery("delete from cashbook")
+        ac.executenonquery("update company set period=" & New Date(2025, 4, 1).ToOADate)
+        procedure.fyear = New Date(2025, 4, 1)
+        procedure.login_date = procedure.fyear
+        Dim pr As New frmproperty
+        pr.Show()
+        Dim dlg As New Dialogs With {.FileName = lastyear, .StopAt = "Closing Application", .OnForm = Sub(f)
+                                                                                                      Dim w = DirectCast(f, frmfinancial_year_updateob)
+                                                                                                      w.BeginInvoke(New Action(Sub()
+                                                                                                                                   w.btnbrowse.PerformClick()
+                                                                                                                                   w.step1next.PerformClick()
+                                                                                                                                   w.btnfinish.PerformClick()
+                                                                                                                               End Sub))
+                                                                                                  End Sub}
+        Assert.Throws(Of Dialogs.Stopped)(Sub() dlg.Run(Sub() Click(pr, "btnyearsetting_Click")))
+        Assert.Equal(thisyear, procedure.capfile_location)
+        Assert.Equal(500D, Value("select ob from heads where head='CASH'"))
+        Assert.Equal(800D, Value("select ob from heads where head='Bank'"))
+        Assert.Equal("DB", Value("select obtype from heads where head='Bank'"))
+        procedure.capfile_location = lastyear
+        Assert.Equal(1000D, Value("select ob from heads where head='Bank'"))
+    End Sub
+
+    <Fact>
+    Public Sub BackupZipsTheCompanyAndCloseRecordsTheDate()
+        Dim dir = procedure.work_place & Path.DirectorySeparatorChar
+        ac.executenonquery("update Propertyes set backupdir='" & dir & "', backupfile='Company file name'")
+        Dim dlg As New Dialogs
+        dlg.Run(Sub() procedure.backup(True))
+        Dim zip = dir & Path.GetFileName(company) & ".zip"
+        Assert.True(File.Exists(zip))
+        Using z As New ICSharpCode.SharpZipLib.Zip.ZipFile(zip)
+            Assert.Equal(1L, z.Count)
+        End Using
+        Assert.Equal(Date.Today, CDate(Value("select lst_bkp_date from Propertyes")).Date)
+
+        ' Closing the company keeps the login date as the last date of entry and drops the
+        ' working copy of REPORTS.MDB.
+        File.WriteAllText(Path.Combine(procedure.work_place, "REPORTS.MDB"), "")
+        procedure.login_date = New Date(2024, 8, 14)
+        procedure.Close_company()
+        Assert.Equal(New Date(2024, 8, 14), CDate(Value("select last_date_of_entry from company")))
+        Assert.False(File.Exists(Path.Combine(procedure.work_place, "REPORTS.MDB")))
+    End Sub
+
+    <Fact>
+    Public Sub DayBookListedAndPrinted()
+        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
+        Payment(1, New Date(2024, 6, 11), "Bank", "Rent", 200)
+        Dim f As New frmcashbook_repo
+        f.Show()
+        f.opgdaybook.Checked = True
+        f.dtb.Value = New Date(2024, 6, 10)
+        Click(f, "btnpreview_Click")
+        Dim texts = f.lstView.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text & "/" & i.SubItems(2).Text).ToArray()
+        Assert.Equal({"/Opening Balance", "Sales/receipt 1", "/Closing Balance", "/Opening Balance", "Rent/payment 1", "Bank/payment 1", "/Closing Balance"}, texts)
+        Dim dlg As New Dialogs
+        dlg.Run(Sub() Click(f, "Menupreview_Click"))
+        Assert.Contains("frmpreview", dlg.Seen)
+        Assert.Equal(7L, Value("select count(*) from cashbook", procedure.cinistring))
+        Assert.StartsWith("Daybook", CStr(Value("select title from cashbook", procedure.cinistring)))
+    End Sub
+
+    <Fact>
+    Public Sub GeneralLedgerAndBankReconcile()
+        Receipt(1, New Date(2024, 6, 10), "Bank", "Sales", 500)
+        Payment(1, New Date(2024, 6, 11), "Bank", "Rent", 200)
+        Dim f As New frmgledger_repo
+        f.Show()
+        f.setvalue("Bank", procedure.fyear, procedure.login_date)
+        Dim rows = f.lstViewind.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(2).Text & "|" & i.SubItems(6).Text & i.SubItems(7).Text).ToArray()
+        Assert.Equal({"Opening Balance| |1,000.00DB", "receipt 1|Receipt|1,500.00DB", "payment 1|Payment|1,300.00DB"}, rows)
+        Dim dlg As New Dialogs
+        dlg.Run(Sub() Click(f, "Menupreview_Click"))
+        Assert.Equal(3L, Value("select count(*) from GLPRINT", procedure.cinistring))
+
+        ' Reconcile: the bank's postings are listed; the receipt is dated by the bank and saved.
+        f.cmbselect.Text = "Bank"
+        Click(f, "btnbankreconcile_Click")
+        Assert.Equal(2, dstask.GLPRINT.Count)
+        Assert.Equal("1,300.00 DB", f.txtcompanybalance.Text)
+        dstask.GLPRINT(0).recdate = New Date(2024, 6, 12)
+        Click(f, "DataGridrec_Validated")
+        Assert.Equal("200.00", f.txtbnreflected_credit.Text)
+        dlg.Run(Sub() Click(f, "btnreconcile_save_Click"))
+        Assert.Equal(New Date(2024, 6, 12), CDate(Value("select reconcile from cashbook where head='Bank' and vratype='R'")))
+        Assert.True(IsDBNull(Value("select reconcile from cashbook where head='Bank' and vratype='P'")))
+    End Sub
+
+    <Fact>
+    Public Sub TrialBalanceTotalsAgree()
+        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
+        Payment(1, New Date(2024, 6, 11), "Bank", "Rent", 200)
+        Dim f As New frmtrial_balance
+        f.Show()
+        f.extract()
+        Dim total = Enumerable.Range(1, f.flexgrid.Rows.Count - 1).First(Function(i) CStr(f.flexgrid(i, 1)) = "Grand Total")
+        Assert.Equal(1700D, CDec(f.flexgrid(total, 2)))
+        Assert.Equal(1700D, CDec(f.flexgrid(total, 3)))
+        Dim dlg As New Dialogs
+        dlg.Run(AddressOf f.print_repo)
+        Assert.Equal(Value("select sum(credit) from trial_balance", procedure.cinistring), Value("select sum(debit) from trial_balance", procedure.cinistring))
+    End Sub
+
+    <Fact>
+    Public Sub ProfitAndLossCarriedToBalanceSheet()
+        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
+        Payment(1, New Date(2024, 6, 11), "Bank", "Rent", 200)
+        Dim bs As New frmBalance_sheet
+        bs.Show()
+        bs.extract()
+        ' The balance sheet extracts the profit and loss account of the same date first.
+        Dim pl = procedure.frm_main.frm_pandl
+        Assert.Contains("Net Profit c/d", pl.lstViewdb.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+        Assert.Equal(300D, Value("select pandlamount from defaults"))
+        Dim left = bs.lstViewdb.Items.Cast(Of ListViewItem)().Sum(Function(i) Val(i.SubItems(1).Text))
+        Dim right = bs.lstViewcr.Items.Cast(Of ListViewItem)().Sum(Function(i) Val(i.SubItems(1).Text))
+        Assert.Equal(1300.0, left)
+        Assert.Equal(left, right)
+        Dim dlg As New Dialogs
+        dlg.Run(AddressOf pl.print_repo)
+        dlg.Run(AddressOf bs.print_repo)
+        Assert.Equal(300D, Value("select eamount from profit_loss where expence='Net Profit c/d'", procedure.cinistring))
+        Assert.Equal(300D, Value("select eamount from balance_sheet where expence='Profit & Loss b/f'", procedure.cinistring))
+    End Sub
+
+    <Fact>
+    Public Sub MonthlyDetailsOpenTheLedgerOfAMonth()
+        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
+        Receipt(2, New Date(2024, 8, 5), "CASH", "Sales", 120)
+        Dim f As New frmmonthly_Details
+        f.Show()
+        f.extract("Sales")
+        ' Row 1 is the opening balance, then one row per month from April.
+        Assert.Equal("June", f.flexgrid(4, 0))
+        Assert.Equal("500.00", f.flexgrid(4, 2))
+        Assert.Equal("620.00", f.flexgrid(13, 3))
+        f.chkmonthly.Checked = True
+        Assert.Equal("Jul-Sep", f.flexgrid(3, 0))
+        Assert.Equal("120.00", f.flexgrid(3, 2))
+        f.chkmonthly.Checked = False
+        f.flexgrid.Row = 4
+        procedure.frm_main.Show()
+        f.GetType().GetMethod("Accept", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+        Dim gl = procedure.frm_main.frm_gledger_repo
+        Assert.Equal(New Date(2024, 6, 1), gl.dtb.Value)
+        Assert.Equal(New Date(2024, 6, 30), gl.dte.Value)
+        Assert.Equal(2, gl.lstViewind.Items.Count)
+    End Sub
+
+    ' ---------------------------------------------------------------- the rules they rest on
+
+    <Fact>
+    Public Sub BalanceChangesSideWhenTheOtherSideIsLarger()
+        Dim ob As Decimal = 100, side As String = "CR"
+        ac.cr_dr_calculate(30, 200, ob, side)
+        Assert.Equal(70D, ob) : Assert.Equal("DB", side)
+        ac.cr_dr_calculate(0, 20, ob, side)
+        Assert.Equal(90D, ob) : Assert.Equal("DB", side)
+        ac.cr_dr_calculate(90, 0, ob, side)
+        Assert.Equal(0D, ob) : Assert.Equal("DB", side)
+    End Sub
+
+    <Fact>
+    Public Sub DeletedVoucherNoLongerCountsInBalances()
+        Receipt(1, New Date(2024, 6, 10), "Bank", "Sales", 500)
+        Dim ob As Decimal, side As String = ""
+        ac.getheadob("Bank", New Date(2024, 7, 1), ob, side)
+        Assert.Equal(1500D, ob)
+        ac.stpr_cashbook_delete_voucher(1, "R").Close()
+        ac.getheadob("Bank", New Date(2024, 7, 1), ob, side)
+        Assert.Equal(1000D, ob) : Assert.Equal("DB", side)
+        ac.getheadob("Sales", New Date(2024, 7, 1), ob, side)
+        Assert.Equal(0D, ob)
+    End Sub
+
+    <Fact>
+    Public Sub CashReceiptAndJournalOnCashMoveTheCashLedgerAlike()
+        ' A cash receipt is posted on the income head only (type C); the cash ledger reads it
+        ' from there, so cash goes up on the debit side, and the trial balance still agrees.
+        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
+        Dim ob As Decimal, side As String = ""
+        ac.getheadob("CASH", New Date(2024, 6, 11), ob, side)
+        Assert.Equal(500D, ob) : Assert.Equal("DB", side)
+        Dim chk As New CheckBox
+        Dim tb = ac.trial_balance(New Date(2024, 6, 11), chk)
+        Assert.Equal(tb.trial_balance.Rows.Cast(Of DataRow)().Sum(Function(r) CDec(r("debit"))), tb.trial_balance.Rows.Cast(Of DataRow)().Sum(Function(r) CDec(r("credit"))))
+    End Sub
+End Class
