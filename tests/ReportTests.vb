@@ -34,12 +34,22 @@ Public Class ReportTests
         End Try
     End Sub
 
+    ''' <summary>Answers a message box Yes (the box keeps its own result when DialogResult is set).</summary>
+    Private Shared Sub Yes(ByVal f As Form)
+        For Each b In f.Controls.OfType(Of Button)()
+            If b.Text = "Yes" Then b.PerformClick()
+        Next
+    End Sub
+
     ''' <summary>Runs a form's private handler, as its button or menu would.</summary>
     Private Shared Sub Click(ByVal frm As Object, ByVal handler As String)
         frm.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(frm, New Object() {frm, EventArgs.Empty})
     End Sub
 
-    ''' <summary>Runs the action and returns the text of every page of the previews it showed.</summary>
+    ''' <summary>
+    ''' Runs the action, answering Yes to its questions, and returns the text of every page of the
+    ''' previews it showed.
+    ''' </summary>
     Private Shared Function Previewed(ByVal action As Action) As String
         Dim text As New List(Of String)
         Answering(Sub(f)
@@ -50,6 +60,7 @@ Public Class ReportTests
                               Next
                           Next
                       End If
+                      Yes(f)
                   End Sub, action)
         Return String.Join("|", text)
     End Function
@@ -75,7 +86,7 @@ Public Class ReportTests
         Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString()) & "/"
         Directory.CreateDirectory(folder)
         Call New accountcls().executenonquery("update Propertyes set backupdir='" & folder & "'")
-        Answering(Sub(f) f.DialogResult = DialogResult.Yes, Sub() procedure.backup(True))
+        Answering(AddressOf Yes, Sub() procedure.backup(True))
         AssertZipHoldsCompany(folder & Format(Now, "dd-MMMM-yyyy") & ".zip")
     End Sub
 
@@ -147,5 +158,25 @@ Public Class ReportTests
         Dim text As String = Previewed(Sub() frm.print_repo())
         frm.Dispose()
         Assert.Contains("|Furniture|Fixed Assets|1,500.00|", text)
+    End Sub
+
+    <Fact>
+    Public Sub ReceiptSavedPrintsItsVoucher()
+        Dim ac As New accountcls
+        ac.executenonquery("update defaults set vraprintpreview=true")
+        ac.executenonquery("insert into heads (head,ob,obtype,group_name) values ('Sales',0,'CR','SALES')")
+        procedure.work_place = Path.GetTempPath()
+        Dim frm As New frmvra
+        frm.Show()
+        Click(frm, "chkreceipt_Click")
+        frm.cmbby.Text = "CASH"
+        frm.flexGrid_rp.Rows.Count = 2
+        frm.flexGrid_rp(1, 0) = "Sales"
+        frm.flexGrid_rp(1, 1) = 250
+        frm.caltamt()
+        Dim text As String = Previewed(Sub() Click(frm, "btnsave_Click"))
+        frm.Dispose()
+        Assert.Contains("Receipt|No. 1|Date: 10-06-2024|", text)
+        Assert.Contains("|Sales|250.00|Total|250.00|", text)
     End Sub
 End Class
