@@ -179,4 +179,30 @@ Public Class ReportTests
         Assert.Contains("Receipt|No. 1|Date: 10-06-2024|", text)
         Assert.Contains("|Sales|250.00|Total|250.00|", text)
     End Sub
+
+    <Fact>
+    Public Sub RegistrationRefusesAZipWithoutTheRegistrationEntry()
+        Dim file As String = Path.GetTempFileName()
+        Using z As ZipFile = ZipFile.Create(file)
+            z.BeginUpdate()
+            z.Add(New StaticDiskDataSource(company), "other.txt")
+            z.CommitUpdate()
+        End Using
+        Dim captions As New List(Of String)
+        ' The file dialog is given the file and opened; the message boxes' captions are kept.
+        Answering(Sub(f)
+                      Dim open = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text = "Open")
+                      If open Is Nothing Then
+                          captions.Add(f.Text)
+                      Else
+                          f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                          open.PerformClick()
+                      End If
+                  End Sub, Sub() procedure.company_register("Sri Medicals"))
+        Assert.Equal({"Verify"}, captions)
+        Dim r = New accountcls().selectsql("select company_meta from company")
+        r.Read()
+        Assert.True(IsDBNull(r("company_meta")))
+        r.Close()
+    End Sub
 End Class
