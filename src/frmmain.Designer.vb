@@ -190,7 +190,6 @@ Partial Class frmmain
         Me.Name = "frmmain"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Accounting"
-        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
         CType(Me.Panel1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.Panel2, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
