@@ -487,7 +487,7 @@ Public Class frmproperty
         chres = GetAttr(Application.StartupPath & "\config.ini")
         If (chres And FileAttribute.ReadOnly) <> FileAttribute.ReadOnly Then
             If chkshow_in_startup_page.Checked = True Then
-                opencap.executenonquery("delete company where path = '" & Replace(capfile_location, "'", "''") & "'")
+                opencap.executenonquery("delete from company where path = '" & Replace(capfile_location, "'", "''") & "'")
             Else
                 opencap.executenonquery("insert into company (name,path) values ('" & Replace(txtcompanyname.Text, "'", "''") & "', ' " & Replace(capfile_location, "'", "''") & " ')")
             End If

@@ -52,7 +52,8 @@ Friend Class Dialogs
                 f.DialogResult = Answer
             ElseIf f.GetType().Name = "DialogForm" Then
                 Controls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = FileName
-                Controls(f).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+                ' Clicked after this tick, since the click may open a message box of its own.
+                f.BeginInvoke(New Action(AddressOf Controls(f).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick))
             ElseIf OnForm IsNot Nothing Then
                 OnForm(f)
             Else
