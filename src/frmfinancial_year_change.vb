@@ -150,8 +150,9 @@ Public Class frmfinancial_year_change
         ' Dates are stored as OLE Automation numbers, so both the last entry date and the period
         ' start are written as ToOADate values.
         Ap.executenonquery("update company set last_date_of_entry= " & CDate(lblfrom.Text).ToOADate & ", period =" & CDate(lblfrom.Text).ToOADate)
-        ' Voucher numbers restart at 1, and closing stock becomes opening stock.
-        Ap.executenonquery("update defaults set receiptno= 1,paymentno= 1,adjno= 1,capitalob=pandlamount,stock_ob=stock_cb")
+        ' Voucher numbers restart at 1, the year's profit is added to the capital brought forward,
+        ' and closing stock becomes opening stock.
+        Ap.executenonquery("update defaults set receiptno= 1,paymentno= 1,adjno= 1,capitalob=capitalob+pandlamount,stock_ob=stock_cb")
         Ap.executenonquery("delete all * from cashbook")
         ProgressBar1.Value = 50
 

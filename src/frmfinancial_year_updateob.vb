@@ -68,6 +68,8 @@ Public Class frmfinancial_year_updateob
         capfile_location = Trim(Me.txtfilename.Text)
         'Extract previous year data ( not to be here
         frm_main.frm_pandl.dt.Value = fyear
+        ' The ledgers add up postings from fyear on, so fyear becomes the previous year's start.
+        fyear = fyear.AddYears(-1)
         frm_main.frm_pandl.extract()
         Me.ProgressBar1.Value = 20
 
@@ -75,16 +77,16 @@ Public Class frmfinancial_year_updateob
         cls = New accountcls
 
         dstask.Balance_sheet.Clear()
-        ' The balance sheet is dated one day after fyear and built while capfile_location still
-        ' names the previous-year file.
-        dstask = cls.Balance_sheet(fyear.AddDays(1), dstask)
+        ' The balance sheet is dated one day after the previous year's end and built while
+        ' capfile_location still names the previous-year file.
+        dstask = cls.Balance_sheet(fyear.AddYears(1).AddDays(1), dstask)
         Me.ProgressBar1.Value = 40
         Dim dr As OleDb.OleDbDataReader = cls.selectsql("select * from defaults")
         Dim stockcb As Decimal
         Dim capob As Decimal
 
         If dr.Read() = trp Then
-            capob = dr("capitalob")
+            capob = dr("capitalob") + dr("pandlamount")
             stockcb = dr("stock_cb")
         End If
         Me.ProgressBar1.Value = 60
@@ -133,8 +135,8 @@ Public Class frmfinancial_year_updateob
 
     Private Sub btnbrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnbrowse.Click
         Dim trp As Boolean = True
-        ' Next stays disabled unless every check below passes. Each failure path restores
-        ' capfile_location to orgfile.
+        ' Next stays disabled unless every check below passes. Every path that switched
+        ' capfile_location to the selected file restores it to orgfile.
         Me.step1next.Enabled = False
         Dim ofile As OpenFileDialog = New OpenFileDialog
         ofile.CheckFileExists = True
@@ -199,6 +201,7 @@ Public Class frmfinancial_year_updateob
         End If
         cls = Nothing
         dr = Nothing
+        capfile_location = orgfile
         Me.step1next.Enabled = True
     End Sub
 

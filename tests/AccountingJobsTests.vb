@@ -6,29 +6,43 @@ Imports Accounting
 ''' <summary>
 ''' Answers the program's modal dialogs while a job runs: message boxes get Answer (their captions and
 ''' texts are kept in Seen), file dialogs get FileName, other modal forms go to OnForm (or are closed).
-''' A message box captioned StopAt raises Stopped, so a job that ends the program with End can be
-''' stopped at its last message.
+''' A message box captioned StopAt stops the job there (Stopped), so a job that ends the program with
+''' End can be followed up to its last message; the windows still open are then closed.
 ''' </summary>
 Friend Class Dialogs
     Public Answer As DialogResult = DialogResult.Yes
     Public FileName As String
     Public StopAt As String
     Public OnForm As Action(Of Form)
+    Public Stopped As Boolean
     Public ReadOnly Seen As New List(Of String)
     Private ReadOnly done As New HashSet(Of Form)
 
-    Friend Class Stopped
+    Private Class StopException
         Inherits Exception
     End Class
 
+    Private timer As Timer
+
+    Private Sub Watch()
+        timer = New Timer With {.Interval = 50}
+        AddHandler timer.Tick, AddressOf Tick
+        timer.Start()
+    End Sub
+
     Public Sub Run(ByVal job As Action)
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, AddressOf Tick
-        t.Start()
+        Watch()
         Try
             job()
+        Catch ex As StopException
         Finally
-            t.Dispose()
+            timer.Dispose()
+            ' Forms left to be collected would be disposed by the finalizer, which Mono can't do
+            ' for an owned form.
+            For Each f In done
+                If f.GetType().Name <> "MessageBoxForm" AndAlso f.GetType().Name <> "DialogForm" Then f.Dispose()
+            Next
+            done.Clear()
         End Try
     End Sub
 
@@ -43,12 +57,19 @@ Friend Class Dialogs
 
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In New ArrayList(Application.OpenForms)
+            If Stopped AndAlso f.Modal Then f.Close()
             If Not f.Modal OrElse Not f.Visible OrElse done.Contains(f) Then Continue For
             done.Add(f)
             If f.GetType().Name = "MessageBoxForm" Then
                 Dim text = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Seen.Add(f.Text & ": " & If(text Is Nothing, "", CStr(text.GetValue(f))))
-                If f.Text = StopAt Then Throw New Stopped
+                If f.Text = StopAt Then
+                    ' A timer whose tick throws ticks no more: a new one closes what is left.
+                    Stopped = True
+                    timer.Dispose()
+                    Watch()
+                    Throw New StopException
+                End If
                 f.DialogResult = Answer
             ElseIf f.GetType().Name = "DialogForm" Then
                 Controls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = FileName
@@ -99,6 +120,11 @@ Public Class AccountingJobsTests
         Dim r = If(cn Is Nothing, New accountcls().selectsql(sql), New DBhandle(cn).selectsql(sql))
         Value = If(r.Read(), r(0), Nothing)
         r.Close()
+    End Function
+
+    Private Function TrialBalanceAgrees(ByVal day As Date) As Boolean
+        Dim rows = New accountcls().trial_balance(day, New CheckBox).trial_balance.Rows.Cast(Of DataRow)()
+        Return rows.Sum(Function(r) CDec(r("debit"))) = rows.Sum(Function(r) CDec(r("credit")))
     End Function
 
     Private Sub Receipt(ByVal no As Integer, ByVal day As Date, ByVal by As String, ByVal head As String, ByVal amount As Decimal)
@@ -304,6 +330,9 @@ Public Class AccountingJobsTests
 
     <Fact>
     Public Sub FinancialYearChangeCarriesClosingBalances()
+        ' 50 of the capital is profit brought forward from an earlier year.
+        ac.executenonquery("update heads set ob=950 where head='Capital'")
+        ac.executenonquery("update defaults set capitalob=50")
         Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
         Payment(1, New Date(2024, 7, 1), "Bank", "Rent", 200)
         procedure.login_date = New Date(2025, 3, 31)
@@ -320,7 +349,8 @@ Public Class AccountingJobsTests
                                                                                                            End Sub))
                                                                               End Sub}
         ' The wizard ends the program after its last message; the test stops it there.
-        Assert.Throws(Of Dialogs.Stopped)(Sub() dlg.Run(Sub() Click(pr, "btnyearsetting_Click")))
+        dlg.Run(Sub() Click(pr, "btnyearsetting_Click"))
+        Assert.True(dlg.Stopped)
         procedure.capfile_location = newfile
         Assert.Equal(New Date(2025, 4, 1), CDate(Value("select period from company")))
         Assert.Equal(0L, Value("select count(*) from cashbook"))
@@ -328,7 +358,8 @@ Public Class AccountingJobsTests
         Assert.Equal("DB", Value("select obtype from heads where head='CASH'"))
         Assert.Equal(800D, Value("select ob from heads where head='Bank'"))
         Assert.Equal(0D, Value("select ob from heads where head='Sales'"))
-        Assert.Equal(300D, Value("select capitalob from defaults"))
+        Assert.Equal(350D, Value("select capitalob from defaults"))
+        Assert.True(TrialBalanceAgrees(New Date(2025, 4, 1)))
         ' The year that was closed keeps its postings.
         procedure.capfile_location = company
         Assert.Equal(3L, Value("select count(*) from cashbook"))
@@ -344,8 +375,9 @@ Public Class AccountingJobsTests
         Dim thisyear = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".cap")
         File.Copy(lastyear, thisyear)
         procedure.capfile_location = thisyear
-        ac.executenonquery("delete from cashbook")
-        ac.executenonquery("update company set period=" & New Date(2025, 4, 1).ToOADate)
+        Dim acnow As New accountcls
+        acnow.executenonquery("delete from cashbook")
+        acnow.executenonquery("update company set period=" & New Date(2025, 4, 1).ToOADate)
         procedure.fyear = New Date(2025, 4, 1)
         procedure.login_date = procedure.fyear
         Dim pr As New frmproperty
@@ -358,33 +390,31 @@ Public Class AccountingJobsTests
                                                                                                                                    w.btnfinish.PerformClick()
                                                                                                                                End Sub))
                                                                                                   End Sub}
-        Assert.Throws(Of Dialogs.Stopped)(Sub() dlg.Run(Sub() Click(pr, "btnyearsetting_Click")))
+        dlg.Run(Sub() Click(pr, "btnyearsetting_Click"))
+        Assert.True(dlg.Stopped)
         Assert.Equal(thisyear, procedure.capfile_location)
         Assert.Equal(500D, Value("select ob from heads where head='CASH'"))
         Assert.Equal(800D, Value("select ob from heads where head='Bank'"))
         Assert.Equal("DB", Value("select obtype from heads where head='Bank'"))
+        Assert.Equal(300D, Value("select capitalob from defaults"))
+        Assert.True(TrialBalanceAgrees(procedure.fyear))
         procedure.capfile_location = lastyear
         Assert.Equal(1000D, Value("select ob from heads where head='Bank'"))
     End Sub
 
     <Fact>
-    Public Sub BackupZipsTheCompanyAndCloseRecordsTheDate()
+    Public Sub CloseCompanyRecordsTheDateAndTakesTheDueBackup()
+        ' Automatic daily backup, last taken two days ago: closing the company asks and takes it.
         Dim dir = procedure.work_place & Path.DirectorySeparatorChar
-        ac.executenonquery("update Propertyes set backupdir='" & dir & "', backupfile='Company file name'")
-        Dim dlg As New Dialogs
-        dlg.Run(Sub() procedure.backup(True))
-        Dim zip = dir & Path.GetFileName(company) & ".zip"
-        Assert.True(File.Exists(zip))
-        Using z As New ICSharpCode.SharpZipLib.Zip.ZipFile(zip)
-            Assert.Equal(1L, z.Count)
-        End Using
-        Assert.Equal(Date.Today, CDate(Value("select lst_bkp_date from Propertyes")).Date)
-
-        ' Closing the company keeps the login date as the last date of entry and drops the
-        ' working copy of REPORTS.MDB.
+        ac.executenonquery("update Propertyes set backupdir='" & dir & "', autobackup=-1, Frequency=0, lst_bkp_date=" & Now.AddDays(-2).ToOADate)
         File.WriteAllText(Path.Combine(procedure.work_place, "REPORTS.MDB"), "")
         procedure.login_date = New Date(2024, 8, 14)
-        procedure.Close_company()
+        Dim dlg As New Dialogs
+        dlg.Run(AddressOf procedure.Close_company)
+        Assert.Contains("Message: Do you want to take BACKUP", dlg.Seen)
+        Assert.True(File.Exists(dir & Format(Now, "dd-MMMM-yyyy") & ".zip"))
+        Assert.Equal(Date.Today, CDate(Value("select lst_bkp_date from Propertyes")).Date)
+        ' The login date is kept as the last date of entry, and the working REPORTS.MDB is dropped.
         Assert.Equal(New Date(2024, 8, 14), CDate(Value("select last_date_of_entry from company")))
         Assert.False(File.Exists(Path.Combine(procedure.work_place, "REPORTS.MDB")))
     End Sub
