@@ -411,7 +411,7 @@ Public Class frmgledger_repo
         Dim drcr As String = "CR"
         ' ledgerbalcr and drcr are handed to getheadob and then shown as the book balance as at
         ' the end date, with its CR/DR side.
-        ac_pr.getheadob(cmbselect.Text, dte.Value, ledgerbalcr, drcr)
+        ac_pr.getheadob(cmbselect.Text, dte.Value.AddDays(1), ledgerbalcr, drcr)
         Dim selectedRowsds As DataTable
         ' The loop reads a copy, so it works on a snapshot of the table the grid is bound to and
         ' edits.

@@ -471,8 +471,8 @@ Public Class AccountingJobsTests
         f.Show()
         f.extract()
         Dim total = Enumerable.Range(1, f.flexgrid.Rows.Count - 1).First(Function(i) CStr(f.flexgrid(i, 1)) = "Grand Total")
-        Assert.Equal(1700D, CDec(f.flexgrid(total, 2)))
-        Assert.Equal(1700D, CDec(f.flexgrid(total, 3)))
+        Assert.Equal(1500D, CDec(f.flexgrid(total, 2)))
+        Assert.Equal(1500D, CDec(f.flexgrid(total, 3)))
         Dim dlg As New Dialogs
         dlg.Run(AddressOf f.print_repo)
         Assert.Equal(Value("select sum(credit) from trial_balance", procedure.cinistring), Value("select sum(debit) from trial_balance", procedure.cinistring))
@@ -516,7 +516,6 @@ Public Class AccountingJobsTests
         Assert.Equal("120.00", f.flexgrid(3, 2))
         f.chkmonthly.Checked = False
         f.flexgrid.Row = 4
-        procedure.frm_main.Show()
         f.GetType().GetMethod("Accept", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
         Dim gl = procedure.frm_main.frm_gledger_repo
         Assert.Equal(New Date(2024, 6, 1), gl.dtb.Value)
