@@ -21,11 +21,11 @@ Public Class frmaccount_info
         ' Resetting to one row drops the previous load, so a refresh does not append duplicates.
         flexgrid.Rows.Count = 1
         While rs.Read
+            flexgrid.Rows.Add()
             flexgrid(flexgrid.Rows.Count - 1, 0) = rs("head")
             flexgrid(flexgrid.Rows.Count - 1, 1) = rs("ob")
             flexgrid(flexgrid.Rows.Count - 1, 2) = rs("obtype")
             flexgrid(flexgrid.Rows.Count - 1, 3) = rs("group_name")
-            flexgrid.Rows.Add()
         End While
         rs.Close()
     End Sub

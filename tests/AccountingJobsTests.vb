@@ -198,6 +198,9 @@ Public Class AccountingJobsTests
     Public Sub LedgerAddEditDelete()
         Dim info As New frmaccount_info
         info.Show()
+        ' The list keeps its caption row; the ledgers follow it, one a row.
+        Assert.Equal("Name", info.flexgrid(0, 0))
+        Assert.Equal({"Bank", "Capital", "CASH", "Rent", "Sales"}, Enumerable.Range(1, info.flexgrid.Rows.Count - 1).Select(Function(i) CStr(info.flexgrid(i, 0))))
         ' New: the heads dialog is filled and saved; the list is reloaded after it closes.
         Dim dlg As New Dialogs With {.OnForm = Sub(f)
                                                    Dim h = DirectCast(f, frmheads)
