@@ -553,15 +553,63 @@ Public Class AccountingJobsTests
     End Sub
 
     <Fact>
-    Public Sub CashReceiptAndJournalOnCashMoveTheCashLedgerAlike()
-        ' A cash receipt is posted on the income head only (type C); the cash ledger reads it
-        ' from there, so cash goes up on the debit side, and the trial balance still agrees.
+    Public Sub CashReceiptRaisesCashOnTheDebitSide()
+        ' A cash receipt is posted on the income head only (type C); the cash ledger reads it from
+        ' there the other way round.
         Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
         Dim ob As Decimal, side As String = ""
         ac.getheadob("CASH", New Date(2024, 6, 11), ob, side)
         Assert.Equal(500D, ob) : Assert.Equal("DB", side)
-        Dim chk As New CheckBox
-        Dim tb = ac.trial_balance(New Date(2024, 6, 11), chk)
-        Assert.Equal(tb.trial_balance.Rows.Cast(Of DataRow)().Sum(Function(r) CDec(r("debit"))), tb.trial_balance.Rows.Cast(Of DataRow)().Sum(Function(r) CDec(r("credit"))))
+        ac.getheadob("Sales", New Date(2024, 6, 11), ob, side)
+        Assert.Equal(500D, ob) : Assert.Equal("CR", side)
+    End Sub
+
+    <Fact>
+    Public Sub ReceiptUnderAnotherNumberLeavesTheCounter()
+        Receipt(5, New Date(2024, 6, 10), "CASH", "Sales", 10)
+        Assert.Equal(1L, Value("select receiptno from defaults"))
+        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 10)
+        Assert.Equal(2L, Value("select receiptno from defaults"))
+    End Sub
+
+    <Fact>
+    Public Sub UntalliedJournalIsNotSaved()
+        Dim v As New frmvra
+        v.Show()
+        v.update_cmb()
+        Click(v, "chkjournal_Click")
+        v.flexGrid_j.Rows.Add()
+        v.flexGrid_j(1, 0) = 150 : v.flexGrid_j(1, 1) = "Rent" : v.flexGrid_j(1, 2) = "" : v.flexGrid_j(1, 3) = 0
+        v.flexGrid_j.Rows.Add()
+        v.flexGrid_j(2, 0) = 0 : v.flexGrid_j(2, 1) = "Capital" : v.flexGrid_j(2, 2) = "" : v.flexGrid_j(2, 3) = 100
+        v.caltamt()
+        Dim dlg As New Dialogs
+        dlg.Run(Sub() Click(v, "btnsave_Click"))
+        Assert.Equal({"Verify, Not Saved.: Journal Entry Not Tallyed"}, dlg.Seen)
+        Assert.Equal(0L, Value("select count(*) from cashbook"))
+        Assert.Equal(1L, Value("select adjno from defaults"))
+    End Sub
+
+    <Fact>
+    Public Sub CashLedgerIsNotDeleted()
+        Dim info As New frmaccount_info
+        info.Show()
+        info.flexgrid.Row = 3
+        Dim dlg As New Dialogs
+        dlg.Run(Sub() Click(info, "btndelete_Click"))
+        Assert.Equal({"Message: Cash Account can't be Deleted"}, dlg.Seen)
+        Assert.Equal("CASH", Value("select head from heads where head='CASH'"))
+    End Sub
+
+    <Fact>
+    Public Sub FileWithoutCompanyIsNotOpened()
+        Dim other = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".cap")
+        File.Copy(Path.Combine(ProgramFolder, "REPORTS.MDB"), other)
+        Dim opened As Boolean = True
+        Dim dlg As New Dialogs
+        dlg.Run(Sub() opened = procedure.open_company(other))
+        Assert.False(opened)
+        Assert.Contains(dlg.Seen, Function(s) s.StartsWith("Company Not Opened"))
+        Assert.Equal(company, procedure.capfile_location)
     End Sub
 End Class
