@@ -40,11 +40,8 @@ Partial Class frmItem_details
         Me.cmbvat_head = New System.Windows.Forms.ComboBox()
         Me.lblreorder = New System.Windows.Forms.Label()
         Me.txtreorder = New System.Windows.Forms.TextBox()
-        Me.lbldecimal = New System.Windows.Forms.Label()
-        Me.txtdecimal = New System.Windows.Forms.TextBox()
         Me.lblstock = New System.Windows.Forms.Label()
         Me.txtstock_value = New System.Windows.Forms.TextBox()
-        Me.chkexpiredt = New System.Windows.Forms.CheckBox()
         Me.Label10 = New System.Windows.Forms.Label()
         Me.btnAdd = New System.Windows.Forms.Button()
         Me.btnDelete = New System.Windows.Forms.Button()
@@ -210,98 +207,74 @@ Partial Class frmItem_details
         Me.txtreorder.Size = New System.Drawing.Size(120, 20)
         Me.txtreorder.TabIndex = 19
         '
-        'lbldecimal
-        '
-        Me.lbldecimal.Location = New System.Drawing.Point(16, 290)
-        Me.lbldecimal.Name = "lbldecimal"
-        Me.lbldecimal.Size = New System.Drawing.Size(100, 16)
-        Me.lbldecimal.TabIndex = 20
-        Me.lbldecimal.Text = "Decimal Places"
-        '
-        'txtdecimal
-        '
-        Me.txtdecimal.Location = New System.Drawing.Point(120, 288)
-        Me.txtdecimal.MaxLength = 1
-        Me.txtdecimal.Name = "txtdecimal"
-        Me.txtdecimal.Size = New System.Drawing.Size(120, 20)
-        Me.txtdecimal.TabIndex = 21
-        '
         'lblstock
         '
-        Me.lblstock.Location = New System.Drawing.Point(16, 318)
+        Me.lblstock.Location = New System.Drawing.Point(16, 290)
         Me.lblstock.Name = "lblstock"
         Me.lblstock.Size = New System.Drawing.Size(100, 16)
-        Me.lblstock.TabIndex = 22
+        Me.lblstock.TabIndex = 20
         Me.lblstock.Text = "Opening Value"
         '
         'txtstock_value
         '
-        Me.txtstock_value.Location = New System.Drawing.Point(120, 316)
+        Me.txtstock_value.Location = New System.Drawing.Point(120, 288)
         Me.txtstock_value.MaxLength = 12
         Me.txtstock_value.Name = "txtstock_value"
         Me.txtstock_value.Size = New System.Drawing.Size(120, 20)
-        Me.txtstock_value.TabIndex = 23
-        '
-        'chkexpiredt
-        '
-        Me.chkexpiredt.Location = New System.Drawing.Point(120, 344)
-        Me.chkexpiredt.Name = "chkexpiredt"
-        Me.chkexpiredt.Size = New System.Drawing.Size(224, 24)
-        Me.chkexpiredt.TabIndex = 24
-        Me.chkexpiredt.Text = "Show Expire Date in Bill"
+        Me.txtstock_value.TabIndex = 21
         '
         'Label10
         '
         Me.Label10.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.Label10.Location = New System.Drawing.Point(0, 376)
+        Me.Label10.Location = New System.Drawing.Point(0, 348)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(562, 2)
         '
         'btnAdd
         '
-        Me.btnAdd.Location = New System.Drawing.Point(123, 384)
+        Me.btnAdd.Location = New System.Drawing.Point(123, 356)
         Me.btnAdd.Name = "btnAdd"
         Me.btnAdd.Size = New System.Drawing.Size(75, 24)
-        Me.btnAdd.TabIndex = 25
+        Me.btnAdd.TabIndex = 22
         Me.btnAdd.Text = "&New"
         '
         'btnDelete
         '
-        Me.btnDelete.Location = New System.Drawing.Point(203, 384)
+        Me.btnDelete.Location = New System.Drawing.Point(203, 356)
         Me.btnDelete.Name = "btnDelete"
         Me.btnDelete.Size = New System.Drawing.Size(75, 24)
-        Me.btnDelete.TabIndex = 26
+        Me.btnDelete.TabIndex = 23
         Me.btnDelete.Text = "&Delete"
         '
         'btnsave
         '
-        Me.btnsave.Location = New System.Drawing.Point(283, 384)
+        Me.btnsave.Location = New System.Drawing.Point(283, 356)
         Me.btnsave.Name = "btnsave"
         Me.btnsave.Size = New System.Drawing.Size(75, 24)
-        Me.btnsave.TabIndex = 27
+        Me.btnsave.TabIndex = 24
         Me.btnsave.Text = "&Save"
         '
         'btnclose
         '
-        Me.btnclose.Location = New System.Drawing.Point(363, 384)
+        Me.btnclose.Location = New System.Drawing.Point(363, 356)
         Me.btnclose.Name = "btnclose"
         Me.btnclose.Size = New System.Drawing.Size(75, 24)
-        Me.btnclose.TabIndex = 28
+        Me.btnclose.TabIndex = 25
         Me.btnclose.Text = "&Close"
         '
         'lstview
         '
         Me.lstview.Location = New System.Drawing.Point(360, 8)
         Me.lstview.Name = "lstview"
-        Me.lstview.Size = New System.Drawing.Size(192, 360)
+        Me.lstview.Size = New System.Drawing.Size(192, 332)
         Me.lstview.Sorted = True
-        Me.lstview.TabIndex = 29
+        Me.lstview.TabIndex = 26
         '
         'frmItem_details
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
-        Me.ClientSize = New System.Drawing.Size(562, 416)
-        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblname, Me.editname, Me.lblgroup, Me.cmbgroup, Me.lblunit, Me.cmbunit, Me.lblmrp, Me.txtmrp, Me.lblrate, Me.txtselling_rate, Me.lblmrpdisc, Me.txtmrp_discount, Me.lbldisc, Me.txtdiscount, Me.lblvat, Me.txtvat, Me.lblvathead, Me.cmbvat_head, Me.lblreorder, Me.txtreorder, Me.lbldecimal, Me.txtdecimal, Me.lblstock, Me.txtstock_value, Me.chkexpiredt, Me.Label10, Me.btnAdd, Me.btnDelete, Me.btnsave, Me.btnclose, Me.lstview})
+        Me.ClientSize = New System.Drawing.Size(562, 388)
+        Me.Controls.AddRange(New System.Windows.Forms.Control() {Me.lblname, Me.editname, Me.lblgroup, Me.cmbgroup, Me.lblunit, Me.cmbunit, Me.lblmrp, Me.txtmrp, Me.lblrate, Me.txtselling_rate, Me.lblmrpdisc, Me.txtmrp_discount, Me.lbldisc, Me.txtdiscount, Me.lblvat, Me.txtvat, Me.lblvathead, Me.cmbvat_head, Me.lblreorder, Me.txtreorder, Me.lblstock, Me.txtstock_value, Me.Label10, Me.btnAdd, Me.btnDelete, Me.btnsave, Me.btnclose, Me.lstview})
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.KeyPreview = True
         Me.MaximizeBox = False
@@ -332,11 +305,8 @@ Partial Class frmItem_details
     Friend WithEvents cmbvat_head As System.Windows.Forms.ComboBox
     Friend WithEvents lblreorder As System.Windows.Forms.Label
     Friend WithEvents txtreorder As System.Windows.Forms.TextBox
-    Friend WithEvents lbldecimal As System.Windows.Forms.Label
-    Friend WithEvents txtdecimal As System.Windows.Forms.TextBox
     Friend WithEvents lblstock As System.Windows.Forms.Label
     Friend WithEvents txtstock_value As System.Windows.Forms.TextBox
-    Friend WithEvents chkexpiredt As System.Windows.Forms.CheckBox
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents btnAdd As System.Windows.Forms.Button
     Friend WithEvents btnDelete As System.Windows.Forms.Button

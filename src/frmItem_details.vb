@@ -1,7 +1,8 @@
 Imports System.Data.OleDb
 ''' <summary>
 ''' Creates, edits and deletes the rows of the items table. The name is the key: saving an existing
-''' name updates that item, any other name adds a new one.
+''' name updates that item, any other name adds a new one. Stock type, heads and expiry display come
+''' from the item's group, decimal places from its unit.
 ''' </summary>
 Public Class frmItem_details
     Inherits System.Windows.Forms.Form
@@ -40,13 +41,13 @@ Public Class frmItem_details
             Exit Sub
         End If
         ' The name goes last so the same list serves the update's where clause and the insert.
-        Dim values() As Object = {cmbgroup.Text, cmbunit.Text, Val(txtmrp.Text), Val(txtselling_rate.Text), Val(txtmrp_discount.Text), Val(txtdiscount.Text), Val(txtvat.Text), cmbvat_head.Text, Val(txtreorder.Text), Val(txtdecimal.Text), chkexpiredt.Checked, Val(txtstock_value.Text), Trim(editname.Text)}
+        Dim values() As Object = {cmbgroup.Text, cmbunit.Text, Val(txtmrp.Text), Val(txtselling_rate.Text), Val(txtmrp_discount.Text), Val(txtdiscount.Text), Val(txtvat.Text), cmbvat_head.Text, Val(txtreorder.Text), Val(txtstock_value.Text), Trim(editname.Text)}
         If lstview.FindStringExact(Trim(editname.Text)) >= 0 Then
             If MsgBox("Modify Existing Details " & editname.Text, 36 + 256, "Message") = vbNo Then Exit Sub
-            runsql("update items set gpname=?, unit=?, mrp=?, selling_rate=?, mrp_discount=?, discount=?, vat=?, vat_head=?, reorder_level=?, decimal_part=?, show_expiredt=?, stock_value=? where name=?", values)
+            runsql("update items set gpname=?, unit=?, mrp=?, selling_rate=?, mrp_discount=?, discount=?, vat=?, vat_head=?, reorder_level=?, stock_value=? where name=?", values)
         Else
             If MsgBox("Save New Details", 36, "Message") = vbNo Then Exit Sub
-            runsql("insert into items (gpname, unit, mrp, selling_rate, mrp_discount, discount, vat, vat_head, reorder_level, decimal_part, show_expiredt, stock_value, name) values (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", values)
+            runsql("insert into items (gpname, unit, mrp, selling_rate, mrp_discount, discount, vat, vat_head, reorder_level, stock_value, name) values (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", values)
         End If
         updatelst()
     End Sub
@@ -59,10 +60,9 @@ Public Class frmItem_details
     End Sub
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
-        For Each txt As TextBox In New TextBox() {editname, txtmrp, txtselling_rate, txtmrp_discount, txtdiscount, txtvat, txtreorder, txtdecimal, txtstock_value}
+        For Each txt As TextBox In New TextBox() {editname, txtmrp, txtselling_rate, txtmrp_discount, txtdiscount, txtvat, txtreorder, txtstock_value}
             txt.Text = ""
         Next
-        chkexpiredt.Checked = False
         editname.Focus()
     End Sub
 
@@ -84,8 +84,6 @@ Public Class frmItem_details
             txtvat.Text = dr("vat")
             cmbvat_head.Text = dr("vat_head") & ""
             txtreorder.Text = dr("reorder_level")
-            txtdecimal.Text = dr("decimal_part")
-            chkexpiredt.Checked = dr("show_expiredt")
             txtstock_value.Text = dr("stock_value")
         End If
         dr.Close()
@@ -114,7 +112,7 @@ Public Class frmItem_details
         If CType(sender, ComboBox).Text.Length > 0 Then AutoComplete(sender, e, True)
     End Sub
 
-    Private Sub number_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtmrp.KeyPress, txtselling_rate.KeyPress, txtmrp_discount.KeyPress, txtdiscount.KeyPress, txtvat.KeyPress, txtreorder.KeyPress, txtdecimal.KeyPress, txtstock_value.KeyPress
+    Private Sub number_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtmrp.KeyPress, txtselling_rate.KeyPress, txtmrp_discount.KeyPress, txtdiscount.KeyPress, txtvat.KeyPress, txtreorder.KeyPress, txtstock_value.KeyPress
         ' Only allow digits, the point and backspace.
         If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> "." And Asc(e.KeyChar) <> 8 Then e.Handled = True
     End Sub
