@@ -323,6 +323,8 @@ Public Class frmsales_info
     ''' and the VAT, sales and sales return heads.
     ''' </summary>
     Private Sub cmbname_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbname.Validated
+        ' Mono also validates the hidden editor when the form closes, when no item row may be current.
+        If flexGrid.Row < 1 Or flexGrid.Row >= flexGrid.Rows.Count Then Exit Sub
         Dim inv As New Inventorycls
         Dim dr As OleDb.OleDbDataReader = inv.stpr_item_find_name(Trim(cmbname.Text))
         If dr.Read = True Then

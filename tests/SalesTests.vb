@@ -1,0 +1,169 @@
+Imports Accounting
+
+''' <summary>
+''' The item form and the sales form, driven through their own controls on a company made from the
+''' template: the ledgers, default heads and item group are set up as frmheads, Frmproperty and
+''' frmItem_groups would write them.
+''' </summary>
+Public Class SalesTests
+    Private ReadOnly ac As accountcls
+
+    Public Sub New()
+        NewCompany()
+        ac = New accountcls
+        For Each h In {"'SALES A/C','SALES'", "'VAT','Duties & Taxes'", "'BANK','Bank Accounts'", "'ROUND OFF','Expenses (Indirect)'", "'RAM','Trade Debtor'"}
+            ac.executenonquery("insert into heads (head,group_name) values (" & h & ")")
+        Next
+        ac.executenonquery("update defaults set bank_chrg_head='BANK', addother_head='ROUND OFF', roundamt_head='ROUND OFF'")
+        ac.executenonquery("insert into item_groups (group_name,sales,sales_ret,purchase,purchase_ret,stock_type,show_expiredt) values ('GENERAL','SALES A/C','SALES A/C','SALES A/C','SALES A/C','Quantity',False)")
+        ac.executenonquery("insert into unit_type (type,decimal_part) values ('NOS',0)")
+    End Sub
+
+    ''' <summary>Answers the next message box with Yes, or OK where it only tells (MsgBox waits for it).</summary>
+    Private Sub Answer()
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   For Each c As Control In f.Controls
+                                       If TypeOf c Is Button AndAlso (c.Text.Replace("&", "") = "Yes" Or c.Text = "OK") Then
+                                           t.Stop()
+                                           CType(c, Button).PerformClick()
+                                           Exit Sub
+                                       End If
+                                   Next
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    ''' <summary>Types text into a grid cell through its editor, as the keyboard does.</summary>
+    Private Sub Enter(ByVal frm As frmsales_info, ByVal col As Integer, ByVal text As String)
+        frm.flexGrid.StartEditing(frm.flexGrid.Rows.Count - 1, col)
+        frm.flexGrid.Editor.Text = text
+        frm.flexGrid.Focus()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>An item of group GENERAL with 10 in stock, and a sales form on a new bill.</summary>
+    Private Function NewSale() As frmsales_info
+        ac.executenonquery("insert into items (name,gpname,unit,mrp,selling_rate,vat,vat_head) values ('SOAP','GENERAL','NOS',12,10,5,'VAT')")
+        ac.executenonquery("insert into purchase_invoice (type,item,qty,rate,mrp,lc) values ('O','SOAP',10,10,12,8)")
+        Dim frm As New frmsales_info
+        frm.update_cmb()
+        frm.Show()
+        Return frm
+    End Function
+
+    ''' <summary>Bill 1 to RAM: 3 SOAP at 10 with 5% VAT, saved.</summary>
+    Private Function SavedSale() As frmsales_info
+        Dim frm As frmsales_info = NewSale()
+        frm.cmbtype.Text = "RAM"
+        frm.btnadd.PerformClick()
+        Enter(frm, 0, "SOAP")
+        Enter(frm, 4, "3")
+        Answer()
+        frm.btnsave.PerformClick()
+        Return frm
+    End Function
+
+    Private Function StockOf(ByVal item As String) As Decimal
+        For Each r As DataRow In New Inventorycls().extract_stock_summary(False).Rows
+            If r("name") = item Then Return r("qty")
+        Next
+        Return 0
+    End Function
+
+    <Fact>
+    Public Sub ItemFormCreatesAndEditsAnItem()
+        Dim frm As New frmItem_details
+        frm.Show()
+        frm.editname.Text = "Soap"
+        frm.cmbgroup.Text = "GENERAL"
+        frm.cmbunit.Text = "NOS"
+        frm.txtselling_rate.Text = "10"
+        frm.txtvat.Text = "5"
+        frm.cmbvat_head.Text = "VAT"
+        Answer()
+        frm.btnsave.PerformClick()
+        ' Saving the same name again updates it.
+        frm.txtselling_rate.Text = "11"
+        Answer()
+        frm.btnsave.PerformClick()
+        frm.Close()
+        ' The item reads back with its group's heads and stock type and its unit's decimal places.
+        Dim r = New Inventorycls().stpr_item_find_name("Soap")
+        Assert.True(r.Read())
+        Assert.Equal(11D, r("selling_rate"))
+        Assert.Equal("SALES A/C", r("sales"))
+        Assert.Equal("Quantity", r("stock_type"))
+        Assert.False(r.Read())
+    End Sub
+
+    <Fact>
+    Public Sub SaleIsSavedBalancedFoundAndTakenFromStock()
+        Dim frm As frmsales_info = SavedSale()
+        ' After the save the form offers the next bill number.
+        Assert.Equal("2", frm.txtinvno.Text)
+        ' 30 + 1.50 VAT = 31.50, rounded to 32: the party's debit equals the credits.
+        Dim r = ac.selectsql("select sum(debit) as d, sum(credit) as c from cashbook where i_b_no='1'")
+        r.Read()
+        Assert.Equal(32D, r("d"))
+        Assert.Equal(32D, r("c"))
+        Assert.Equal(7D, StockOf("SOAP"))
+
+        frm.txtinvno.Text = "1"
+        frm.findsales("1", "S")
+        Assert.Equal("RAM", frm.cmbtype.Text)
+        Assert.Equal(2, frm.flexGrid.Rows.Count)
+        Assert.Equal(3D, frm.flexGrid(1, 4))
+        Assert.Equal("0.5", frm.txtrounded.Text)
+        Assert.Equal("32", frm.txtnetamount.Text)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SaleIsModifiedThenDeleted()
+        Dim frm As frmsales_info = SavedSale()
+        frm.txtinvno.Text = "1"
+        frm.findsales("1", "S")
+        Enter(frm, 4, "5")
+        Answer()
+        frm.btnsave.PerformClick()
+        Assert.Equal(5D, StockOf("SOAP"))
+        ' The bill is replaced, not added again, and the counter stays at 2.
+        Dim r = ac.selectsql("select count(*) as n from sales_details")
+        r.Read()
+        Assert.Equal(1L, CLng(r("n")))
+
+        frm.txtinvno.Text = "1"
+        frm.findsales("1", "S")
+        Answer()
+        frm.Menudeletesales.PerformClick()
+        Assert.Equal(10D, StockOf("SOAP"))
+        Assert.False(ac.selectsql("select * from cashbook where i_b_no='1'").Read())
+        Assert.Equal("2", frm.txtinvno.Text)
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub CashSaleReturnPutsStockBack()
+        Dim frm As frmsales_info = NewSale()
+        frm.Menusales_ret.PerformClick()
+        frm.cmbtype.Text = "CASH"
+        frm.btnadd.PerformClick()
+        Enter(frm, 0, "SOAP")
+        Enter(frm, 4, "2")
+        Answer()
+        frm.btnsave.PerformClick()
+        Assert.Equal(12D, StockOf("SOAP"))
+        ' A cash return posts no party lines: only the return and VAT heads, as cash (type C).
+        Dim r = ac.selectsql("select head, type from cashbook where i_b_no='1' order by head")
+        Assert.True(r.Read())
+        Assert.Equal("SALES A/C", r("head"))
+        Assert.Equal("C", r("type"))
+        Assert.True(r.Read())
+        Assert.Equal("VAT", r("head"))
+        Assert.False(r.Read())
+        frm.Close()
+    End Sub
+End Class
