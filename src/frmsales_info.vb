@@ -42,6 +42,14 @@ Public Class frmsales_info
     Dim groups As String()
 
     ''' <summary>
+    ''' The reports open this form and call findsales without update_cmb, so the lists are also
+    ''' filled when it is first shown.
+    ''' </summary>
+    Private Sub frmsales_info_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        update_cmb()
+    End Sub
+
+    ''' <summary>
     ''' Fills the party list (debtors, then the cash ledger, which is left shown), the item lists,
     ''' and puts the next bill number of the current mode on screen.
     ''' </summary>
