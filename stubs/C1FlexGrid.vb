@@ -125,7 +125,7 @@ Namespace Global.C1.Win.C1FlexGrid
     Public Class Column
         Private ReadOnly g As C1FlexGrid
         Private _visible As Boolean = True, _width As Integer = -1
-        Friend TextAlign As String = ""
+        Friend TextAlign As String = "", TextAlignFixed As String = ""
         Public Property Name As String = ""
         Public Property Caption As String = ""
         Public Property DataType As Type
@@ -469,6 +469,7 @@ Namespace Global.C1.Win.C1FlexGrid
                             Case "DataType" : c.DataType = Type.GetType(v)
                             Case "Format" : c.Format = v
                             Case "TextAlign" : c.TextAlign = v
+                            Case "TextAlignFixed" : c.TextAlignFixed = v
                         End Select
                     Next
                 Next
@@ -750,6 +751,11 @@ Namespace Global.C1.Win.C1FlexGrid
             Return MyBase.IsInputKey(keyData)
         End Function
 
+        ''' <summary>Typed characters are the grid's (editing, AutoSearch), not the form's mnemonics.</summary>
+        Protected Overrides Function IsInputChar(ByVal charCode As Char) As Boolean
+            Return True
+        End Function
+
         ''' <summary>The KeyDown event comes first; keys its handlers leave unhandled move the cursor.
         ''' Enter's action waits for KeyPress, so KeyPress handlers still see the row Enter was pressed on.</summary>
         Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
@@ -846,6 +852,15 @@ Namespace Global.C1.Win.C1FlexGrid
             ed.Focus()
             If ed Is _box Then _box.SelectAll()
             Return True
+        End Function
+
+        ''' <summary>Tab in a column's own editor (a dialog key, so it never reaches KeyDown) ends the edit like Tab in the TextBox.</summary>
+        Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
+            If _editor IsNot Nothing AndAlso _editor IsNot _box AndAlso keyData = Keys.Tab AndAlso KeyActionTab <> KeyActionEnum.None Then
+                FinishEdit(False, KeyActionTab)
+                Return True
+            End If
+            Return MyBase.ProcessDialogKey(keyData)
         End Function
 
         Private Sub EditorKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
@@ -969,7 +984,7 @@ Namespace Global.C1.Win.C1FlexGrid
                 tr.X += Indent : tr.Width -= Indent
             End If
             Dim v As Object = If(fixd, Nothing, GetData(r, c))
-            Dim right As Boolean = Cols(c).TextAlign.StartsWith("Right") OrElse (Cols(c).TextAlign = "" AndAlso v IsNot Nothing AndAlso Not TypeOf v Is String AndAlso IsNumeric(v))
+            Dim right As Boolean = If(fixd, Cols(c).TextAlignFixed, Cols(c).TextAlign).StartsWith("Right") OrElse (Cols(c).TextAlign = "" AndAlso v IsNot Nothing AndAlso Not TypeOf v Is String AndAlso IsNumeric(v))
             TextRenderer.DrawText(g, text, fnt, tr, fore, TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine Or TextFormatFlags.NoPrefix Or TextFormatFlags.EndEllipsis Or If(right, TextFormatFlags.Right, TextFormatFlags.Left))
         End Sub
 #End Region
