@@ -725,7 +725,8 @@ Namespace Global.C1.Win.C1FlexGrid
 
         Protected Overrides Sub OnDoubleClick(ByVal e As EventArgs)
             MyBase.OnDoubleClick(e)
-            StartEditing()
+            Dim r, c As Integer
+            If HitTest(PointToClient(MousePosition), r, c) AndAlso r >= Rows.Fixed Then StartEditing()
         End Sub
 
         Protected Overrides Sub OnMouseWheel(ByVal e As MouseEventArgs)
