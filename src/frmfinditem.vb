@@ -11,7 +11,7 @@ Public Class frmfinditem
 
     ''' <summary>
     ''' Shows the items modally; the table needs a "groups" column for the filter, and its first two
-    ''' columns get the captions. Returns when the form is hidden.
+    ''' columns get the captions. Returns when the form is closed.
     ''' </summary>
     Public Overloads Sub ShowDialog(ByVal choices As DataTable, ByVal groups() As String)
         With flex_grd
@@ -70,7 +70,7 @@ Public Class frmfinditem
     End Sub
 
     Private Sub Accept()
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub flex_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles flex_grd.KeyDown
@@ -89,7 +89,7 @@ Public Class frmfinditem
                 e.Handled = True
                 ' Escape leaves no current row.
                 flex_grd.Row = -1
-                Me.Hide()
+                Me.Close()
         End Select
     End Sub
 

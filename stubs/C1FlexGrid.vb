@@ -1051,7 +1051,8 @@ Namespace Global.C1.Win.C1FlexGrid
 
 #Region "Data binding and Excel files"
         ''' <summary>Shows a DataTable or DataView: with AutoGenerateColumns one column per table column (after the
-        ''' fixed ones), else the grid's columns take the table columns of the same name. Follows the view's changes.</summary>
+        ''' fixed ones), else the grid's columns take the table columns of the same name. Follows the view's changes,
+        ''' keeping the cursor row where it still exists.</summary>
         Public Property DataSource As Object
             Get
                 Return _source
@@ -1076,8 +1077,10 @@ Namespace Global.C1.Win.C1FlexGrid
 
         Private Sub ViewChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs)
             FinishEdit(True)
+            Dim keep As Integer = _row
             Rows.Count = Rows.Fixed
             Rows.Count = Rows.Fixed + _view.Count
+            If keep >= Rows.Fixed AndAlso keep < Rows.Count Then _row = keep
             For i As Integer = 0 To _view.Count - 1
                 For Each c As Column In Cols.List
                     If c.Name <> "" AndAlso _view.Table.Columns.Contains(c.Name) Then Rows(Rows.Fixed + i).Data(c) = _view(i)(c.Name)
