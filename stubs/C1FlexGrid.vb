@@ -73,26 +73,14 @@ Namespace Global.C1.Win.C1FlexGrid
     Public Class CellStyleCollection
         Private ReadOnly _styles As New Dictionary(Of String, CellStyle)(StringComparer.OrdinalIgnoreCase)
         Public Sub New(ByVal def As String)
-            For Each part As String In def.Split(ControlChars.Tab)
-                Dim b As Integer = part.IndexOf("{"c)
-                If b <= 0 Then Continue For
-                Dim st As CellStyle = Item(part.Substring(0, b).Trim())
-                For Each kv As String In part.Substring(b + 1).TrimEnd("}"c).Split(";"c)
-                    Dim k As Integer = kv.IndexOf(":"c)
-                    If k < 0 Then Continue For
-                    Dim v As String = kv.Substring(k + 1).Trim()
-                    Select Case kv.Substring(0, k).Trim()
-                        Case "BackColor" : st.BackColor = Color.FromName(v)
-                        Case "ForeColor" : st.ForeColor = Color.FromName(v)
-                        Case "Font"
-                            Dim f() As String = v.Split(","c)
-                            Try
-                                st.Font = New Font(f(0).Trim(), CSng(Val(f(1).Replace("pt", ""))), If(v.Contains("Bold"), FontStyle.Bold, FontStyle.Regular))
-                            Catch ex As Exception
-                            End Try
-                    End Select
-                Next
-            Next
+            C1FlexGrid.ForEachSetting(def, Sub(name, key, v)
+                                               Dim st As CellStyle = Item(name), f() As String = v.Split(","c)
+                                               Select Case key
+                                                   Case "BackColor" : st.BackColor = Color.FromName(v)
+                                                   Case "ForeColor" : st.ForeColor = Color.FromName(v)
+                                                   Case "Font" : st.Font = New Font(f(0), CSng(Val(f(1).Replace("pt", ""))), If(v.Contains("Bold"), FontStyle.Bold, FontStyle.Regular))
+                                               End Select
+                                           End Sub)
         End Sub
         Default Public ReadOnly Property Item(ByVal name As String) As CellStyle
             Get
@@ -452,29 +440,34 @@ Namespace Global.C1.Win.C1FlexGrid
                 Cols.Count = 0
                 Cols.Fixed = CInt(head(1))
                 Cols.Count = CInt(head(0))
-                For Each part As String In value.Substring(p + 8).Split(ControlChars.Tab)
-                    Dim b As Integer = part.IndexOf("{"c)
-                    If b <= 0 Then Continue For
-                    Dim c As Column = Cols(CInt(part.Substring(0, b)))
-                    For Each kv As String In part.Substring(b + 1).TrimEnd("}"c).Split(";"c)
-                        Dim k As Integer = kv.IndexOf(":"c)
-                        If k < 0 Then Continue For
-                        Dim v As String = kv.Substring(k + 1).Trim(""""c)
-                        Select Case kv.Substring(0, k)
-                            Case "Width" : c.Width = CInt(v)
-                            Case "Caption" : c.Caption = v
-                            Case "Name" : c.Name = v
-                            Case "Visible" : c.Visible = CBool(v)
-                            Case "AllowEditing" : c.AllowEditing = CBool(v)
-                            Case "DataType" : c.DataType = Type.GetType(v)
-                            Case "Format" : c.Format = v
-                            Case "TextAlign" : c.TextAlign = v
-                            Case "TextAlignFixed" : c.TextAlignFixed = v
-                        End Select
-                    Next
-                Next
+                ForEachSetting(value.Substring(p + 8), Sub(name, key, v)
+                                                           Dim c As Column = Cols(CInt(name))
+                                                           Select Case key
+                                                               Case "Width" : c.Width = CInt(v)
+                                                               Case "Caption" : c.Caption = v
+                                                               Case "Name" : c.Name = v
+                                                               Case "Visible" : c.Visible = CBool(v)
+                                                               Case "AllowEditing" : c.AllowEditing = CBool(v)
+                                                               Case "DataType" : c.DataType = Type.GetType(v)
+                                                               Case "Format" : c.Format = v
+                                                               Case "TextAlign" : c.TextAlign = v
+                                                               Case "TextAlignFixed" : c.TextAlignFixed = v
+                                                           End Select
+                                                       End Sub)
             End Set
         End Property
+
+        ''' <summary>Walks the designer's "Name{Key:Value;Key:"Value";}&lt;tab&gt;..." lists (styles, column layout).</summary>
+        Friend Shared Sub ForEachSetting(ByVal text As String, ByVal setting As Action(Of String, String, String))
+            For Each part As String In text.Split(ControlChars.Tab)
+                Dim b As Integer = part.IndexOf("{"c)
+                If b <= 0 Then Continue For
+                For Each kv As String In part.Substring(b + 1).TrimEnd("}"c).Split(";"c)
+                    Dim k As Integer = kv.IndexOf(":"c)
+                    If k > 0 Then setting(part.Substring(0, b).Trim(), kv.Substring(0, k).Trim(), kv.Substring(k + 1).Trim().Trim(""""c))
+                Next
+            Next
+        End Sub
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
             _init = True
