@@ -1,0 +1,159 @@
+Imports System.Reflection
+Imports Accounting
+
+''' <summary>
+''' The inventory and VAT jobs through the forms' own handlers, as the program calls them, on a
+''' company made from the template (TestCompany).
+''' </summary>
+Public Class InventoryJobsTests
+    Private ReadOnly company As String = NewCompany()
+
+    Public Sub New()
+        ' The purchase form keeps its grid in work_place (the user's application data folder).
+        procedure.work_place = IO.Path.GetTempPath()
+    End Sub
+
+    ''' <summary>Runs a form's private handler, as its button or menu would.</summary>
+    Private Shared Sub Click(ByVal frm As Object, ByVal handler As String)
+        frm.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(frm, New Object() {frm, EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action while a timer answers every modal window it opens (MsgBox, ShowDialog) with
+    ''' the result; returns the names and captions of the windows answered.
+    ''' </summary>
+    Private Shared Function Answering(ByVal result As DialogResult, ByVal action As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 30}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If f.Modal Then
+                                       seen.Add(f.Name & ":" & f.Text)
+                                       f.DialogResult = result
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+        End Try
+        Return seen
+    End Function
+
+    ''' <summary>A supplier, the purchase, return and VAT ledgers, and one batch item at 4% VAT.</summary>
+    Private Shared Sub Ledgers()
+        Dim ac As New accountcls
+        ac.executenonquery("INSERT into heads (head,ob,obtype,group_name) VALUES ('Medi Distributors',0,'CR','Trade Creditor')")
+        ac.executenonquery("INSERT into heads (head,ob,obtype,group_name) VALUES ('Purchase A/c',0,'DB','PURCHASE')")
+        ac.executenonquery("INSERT into heads (head,ob,obtype,group_name) VALUES ('Purchase Returns',0,'CR','PURCHASE')")
+        ac.executenonquery("INSERT into heads (head,ob,obtype,group_name) VALUES ('Input VAT',0,'DB','Duties & Taxes')")
+        ac.executenonquery("insert into unit_type (type,decimal_part) values ('Nos',0)")
+        ac.executenonquery("insert into item_groups (group_name,Purchase,purchase_ret,stock_type,show_expiredt) values ('Medicines','Purchase A/c','Purchase Returns','Batch',-1)")
+        ac.executenonquery("insert into items (name,gpname,unit,mrp,selling_rate,vat,vat_head) values ('Paracetamol','Medicines','Nos',12,10,4,'Input VAT')")
+    End Sub
+
+    ''' <summary>The purchase form as the main menu opens it: loaded, then its lists filled.</summary>
+    Private Shared Function PurchaseForm() As frmpurchase_info
+        Dim frm As New frmpurchase_info
+        Click(frm, "frmpurchase_info_Load")
+        frm.update_cmb()
+        Return frm
+    End Function
+
+    ''' <summary>
+    ''' Types a bill into the purchase form (number, then per line: item, batch, expiry, quantity)
+    ''' and saves it, answering Yes; returns the windows that were answered.
+    ''' </summary>
+    Private Shared Function SaveBill(ByVal frm As frmpurchase_info, ByVal invno As String, ByVal ParamArray lines()() As Object) As List(Of String)
+        frm.txtinvno.Text = invno
+        Click(frm, "txtinvno_Validated")
+        For Each line In lines
+            Click(frm, "btnadd_Click")
+            Dim r As Integer = frm.flexGrid.Row
+            ' The item combo is the grid's editor of column 0: the cell takes its text, then it validates.
+            frm.cmbname.Text = line(0)
+            frm.flexGrid(r, 0) = line(0)
+            Click(frm, "cmbname_Validated")
+            For c As Integer = 1 To 2
+                frm.flexGrid(r, c) = line(c)
+                AfterEdit(frm, r, c)
+            Next
+            frm.flexGrid(r, 5) = line(3)
+            AfterEdit(frm, r, 5)
+        Next
+        Return Answering(DialogResult.Yes, Sub() Click(frm, "btnsave_Click"))
+    End Function
+
+    Private Shared Sub AfterEdit(ByVal frm As frmpurchase_info, ByVal row As Integer, ByVal col As Integer)
+        frm.GetType().GetMethod("flexGrid_AfterEdit", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, New Object() {frm.flexGrid, New C1.Win.C1FlexGrid.RowColEventArgs(row, col)})
+    End Sub
+
+    <Fact>
+    Public Sub UnitsAndGroupsSaveAndList()
+        Dim unit As New frmItem_unit
+        unit.editType.Text = "Nos"
+        unit.editdecimal.Text = "0"
+        Click(unit, "btnsave_Click")
+        unit.editType.Text = "Kg"
+        unit.editdecimal.Text = "3"
+        Click(unit, "btnsave_Click")
+        Assert.Equal(New Object() {"Nos", "Kg"}, unit.lstview.Items.Cast(Of Object).ToArray())
+
+        Dim groups As New frmItem_groups
+        Click(groups, "Item_unit_Load")
+        groups.editname.Text = "Medicines"
+        groups.cmbstock.Text = "Batch"
+        groups.chkexpiredt.Checked = True
+        Dim asked = Answering(DialogResult.Yes, Sub() Click(groups, "btnsave_Click"))
+        Assert.Single(asked)
+        Assert.Equal(New Object() {"Medicines"}, groups.lstview.Items.Cast(Of Object).ToArray())
+        groups.lstview.SelectedIndex = 0
+        groups.cmbstock.Text = ""
+        groups.chkexpiredt.Checked = False
+        Click(groups, "lstview_DoubleClick")
+        Assert.Equal("Batch", groups.cmbstock.Text)
+        Assert.True(groups.chkexpiredt.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub InventoryHubOpensItsScreens()
+        Dim hub As New frminventry_info
+        Dim opened = Answering(DialogResult.Cancel, Sub()
+                                                        Click(hub, "btnunit_of_measure_Click")
+                                                        Click(hub, "Menustock_group_Click")
+                                                        Click(hub, "btnitem_details_Click")
+                                                    End Sub)
+        Assert.Equal(New String() {"frmItem_unit", "frmItem_groups", "frmItem_details"}, opened.Select(Function(s) s.Split(":"c)(0)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseSavesAndFindsBack()
+        Ledgers()
+        Dim frm = PurchaseForm()
+        Assert.Equal("Medi Distributors", frm.cmbtype.Text)
+        Dim asked = SaveBill(frm, "P1", New Object() {"Paracetamol", "B1", "31-12-2025", 10})
+        Assert.Single(asked)
+        ' Saved: the form is cleared for the next bill.
+        Assert.Equal("", frm.txtinvno.Text)
+
+        frm.txtinvno.Text = "P1"
+        Click(frm, "txtinvno_Validated")
+        Assert.Equal(2, frm.flexGrid.Rows.Count)
+        Assert.Equal("B1", frm.flexGrid(1, 1))
+        Assert.Equal("31-12-2025", frm.flexGrid(1, 2))
+        Assert.Equal(10D, CDec(frm.flexGrid(1, 5)))
+        Assert.Equal(100D, CDec(frm.flexGrid(1, 9)))
+        Assert.Equal(4D, CDec(frm.flexGrid(1, 8)))
+        Assert.Equal(104D, CDec(frm.txtnetamount.Text))
+        Dim r = New accountcls().selectsql("select head, debit, credit from cashbook where i_b_no='P1' order by debit")
+        Assert.True(r.Read())
+        Assert.Equal("Medi Distributors", r("head"))
+        Assert.Equal(104D, r("credit"))
+        Assert.True(r.Read())
+        Assert.Equal("Purchase A/c", r("head"))
+        Assert.Equal(104D, r("debit"))
+        r.Close()
+    End Sub
+End Class
