@@ -77,8 +77,10 @@ Public Class InventoryJobsTests
             frm.flexGrid(r, 0) = line(0)
             Click(frm, "cmbname_Validated")
             For c As Integer = 1 To 2
-                frm.flexGrid(r, c) = line(c)
-                AfterEdit(frm, r, c)
+                If line(c) IsNot Nothing Then
+                    frm.flexGrid(r, c) = line(c)
+                    AfterEdit(frm, r, c)
+                End If
             Next
             frm.flexGrid(r, 5) = line(3)
             AfterEdit(frm, r, 5)
@@ -155,5 +157,60 @@ Public Class InventoryJobsTests
         Assert.Equal("Purchase A/c", r("head"))
         Assert.Equal(104D, r("debit"))
         r.Close()
+    End Sub
+    <Fact>
+    Public Sub PurchaseReturnTakesBatchFromThePurchase()
+        Ledgers()
+        Dim frm = PurchaseForm()
+        SaveBill(frm, "P1", New Object() {"Paracetamol", "B1", "31-12-2025", 10})
+        Click(frm, "Menupurchase_ret_Click")
+        ' The return's batch brings the purchase's line; 3 of the 10 go back.
+        Dim asked = SaveBill(frm, "R1", New Object() {"Paracetamol", "B1", Nothing, 3})
+        Assert.Single(asked)
+        Dim r = New accountcls().selectsql("select head, debit, credit from cashbook where i_b_no='R1' order by debit")
+        Assert.True(r.Read())
+        Assert.Equal("Purchase Returns", r("head"))
+        Assert.Equal(31.2D, r("credit"))
+        Assert.True(r.Read())
+        Assert.Equal("Medi Distributors", r("head"))
+        Assert.Equal(31.2D, r("debit"))
+        r.Close()
+        frm.txtinvno.Text = "R1"
+        Click(frm, "txtinvno_Validated")
+        Assert.True(frm.btnpurchase_ret.Checked)
+        Assert.Equal("31-12-2025", frm.flexGrid(1, 2))
+        Assert.Equal(3D, CDec(frm.flexGrid(1, 5)))
+
+        Dim stock = New Inventorycls().getStock("Paracetamol", New clsmodules().create_stock_table(New DataSet))
+        Assert.Equal(1, stock.Rows.Count)
+        Assert.Equal("B1", stock.Rows(0)("batch_no"))
+        Assert.Equal(7D, stock.Rows(0)("qty"))
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseModifiedThenDeleted()
+        Ledgers()
+        Dim frm = PurchaseForm()
+        SaveBill(frm, "P1", New Object() {"Paracetamol", "B1", "31-12-2025", 10})
+        frm.txtinvno.Text = "P1"
+        Click(frm, "txtinvno_Validated")
+        frm.flexGrid(1, 5) = 20
+        AfterEdit(frm, 1, 5)
+        Assert.Single(Answering(DialogResult.Yes, Sub() Click(frm, "btnsave_Click")))
+        Dim ac As New accountcls
+        Dim r = ac.selectsql("select count(*) as n, sum(credit) as cr from cashbook where i_b_no='P1'")
+        r.Read()
+        Assert.Equal(208D, r("cr"))
+        Assert.Equal(2L, CLng(r("n")))
+        r = ac.selectsql("select sum(qty) as q from purchase_invoice where bill_no='P1'")
+        r.Read()
+        Assert.Equal(20D, r("q"))
+
+        frm.txtinvno.Text = "P1"
+        Click(frm, "txtinvno_Validated")
+        Assert.Single(Answering(DialogResult.Yes, Sub() Click(frm, "Menudeletepurchase_Click")))
+        For Each table In {"purchase_invoice", "purchase_details", "cashbook"}
+            Assert.False(ac.selectsql("select * from " & table).Read(), table)
+        Next
     End Sub
 End Class
