@@ -94,7 +94,7 @@ Public Class frmfinditem
     End Sub
 
     Private Sub flex_grd_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles flex_grd.DoubleClick
-        If flex_grd.Row > 1 Then
+        If flex_grd.Row > 0 Then
             Accept()
         End If
     End Sub

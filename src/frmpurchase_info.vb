@@ -545,8 +545,8 @@ Public Class frmpurchase_info
         If e.KeyData = Keys.F1 Then
             Dim finditem As New frmfinditem
             finditem.ShowDialog(itemchoices, groups)
-            ' The finder's selected row is taken only when it is above 1.
-            If finditem.flex_grd.Row > 1 Then cmbname.Text = finditem.flex_grd(finditem.flex_grd.Row, 0)
+            ' Escape in the finder leaves no row (-1); item rows start at 1, below the header.
+            If finditem.flex_grd.Row > 0 Then cmbname.Text = finditem.flex_grd(finditem.flex_grd.Row, 0)
             finditem = Nothing
         End If
         ' Ctrl+Enter opens the item master, then reloads all lists so a new item appears.

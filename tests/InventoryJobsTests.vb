@@ -23,13 +23,17 @@ Public Class InventoryJobsTests
     ''' the result; returns the names and captions of the windows answered.
     ''' </summary>
     Private Shared Function Answering(ByVal result As DialogResult, ByVal action As Action) As List(Of String)
+        Return Answering(Sub(f) f.DialogResult = result, action)
+    End Function
+
+    Private Shared Function Answering(ByVal answer As Action(Of Form), ByVal action As Action) As List(Of String)
         Dim seen As New List(Of String)
         Dim t As New Timer With {.Interval = 30}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If f.Modal Then
+                                   If f.Modal AndAlso f.Visible Then
                                        seen.Add(f.Name & ":" & f.Text)
-                                       f.DialogResult = result
+                                       answer(f)
                                    End If
                                Next
                            End Sub
@@ -212,5 +216,28 @@ Public Class InventoryJobsTests
         For Each table In {"purchase_invoice", "purchase_details", "cashbook"}
             Assert.False(ac.selectsql("select * from " & table).Read(), table)
         Next
+    End Sub
+    <Fact>
+    Public Sub F1FindsTheItemByGroup()
+        Ledgers()
+        Dim ac As New accountcls
+        ac.executenonquery("insert into item_groups (group_name,stock_type) values ('Tools','Quantity')")
+        ac.executenonquery("insert into items (name,gpname,unit) values ('Spanner','Tools','Nos')")
+        Dim frm = PurchaseForm()
+        Dim listed As New List(Of String)
+        ' In the finder: the Tools group is chosen, the first row listed is picked with Enter.
+        Dim f1 = Sub(f As Form)
+                     Dim find = DirectCast(f, frmfinditem)
+                     find.cmbgpname.SelectedItem = "Tools"
+                     For i As Integer = 1 To find.flex_grd.Rows.Count - 1
+                         listed.Add(find.flex_grd(i, 0) & "/" & find.flex_grd(i, 1))
+                     Next
+                     find.flex_grd.Row = 1
+                     find.GetType().GetMethod("flex_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(find, New Object() {find.flex_grd, New KeyEventArgs(Keys.Return)})
+                 End Sub
+        Dim opened = Answering(f1, Sub() frm.GetType().GetMethod("cmbname_KeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, New Object() {frm.cmbname, New KeyEventArgs(Keys.F1)}))
+        Assert.Equal("frmfinditem", opened(0).Split(":"c)(0))
+        Assert.Equal(New String() {"Spanner/Tools"}, listed.ToArray())
+        Assert.Equal("Spanner", frm.cmbname.Text)
     End Sub
 End Class
