@@ -741,12 +741,12 @@ Public Class frminvoice_details_repo
     Private Sub flex_invoice_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles flex_invoice.KeyPress
         ' Chr(13) is the Enter key.
         If e.KeyChar = Chr(13) Then
-            If flex_invoice.Row > 1 Then accept()
+            If flex_invoice.Row > 0 Then accept()
         End If
     End Sub
 
     Private Sub flex_invoice_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles flex_invoice.DoubleClick
-        If flex_invoice.Row > 1 Then accept()
+        If flex_invoice.Row > 0 Then accept()
     End Sub
 
     ''' <summary>

@@ -158,8 +158,8 @@ Public Class frmstockmonthly_repo
                     dr("oqty") = sum_oqty
                     dr("ivalue") = y
                     dr("ovalue") = z
-                    dr("bqty") = monthtable.Rows(count - 1).Item("bqty")
-                    dr("amount") = monthtable.Rows(count - 1).Item("amount")
+                    dr("bqty") = monthtable.Rows(count).Item("bqty")
+                    dr("amount") = monthtable.Rows(count).Item("amount")
                     monthrepo_table.Rows.Add(dr)
                     sum_iqty = 0
                     sum_oqty = 0

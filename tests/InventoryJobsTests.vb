@@ -11,6 +11,8 @@ Public Class InventoryJobsTests
     Public Sub New()
         ' The purchase form keeps its grid in work_place (the user's application data folder).
         procedure.work_place = IO.Path.GetTempPath()
+        ' The reports load inventory.xml and the VAT form template from the program's folder.
+        Environment.CurrentDirectory = ProgramFolder
     End Sub
 
     ''' <summary>Runs a form's private handler, as its button or menu would.</summary>
@@ -57,6 +59,51 @@ Public Class InventoryJobsTests
         ac.executenonquery("insert into item_groups (group_name,Purchase,purchase_ret,stock_type,show_expiredt) values ('Medicines','Purchase A/c','Purchase Returns','Batch',-1)")
         ac.executenonquery("insert into items (name,gpname,unit,mrp,selling_rate,vat,vat_head) values ('Paracetamol','Medicines','Nos',12,10,4,'Input VAT')")
     End Sub
+
+    ''' <summary>Bill P1: 10 of batch B1 (expiring 31-12-2025) at 10 + 4% VAT; return R1 sends 3 back.</summary>
+    Private Shared Sub Bought()
+        Ledgers()
+        Dim frm = PurchaseForm()
+        SaveBill(frm, "P1", New Object() {"Paracetamol", "B1", "31-12-2025", 10})
+        Click(frm, "Menupurchase_ret_Click")
+        SaveBill(frm, "R1", New Object() {"Paracetamol", "B1", Nothing, 3})
+    End Sub
+
+    ''' <summary>The rows a report wrote into REPORTS.MDB, one "a|b|c" string per row.</summary>
+    Private Shared Function Written(ByVal sql As String) As String()
+        Dim rows As New List(Of String)
+        Dim r = New DBhandle(cinistring).selectsql(sql)
+        Do While r.Read()
+            Dim v(r.FieldCount - 1) As String
+            For i As Integer = 0 To r.FieldCount - 1
+                v(i) = If(TypeOf r(i) Is Date, CDate(r(i)).ToString("dd-MM-yyyy"), CStr(r(i)))
+            Next
+            rows.Add(String.Join("|", v))
+        Loop
+        r.Close()
+        Return rows.ToArray()
+    End Function
+
+    ''' <summary>The first row whose cell in the column holds the text, or -1.</summary>
+    Private Shared Function RowOf(ByVal grid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal text As String, ByVal col As Integer) As Integer
+        For r As Integer = 1 To grid.Rows.Count - 1
+            If CStr(grid(r, col)) = text Then Return r
+        Next
+        Return -1
+    End Function
+
+    ''' <summary>
+    ''' The main window's purchase form as the program has it once shown (its Load adds the hidden
+    ''' head columns); the tests never show the main window, so Load runs here, once.
+    ''' </summary>
+    Private Shared Sub MainPurchaseLoaded()
+        If frm_main.frm_purchase.flexGrid.Cols.Count = 10 Then Click(frm_main.frm_purchase, "frmpurchase_info_Load")
+    End Sub
+
+    ''' <summary>The cells of a grid row as text, numbers without trailing zeros.</summary>
+    Private Shared Function Cells(ByVal grid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal row As Integer, ByVal ParamArray cols() As Integer) As String()
+        Return cols.Select(Function(c) If(IsNumeric(grid(row, c)), CDec(grid(row, c)).ToString("0.##"), CStr(grid(row, c)))).ToArray()
+    End Function
 
     ''' <summary>The purchase form as the main menu opens it: loaded, then its lists filled.</summary>
     Private Shared Function PurchaseForm() As frmpurchase_info
@@ -239,5 +286,84 @@ Public Class InventoryJobsTests
         Assert.Equal("frmfinditem", opened(0).Split(":"c)(0))
         Assert.Equal(New String() {"Spanner/Tools"}, listed.ToArray())
         Assert.Equal("Spanner", frm.cmbname.Text)
+    End Sub
+    <Fact>
+    Public Sub StockSummaryShowsAndPrintsTheBatch()
+        Bought()
+        Dim frm As New frmstocksummary_repo
+        frm.chkbatchwise.Checked = True
+        Click(frm, "btnextract_Click")
+        Dim row As Integer = RowOf(frm.flexgrid, "Paracetamol", frm.flexgrid.Cols("item_name").Index)
+        Assert.Equal("Paracetamol B1", frm.flexgrid(row, 1))
+        Assert.Equal(7D, CDec(frm.flexgrid(row, 2)))
+        Assert.Equal(70D, CDec(frm.flexgrid(row, 4)))
+        Answering(DialogResult.Cancel, Sub() frm.print_repo())
+        Assert.Equal(New String() {"Paracetamol B1|7|10|70|Nos"}, Written("select items, qty, rate, amount, unit from stock_book"))
+    End Sub
+
+    <Fact>
+    Public Sub MonthlyStockByMonthAndQuarter()
+        Bought()
+        Dim frm As New frmstockmonthly_repo
+        Click(frm, "frmstocksummary_repo_Load")
+        frm.item_name = "Paracetamol"
+        frm.extract("Paracetamol")
+        ' Row 1 opens, then April, May, June: 10 in, 3 out, 7 left, valued at the MRP of 12.
+        Assert.Equal(14, frm.flex.Rows.Count)
+        Assert.Equal("June", frm.flex(4, 0))
+        Assert.Equal({"10", "3", "7", "84"}, Cells(frm.flex, 4, 1, 3, 5, 6))
+        ' Quarterly: the first quarter closes with June's balance.
+        frm.chkmonthly.Checked = True
+        Assert.Equal(6, frm.flex.Rows.Count)
+        Assert.Equal({"Apr-Jun", "10", "3", "7", "84"}, Cells(frm.flex, 2, 0, 1, 3, 5, 6))
+        Answering(DialogResult.Cancel, Sub() frm.GetType().GetMethod("print_repo", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing))
+        Assert.Equal("Apr-Jun|10|3|7|84", Written("select particular, iqty, oqty, bqty, bvalue from Monthwisestock_repo")(1))
+    End Sub
+
+    <Fact>
+    Public Sub InvoiceDetailsListPrintAndOpenTheBill()
+        Bought()
+        Dim frm As New frminvoice_details_repo
+        Click(frm, "frmtrial_balance_Load")
+        frm.update_cmb()
+        frm.btnextract_Click(frm, EventArgs.Empty)
+        Assert.Equal(3, frm.flex_invoice.Rows.Count)
+        Assert.Equal({"P1", "Medi Distributors", "104", "Purchase"}, Cells(frm.flex_invoice, 1, 1, 2, 3, 4))
+        Assert.Equal("Purchase Return", frm.flex_invoice(2, 4))
+        Answering(DialogResult.Cancel, Sub() frm.print_repo())
+        Assert.Equal(New String() {"P1|Medi Distributors|Purchase|104|4", "R1|Medi Distributors|Purchase Return|31.2|1.2"}, Written("select vch_no, particular, vch_type, amount, Vat_amt from Invoice_repo"))
+
+        ' Item-wise: each line with its batch.
+        frm.chkindledger.Checked = True
+        frm.cmbselect.Text = "Paracetamol"
+        frm.btnextract_Click(frm, EventArgs.Empty)
+        Assert.Equal({"B1", "Purchase", "10"}, Cells(frm.flex_item, 1, 1, 2, 5))
+        Assert.Equal({"B1", "Purchase Return", "3"}, Cells(frm.flex_item, 2, 1, 2, 5))
+
+        ' The first bill listed opens in the purchase form.
+        frm.chkindledger.Checked = False
+        frm.btnextract_Click(frm, EventArgs.Empty)
+        MainPurchaseLoaded()
+        frm.flex_invoice.Row = 1
+        Click(frm, "flex_invoice_DoubleClick")
+        Assert.Equal("P1", frm_main.frm_purchase.txtinvno.Text)
+        Assert.Equal(2, frm_main.frm_purchase.flexGrid.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ExpiryReportListsBatchesFromTheDate()
+        Bought()
+        Dim frm As New frmexpiredt_repo
+        frm.dt.Value = New Date(2025, 12, 1)
+        Click(frm, "btnextract_Click")
+        Dim row As Integer = RowOf(frm.flexgrid, "B1", 2)
+        Assert.Equal({"Paracetamol", "7"}, Cells(frm.flexgrid, row, 1, 4))
+        Assert.Equal(New Date(2025, 12, 31), frm.flexgrid(row, 3))
+        Answering(DialogResult.Cancel, Sub() frm.print_repo())
+        Assert.Equal(New String() {"Paracetamol|B1|31-12-2025|7"}, Written("select items, batch_no, expire_dt, qty from stock_book"))
+        ' A batch expiring before the chosen date is not listed.
+        frm.dt.Value = New Date(2026, 1, 1)
+        Click(frm, "btnextract_Click")
+        Assert.Equal(-1, RowOf(frm.flexgrid, "B1", 2))
     End Sub
 End Class
