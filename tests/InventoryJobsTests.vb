@@ -69,6 +69,19 @@ Public Class InventoryJobsTests
         SaveBill(frm, "R1", New Object() {"Paracetamol", "B1", Nothing, 3})
     End Sub
 
+    ''' <summary>
+    ''' Sale 1 to a local party on the login date: 5 at 12 with 4% VAT, and 2 at 40 less 1 each
+    ''' with 12.5% VAT (78 taxed, 9.75 VAT).
+    ''' </summary>
+    Private Shared Sub Sold()
+        Dim ac As New accountcls
+        Dim d As String = CStr(login_date.ToOADate)
+        ac.executenonquery("INSERT into heads (head,ob,obtype,group_name) VALUES ('Walk-in',0,'DB','Trade Debtor')")
+        ac.executenonquery("insert into sales_details (bill_no,bill_dt,head,name,net_amount,type) values ('1'," & d & ",'Walk-in','Walk-in',150.15,'S')")
+        ac.executenonquery("insert into sales_invoice (bill_no,bill_dt,item,mrp,qty,rate,batch_no,vat_per,vat_amt,discount,type) values ('1'," & d & ",'Paracetamol',12,5,12,'B1',4,2.4,0,'S')")
+        ac.executenonquery("insert into sales_invoice (bill_no,bill_dt,item,mrp,qty,rate,batch_no,vat_per,vat_amt,discount,type) values ('1'," & d & ",'Spanner',50,2,40,'Null',12.5,9.75,1,'S')")
+    End Sub
+
     ''' <summary>The rows a report wrote into REPORTS.MDB, one "a|b|c" string per row.</summary>
     Private Shared Function Written(ByVal sql As String) As String()
         Dim rows As New List(Of String)
@@ -365,5 +378,72 @@ Public Class InventoryJobsTests
         frm.dt.Value = New Date(2026, 1, 1)
         Click(frm, "btnextract_Click")
         Assert.Equal(-1, RowOf(frm.flexgrid, "B1", 2))
+    End Sub
+    <Fact>
+    Public Sub VatComputationSplitsByRateAndOpensTheBills()
+        Bought()
+        Sold()
+        Dim frm As New frmvatsummary_repo
+        Click(frm, "frmcashbook_repo_Load")
+        Click(frm, "btnpreview_Click")
+        Dim lines As New List(Of String)
+        For r As Integer = 1 To frm.flex.Rows.Count - 1
+            If frm.flex(r, 1) IsNot Nothing Then lines.Add(Trim(frm.flex(r, 0)) & " " & frm.flex(r, 1) & " " & frm.flex(r, 2))
+        Next
+        Assert.Equal(New String() {"Input VAT @ 4 100.00 4.00", "Total Input Tax 100.00 4.00", "Output VAT @ 4 30.00 1.20", "Total Output Tax 30.00 1.20",
+                                   "Output VAT @ 4 60.00 2.40", "Output VAT @ 12.5 78.00 9.75", "Total Output Tax 138.00 12.15"}, lines.ToArray())
+
+        ' A sales line opens the sales VAT report: the bill's value and tax by rate.
+        frm.flex.Row = RowOf(frm.flex, "         Output VAT @ 12.5", 0)
+        Click(frm, "flex_DoubleClick")
+        Dim rep = frm_main.frm_vat_repo
+        Assert.True(rep.opgsalesledger.Checked)
+        Assert.Equal({"1", "60", "2.4", "2", "78", "9.75", "138", "12.15", "Walk-in"}, Cells(rep.flex, 1, 1, 2, 3, 4, 5, 6, 7, 8, 9))
+        Assert.Equal({"Total", "138", "12.15"}, Cells(rep.flex, rep.flex.Rows.Count - 1, 1, 7, 8))
+    End Sub
+
+    <Fact>
+    Public Sub VatFormFilledFromTheTemplate()
+        Bought()
+        Sold()
+        Dim tags As String() = {"[10]", "[24]", "[1]", "[18]", "[2]", "[19]", "[22]", "[8]"}
+        Dim at As New Dictionary(Of String, Integer())
+        Dim book As New C1.C1Excel.C1XLBook
+        book.Load("Vat Forms.xls")
+        For i As Integer = 0 To 36
+            For j As Integer = 0 To 7
+                Dim v = CStr(book.Sheets(0).Item(i, j).Value)
+                If tags.Contains(v) Then at(v) = {i, j}
+            Next
+        Next
+        Dim rep As New frmreport
+        Click(rep, "frmreport_Load")
+        rep.flexgrid.Row = RowOf(rep.flexgrid, "VAT Forms", 1)
+        ' The date range dialog keeps its default (the login month); a failing viewer start only tells so.
+        Answering(DialogResult.OK, Sub() rep.accept())
+        book = New C1.C1Excel.C1XLBook
+        book.Load(Application.StartupPath & "\Vat_Computation.xls")
+        Assert.Equal({"100", "4", "60", "2.4", "80", "9.75", "12.15", "140"}, tags.Select(Function(t) CStr(book.Sheets(0).Item(at(t)(0), at(t)(1)).Value)).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub ReportListOpensTheInventoryAndVatReports()
+        Ledgers()
+        Dim rep As New frmreport
+        Click(rep, "frmreport_Load")
+        For Each caption In {"Invoice Details", "Stock Summary", "Expire Date Report", "VAT Computation"}
+            rep.flexgrid.Row = RowOf(rep.flexgrid, caption, 1)
+            rep.accept()
+        Next
+        Dim opened = frm_main.MdiChildren
+        Assert.Contains(frm_main.frm_stockdetails_repo, opened)
+        Assert.Contains(frm_main.frm_stocksummary, opened)
+        Assert.Contains(frm_main.frm_expirerepo, opened)
+        Assert.Contains(frm_main.frm_vatsummaryrepo, opened)
+        ' Each report's lists are filled as it opens.
+        Assert.Contains("Paracetamol", frm_main.frm_stockdetails_repo.cmbselect.Items.Cast(Of Object).Select(Function(o) CStr(o)))
+        Assert.Contains("Medi Distributors", frm_main.frm_stockdetails_repo.cmbparty.Items.Cast(Of Object).Select(Function(o) CStr(o)))
+        Assert.Contains("Medicines", frm_main.frm_stocksummary.cmbgpselect.Items.Cast(Of Object).Select(Function(o) CStr(o)))
+        Assert.Contains("Paracetamol", frm_main.frm_expirerepo.cmbgpselect.Items.Cast(Of Object).Select(Function(o) CStr(o)))
     End Sub
 End Class
