@@ -312,6 +312,12 @@ Public Class InventoryJobsTests
         Assert.Equal(70D, CDec(frm.flexgrid(row, 4)))
         Answering(DialogResult.Cancel, Sub() frm.print_repo())
         Assert.Equal(New String() {"Paracetamol B1|7|10|70|Nos"}, Written("select items, qty, rate, amount, unit from stock_book"))
+        ' The item's row opens its month by month movement (the monthly form as shown: loaded).
+        Click(frm_main.frm_stockmonth_repo, "frmstocksummary_repo_Load")
+        frm.flexgrid.Row = row
+        Click(frm, "flexgrid_DoubleClick")
+        Assert.Equal("Paracetamol", frm_main.frm_stockmonth_repo.item_name)
+        Assert.Equal({"June", "7"}, Cells(frm_main.frm_stockmonth_repo.flex, 4, 0, 5))
     End Sub
 
     <Fact>
@@ -331,6 +337,12 @@ Public Class InventoryJobsTests
         Assert.Equal({"Apr-Jun", "10", "3", "7", "84"}, Cells(frm.flex, 2, 0, 1, 3, 5, 6))
         Answering(DialogResult.Cancel, Sub() frm.GetType().GetMethod("print_repo", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing))
         Assert.Equal("Apr-Jun|10|3|7|84", Written("select particular, iqty, oqty, bqty, bvalue from Monthwisestock_repo")(1))
+        ' The quarter's row opens the item's invoices of April to June.
+        frm.flex.Row = 2
+        Click(frm, "flex_DoubleClick")
+        Dim details = frm_main.frm_stockdetails_repo
+        Assert.Equal({New Date(2024, 4, 1), New Date(2024, 6, 30)}, {details.dtb.Value, details.dte.Value})
+        Assert.Equal({"Purchase", "Purchase Return"}, {details.flex_item(1, 2), details.flex_item(2, 2)})
     End Sub
 
     <Fact>
@@ -406,7 +418,7 @@ Public Class InventoryJobsTests
     Public Sub VatFormFilledFromTheTemplate()
         Bought()
         Sold()
-        Dim tags As String() = {"[10]", "[24]", "[1]", "[18]", "[2]", "[19]", "[22]", "[8]"}
+        Dim tags As String() = {"[10]", "[24]", "[27]", "[1]", "[18]", "[2]", "[19]", "[22]", "[8]", "[35]"}
         Dim at As New Dictionary(Of String, Integer())
         Dim book As New C1.C1Excel.C1XLBook
         book.Load("Vat Forms.xls")
@@ -423,7 +435,7 @@ Public Class InventoryJobsTests
         Answering(DialogResult.OK, Sub() rep.accept())
         book = New C1.C1Excel.C1XLBook
         book.Load(Application.StartupPath & "\Vat_Computation.xls")
-        Assert.Equal({"100", "4", "60", "2.4", "80", "9.75", "12.15", "140"}, tags.Select(Function(t) CStr(book.Sheets(0).Item(at(t)(0), at(t)(1)).Value)).ToArray())
+        Assert.Equal({"100", "4", "4", "60", "2.4", "80", "9.75", "12.15", "140", "8.15"}, tags.Select(Function(t) CStr(book.Sheets(0).Item(at(t)(0), at(t)(1)).Value)).ToArray())
     End Sub
 
     <Fact>
