@@ -656,6 +656,8 @@ Partial Public Class taskschema
         End Property
         Public Property batch_no As String
             Get
+                ' NullValue (Empty): a line typed without a batch reads "", which the saves store as "Null".
+                If IsNull("batch_no") Then Return ""
                 Return GetValue(Of String)("batch_no")
             End Get
             Set(ByVal value As String)

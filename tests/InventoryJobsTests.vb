@@ -458,4 +458,58 @@ Public Class InventoryJobsTests
         Assert.Contains("Medicines", frm_main.frm_stocksummary.cmbgpselect.Items.Cast(Of Object).Select(Function(o) CStr(o)))
         Assert.Contains("Paracetamol", frm_main.frm_expirerepo.cmbgpselect.Items.Cast(Of Object).Select(Function(o) CStr(o)))
     End Sub
+    <Fact>
+    Public Sub RefusedLineLeavesNothingAndTheRetrySavesOnce()
+        Ledgers()
+        Dim frm = PurchaseForm()
+        ' A line without quantity is refused and nothing is written.
+        Assert.Equal({":Not Saved"}, SaveBill(frm, "P1", New Object() {"Paracetamol", "B1", Nothing, 0}).ToArray())
+        Dim ac As New accountcls
+        Assert.False(ac.selectsql("select * from purchase_invoice").Read())
+        ' With the quantity typed the bill saves its one line, not the refused attempt's as well.
+        frm.flexGrid(1, 5) = 4
+        AfterEdit(frm, 1, 5)
+        Assert.Single(Answering(DialogResult.Yes, Sub() Click(frm, "btnsave_Click")))
+        Dim r = ac.selectsql("select count(*) as n, sum(qty) as q from purchase_invoice")
+        r.Read()
+        Assert.Equal({1D, 4D}, {CDec(r("n")), CDec(r("q"))})
+    End Sub
+
+    <Fact>
+    Public Sub RedatedBillReplacesItsPostings()
+        Ledgers()
+        Dim frm = PurchaseForm()
+        SaveBill(frm, "P1", New Object() {"Paracetamol", "B1", Nothing, 10})
+        frm.txtinvno.Text = "P1"
+        Click(frm, "txtinvno_Validated")
+        frm.dt.Value = New Date(2024, 6, 11)
+        Answering(DialogResult.Yes, Sub() Click(frm, "btnsave_Click"))
+        ' The postings made on the old date go; the bill's two are posted on the new one.
+        Dim r = New accountcls().selectsql("select date_time from cashbook")
+        Dim dates As New List(Of Date)
+        Do While r.Read()
+            dates.Add(r("date_time"))
+        Loop
+        Assert.Equal({New Date(2024, 6, 11), New Date(2024, 6, 11)}, dates.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub StockByQuantityAndByValue()
+        Ledgers()
+        Dim ac As New accountcls
+        ac.executenonquery("insert into item_groups (group_name,Purchase,purchase_ret,stock_type) values ('Tools','Purchase A/c','Purchase Returns','Quantity')")
+        ac.executenonquery("insert into item_groups (group_name,Purchase,purchase_ret,stock_type) values ('Services','Purchase A/c','Purchase Returns','None')")
+        ac.executenonquery("insert into items (name,gpname,unit,mrp,selling_rate,vat,vat_head) values ('Spanner','Tools','Nos',60,50,4,'Input VAT')")
+        ac.executenonquery("insert into items (name,gpname,unit,mrp,selling_rate,vat,vat_head,stock_value) values ('Repairs','Services','Nos',0,100,4,'Input VAT',1000)")
+        Dim frm = PurchaseForm()
+        ' Quantity items add up across batches; sales (S) take away, sales returns (C) bring back.
+        SaveBill(frm, "P1", New Object() {"Spanner", "A", Nothing, 10}, New Object() {"Spanner", "B", Nothing, 5}, New Object() {"Repairs", Nothing, Nothing, 2})
+        Dim d As String = CStr(login_date.ToOADate)
+        ac.executenonquery("insert into sales_invoice (bill_no,bill_dt,item,qty,rate,batch_no,type) values ('1'," & d & ",'Spanner',4,50,'A','S')")
+        ac.executenonquery("insert into sales_invoice (bill_no,bill_dt,item,qty,rate,batch_no,type) values ('2'," & d & ",'Spanner',1,50,'A','C')")
+        Dim stock = New Inventorycls().extract_stock_summary(True)
+        Dim got = stock.Rows.Cast(Of DataRow).Select(Function(x) x("name") & " " & CDec(x("qty")).ToString("0.##") & " " & CDec(x("amount")).ToString("0.##")).ToArray()
+        ' Value items are kept at their stored value plus purchases at landed cost (1000 + 2 x 100).
+        Assert.Equal({"Repairs 0 1200", "Spanner 12 600"}, got)
+    End Sub
 End Class
