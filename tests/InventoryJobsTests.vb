@@ -358,6 +358,13 @@ Public Class InventoryJobsTests
         Answering(DialogResult.Cancel, Sub() frm.print_repo())
         Assert.Equal(New String() {"P1|Medi Distributors|Purchase|104|4", "R1|Medi Distributors|Purchase Return|31.2|1.2"}, Written("select vch_no, particular, vch_type, amount, Vat_amt from Invoice_repo"))
 
+        ' Party-wise: the supplier's lines, valued at quantity times cost.
+        frm.chkpartywise.Checked = True
+        frm.cmbparty.Text = "Medi Distributors"
+        frm.btnextract_Click(frm, EventArgs.Empty)
+        Assert.Equal({"Paracetamol", "P1", "10", "100"}, Cells(frm.flex_party, 1, 0, 2, 4, 6))
+        Assert.Equal({"Paracetamol", "R1", "3", "30"}, Cells(frm.flex_party, 2, 0, 2, 4, 6))
+
         ' Item-wise: each line with its batch.
         frm.chkindledger.Checked = True
         frm.cmbselect.Text = "Paracetamol"
@@ -404,6 +411,10 @@ Public Class InventoryJobsTests
         Next
         Assert.Equal(New String() {"Input VAT @ 4 100.00 4.00", "Total Input Tax 100.00 4.00", "Output VAT @ 4 30.00 1.20", "Total Output Tax 30.00 1.20",
                                    "Output VAT @ 4 60.00 2.40", "Output VAT @ 12.5 78.00 9.75", "Total Output Tax 138.00 12.15"}, lines.ToArray())
+
+        ' The preview prints the grid as it stands.
+        Dim shown = Answering(DialogResult.Cancel, Sub() frm.GetType().GetMethod("print_repo", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing))
+        Assert.Equal("frmpreview", shown(0).Split(":"c)(0))
 
         ' A sales line opens the sales VAT report: the bill's value and tax by rate.
         frm.flex.Row = RowOf(frm.flex, "         Output VAT @ 12.5", 0)
