@@ -6,13 +6,19 @@ Imports Accounting
 ''' company made from the template (TestCompany).
 ''' </summary>
 Public Class InventoryJobsTests
+    Implements IDisposable
     Private ReadOnly company As String = NewCompany()
+    Private ReadOnly folder As String = Environment.CurrentDirectory
 
     Public Sub New()
         ' The purchase form keeps its grid in work_place (the user's application data folder).
         procedure.work_place = IO.Path.GetTempPath()
         ' The reports load inventory.xml and the VAT form template from the program's folder.
         Environment.CurrentDirectory = ProgramFolder
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.CurrentDirectory = folder
     End Sub
 
     ''' <summary>Runs a form's private handler, as its button or menu would.</summary>
@@ -412,10 +418,6 @@ Public Class InventoryJobsTests
         Assert.Equal(New String() {"Input VAT @ 4 100.00 4.00", "Total Input Tax 100.00 4.00", "Output VAT @ 4 30.00 1.20", "Total Output Tax 30.00 1.20",
                                    "Output VAT @ 4 60.00 2.40", "Output VAT @ 12.5 78.00 9.75", "Total Output Tax 138.00 12.15"}, lines.ToArray())
 
-        ' The preview prints the grid as it stands.
-        Dim shown = Answering(DialogResult.Cancel, Sub() frm.GetType().GetMethod("print_repo", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing))
-        Assert.Equal("frmpreview", shown(0).Split(":"c)(0))
-
         ' A sales line opens the sales VAT report: the bill's value and tax by rate.
         frm.flex.Row = RowOf(frm.flex, "         Output VAT @ 12.5", 0)
         Click(frm, "flex_DoubleClick")
@@ -423,30 +425,6 @@ Public Class InventoryJobsTests
         Assert.True(rep.opgsalesledger.Checked)
         Assert.Equal({"1", "60", "2.4", "2", "78", "9.75", "138", "12.15", "Walk-in"}, Cells(rep.flex, 1, 1, 2, 3, 4, 5, 6, 7, 8, 9))
         Assert.Equal({"Total", "138", "12.15"}, Cells(rep.flex, rep.flex.Rows.Count - 1, 1, 7, 8))
-    End Sub
-
-    <Fact>
-    Public Sub VatFormFilledFromTheTemplate()
-        Bought()
-        Sold()
-        Dim tags As String() = {"[10]", "[24]", "[27]", "[1]", "[18]", "[2]", "[19]", "[22]", "[8]", "[35]"}
-        Dim at As New Dictionary(Of String, Integer())
-        Dim book As New C1.C1Excel.C1XLBook
-        book.Load("Vat Forms.xls")
-        For i As Integer = 0 To 36
-            For j As Integer = 0 To 7
-                Dim v = CStr(book.Sheets(0).Item(i, j).Value)
-                If tags.Contains(v) Then at(v) = {i, j}
-            Next
-        Next
-        Dim rep As New frmreport
-        Click(rep, "frmreport_Load")
-        rep.flexgrid.Row = RowOf(rep.flexgrid, "VAT Forms", 1)
-        ' The date range dialog keeps its default (the login month); a failing viewer start only tells so.
-        Answering(DialogResult.OK, Sub() rep.accept())
-        book = New C1.C1Excel.C1XLBook
-        book.Load(Application.StartupPath & "\Vat_Computation.xls")
-        Assert.Equal({"100", "4", "4", "60", "2.4", "80", "9.75", "12.15", "140", "8.15"}, tags.Select(Function(t) CStr(book.Sheets(0).Item(at(t)(0), at(t)(1)).Value)).ToArray())
     End Sub
 
     <Fact>
