@@ -13,7 +13,7 @@ Public Class InventoryJobsTests
     Public Sub New()
         ' The purchase form keeps its grid in work_place (the user's application data folder).
         procedure.work_place = IO.Path.GetTempPath()
-        ' The reports load inventory.xml and the VAT form template from the program's folder.
+        ' The reports load inventory.xml from the current folder, the program's own when it runs.
         Environment.CurrentDirectory = ProgramFolder
     End Sub
 
@@ -124,11 +124,11 @@ Public Class InventoryJobsTests
         Return cols.Select(Function(c) If(IsNumeric(grid(row, c)), CDec(grid(row, c)).ToString("0.##"), CStr(grid(row, c)))).ToArray()
     End Function
 
-    ''' <summary>The purchase form as the main menu opens it: loaded, then its lists filled.</summary>
+    ''' <summary>The purchase form as the main menu opens it: its lists filled, then loaded.</summary>
     Private Shared Function PurchaseForm() As frmpurchase_info
         Dim frm As New frmpurchase_info
-        Click(frm, "frmpurchase_info_Load")
         frm.update_cmb()
+        Click(frm, "frmpurchase_info_Load")
         Return frm
     End Function
 
@@ -228,6 +228,7 @@ Public Class InventoryJobsTests
         Assert.Equal(104D, r("debit"))
         r.Close()
     End Sub
+
     <Fact>
     Public Sub PurchaseReturnTakesBatchFromThePurchase()
         Ledgers()
@@ -283,6 +284,7 @@ Public Class InventoryJobsTests
             Assert.False(ac.selectsql("select * from " & table).Read(), table)
         Next
     End Sub
+
     <Fact>
     Public Sub F1FindsTheItemByGroup()
         Ledgers()
@@ -306,6 +308,7 @@ Public Class InventoryJobsTests
         Assert.Equal(New String() {"Spanner/Tools"}, listed.ToArray())
         Assert.Equal("Spanner", frm.cmbname.Text)
     End Sub
+
     <Fact>
     Public Sub StockSummaryShowsAndPrintsTheBatch()
         Bought()
@@ -404,6 +407,7 @@ Public Class InventoryJobsTests
         Click(frm, "btnextract_Click")
         Assert.Equal(-1, RowOf(frm.flexgrid, "B1", 2))
     End Sub
+
     <Fact>
     Public Sub VatComputationSplitsByRateAndOpensTheBills()
         Bought()
@@ -447,6 +451,7 @@ Public Class InventoryJobsTests
         Assert.Contains("Medicines", frm_main.frm_stocksummary.cmbgpselect.Items.Cast(Of Object).Select(Function(o) CStr(o)))
         Assert.Contains("Paracetamol", frm_main.frm_expirerepo.cmbgpselect.Items.Cast(Of Object).Select(Function(o) CStr(o)))
     End Sub
+
     <Fact>
     Public Sub RefusedLineLeavesNothingAndTheRetrySavesOnce()
         Ledgers()
