@@ -429,6 +429,11 @@ Public Class InventoryJobsTests
         Assert.True(rep.opgsalesledger.Checked)
         Assert.Equal({"1", "60", "2.4", "2", "78", "9.75", "138", "12.15", "Walk-in"}, Cells(rep.flex, 1, 1, 2, 3, 4, 5, 6, 7, 8, 9))
         Assert.Equal({"Total", "138", "12.15"}, Cells(rep.flex, rep.flex.Rows.Count - 1, 1, 7, 8))
+        ' A purchase line opens the purchase bills with the supplier.
+        frm.flex.Row = RowOf(frm.flex, "         Input VAT @ 4", 0)
+        Click(frm, "flex_DoubleClick")
+        Assert.True(rep.opgpurchaseledger.Checked)
+        Assert.Equal({"P1", "100", "4", "100", "4", "Medi Distributors"}, Cells(rep.flex, 1, 1, 2, 3, 7, 8, 9))
     End Sub
 
     <Fact>
