@@ -73,26 +73,14 @@ Namespace Global.C1.Win.C1FlexGrid
     Public Class CellStyleCollection
         Private ReadOnly _styles As New Dictionary(Of String, CellStyle)(StringComparer.OrdinalIgnoreCase)
         Public Sub New(ByVal def As String)
-            For Each part As String In def.Split(ControlChars.Tab)
-                Dim b As Integer = part.IndexOf("{"c)
-                If b <= 0 Then Continue For
-                Dim st As CellStyle = Item(part.Substring(0, b).Trim())
-                For Each kv As String In part.Substring(b + 1).TrimEnd("}"c).Split(";"c)
-                    Dim k As Integer = kv.IndexOf(":"c)
-                    If k < 0 Then Continue For
-                    Dim v As String = kv.Substring(k + 1).Trim()
-                    Select Case kv.Substring(0, k).Trim()
-                        Case "BackColor" : st.BackColor = Color.FromName(v)
-                        Case "ForeColor" : st.ForeColor = Color.FromName(v)
-                        Case "Font"
-                            Dim f() As String = v.Split(","c)
-                            Try
-                                st.Font = New Font(f(0).Trim(), CSng(Val(f(1).Replace("pt", ""))), If(v.Contains("Bold"), FontStyle.Bold, FontStyle.Regular))
-                            Catch ex As Exception
-                            End Try
-                    End Select
-                Next
-            Next
+            C1FlexGrid.ForEachSetting(def, Sub(name, key, v)
+                                               Dim st As CellStyle = Item(name), f() As String = v.Split(","c)
+                                               Select Case key
+                                                   Case "BackColor" : st.BackColor = Color.FromName(v)
+                                                   Case "ForeColor" : st.ForeColor = Color.FromName(v)
+                                                   Case "Font" : st.Font = New Font(f(0), CSng(Val(f(1).Replace("pt", ""))), If(v.Contains("Bold"), FontStyle.Bold, FontStyle.Regular))
+                                               End Select
+                                           End Sub)
         End Sub
         Default Public ReadOnly Property Item(ByVal name As String) As CellStyle
             Get
@@ -125,7 +113,7 @@ Namespace Global.C1.Win.C1FlexGrid
     Public Class Column
         Private ReadOnly g As C1FlexGrid
         Private _visible As Boolean = True, _width As Integer = -1
-        Friend TextAlign As String = ""
+        Friend TextAlign As String = "", TextAlignFixed As String = ""
         Public Property Name As String = ""
         Public Property Caption As String = ""
         Public Property DataType As Type
@@ -452,28 +440,34 @@ Namespace Global.C1.Win.C1FlexGrid
                 Cols.Count = 0
                 Cols.Fixed = CInt(head(1))
                 Cols.Count = CInt(head(0))
-                For Each part As String In value.Substring(p + 8).Split(ControlChars.Tab)
-                    Dim b As Integer = part.IndexOf("{"c)
-                    If b <= 0 Then Continue For
-                    Dim c As Column = Cols(CInt(part.Substring(0, b)))
-                    For Each kv As String In part.Substring(b + 1).TrimEnd("}"c).Split(";"c)
-                        Dim k As Integer = kv.IndexOf(":"c)
-                        If k < 0 Then Continue For
-                        Dim v As String = kv.Substring(k + 1).Trim(""""c)
-                        Select Case kv.Substring(0, k)
-                            Case "Width" : c.Width = CInt(v)
-                            Case "Caption" : c.Caption = v
-                            Case "Name" : c.Name = v
-                            Case "Visible" : c.Visible = CBool(v)
-                            Case "AllowEditing" : c.AllowEditing = CBool(v)
-                            Case "DataType" : c.DataType = Type.GetType(v)
-                            Case "Format" : c.Format = v
-                            Case "TextAlign" : c.TextAlign = v
-                        End Select
-                    Next
-                Next
+                ForEachSetting(value.Substring(p + 8), Sub(name, key, v)
+                                                           Dim c As Column = Cols(CInt(name))
+                                                           Select Case key
+                                                               Case "Width" : c.Width = CInt(v)
+                                                               Case "Caption" : c.Caption = v
+                                                               Case "Name" : c.Name = v
+                                                               Case "Visible" : c.Visible = CBool(v)
+                                                               Case "AllowEditing" : c.AllowEditing = CBool(v)
+                                                               Case "DataType" : c.DataType = Type.GetType(v)
+                                                               Case "Format" : c.Format = v
+                                                               Case "TextAlign" : c.TextAlign = v
+                                                               Case "TextAlignFixed" : c.TextAlignFixed = v
+                                                           End Select
+                                                       End Sub)
             End Set
         End Property
+
+        ''' <summary>Walks the designer's "Name{Key:Value;Key:"Value";}&lt;tab&gt;..." lists (styles, column layout).</summary>
+        Friend Shared Sub ForEachSetting(ByVal text As String, ByVal setting As Action(Of String, String, String))
+            For Each part As String In text.Split(ControlChars.Tab)
+                Dim b As Integer = part.IndexOf("{"c)
+                If b <= 0 Then Continue For
+                For Each kv As String In part.Substring(b + 1).TrimEnd("}"c).Split(";"c)
+                    Dim k As Integer = kv.IndexOf(":"c)
+                    If k > 0 Then setting(part.Substring(0, b).Trim(), kv.Substring(0, k).Trim(), kv.Substring(k + 1).Trim().Trim(""""c))
+                Next
+            Next
+        End Sub
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
             _init = True
@@ -724,7 +718,8 @@ Namespace Global.C1.Win.C1FlexGrid
 
         Protected Overrides Sub OnDoubleClick(ByVal e As EventArgs)
             MyBase.OnDoubleClick(e)
-            StartEditing()
+            Dim r, c As Integer
+            If HitTest(PointToClient(MousePosition), r, c) AndAlso r >= Rows.Fixed Then StartEditing()
         End Sub
 
         Protected Overrides Sub OnMouseWheel(ByVal e As MouseEventArgs)
@@ -748,6 +743,11 @@ Namespace Global.C1.Win.C1FlexGrid
                     Return KeyActionTab <> KeyActionEnum.None AndAlso (keyData And Keys.Control) = 0
             End Select
             Return MyBase.IsInputKey(keyData)
+        End Function
+
+        ''' <summary>Typed characters are the grid's (editing, AutoSearch), not the form's mnemonics.</summary>
+        Protected Overrides Function IsInputChar(ByVal charCode As Char) As Boolean
+            Return True
         End Function
 
         ''' <summary>The KeyDown event comes first; keys its handlers leave unhandled move the cursor.
@@ -846,6 +846,15 @@ Namespace Global.C1.Win.C1FlexGrid
             ed.Focus()
             If ed Is _box Then _box.SelectAll()
             Return True
+        End Function
+
+        ''' <summary>Tab in a column's own editor (a dialog key, so it never reaches KeyDown) ends the edit like Tab in the TextBox.</summary>
+        Protected Overrides Function ProcessDialogKey(ByVal keyData As Keys) As Boolean
+            If _editor IsNot Nothing AndAlso _editor IsNot _box AndAlso keyData = Keys.Tab AndAlso KeyActionTab <> KeyActionEnum.None Then
+                FinishEdit(False, KeyActionTab)
+                Return True
+            End If
+            Return MyBase.ProcessDialogKey(keyData)
         End Function
 
         Private Sub EditorKeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
@@ -969,7 +978,7 @@ Namespace Global.C1.Win.C1FlexGrid
                 tr.X += Indent : tr.Width -= Indent
             End If
             Dim v As Object = If(fixd, Nothing, GetData(r, c))
-            Dim right As Boolean = Cols(c).TextAlign.StartsWith("Right") OrElse (Cols(c).TextAlign = "" AndAlso v IsNot Nothing AndAlso Not TypeOf v Is String AndAlso IsNumeric(v))
+            Dim right As Boolean = If(fixd, Cols(c).TextAlignFixed, Cols(c).TextAlign).StartsWith("Right") OrElse (Cols(c).TextAlign = "" AndAlso v IsNot Nothing AndAlso Not TypeOf v Is String AndAlso IsNumeric(v))
             TextRenderer.DrawText(g, text, fnt, tr, fore, TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine Or TextFormatFlags.NoPrefix Or TextFormatFlags.EndEllipsis Or If(right, TextFormatFlags.Right, TextFormatFlags.Left))
         End Sub
 #End Region
@@ -1035,7 +1044,8 @@ Namespace Global.C1.Win.C1FlexGrid
 
 #Region "Data binding and Excel files"
         ''' <summary>Shows a DataTable or DataView: with AutoGenerateColumns one column per table column (after the
-        ''' fixed ones), else the grid's columns take the table columns of the same name. Follows the view's changes.</summary>
+        ''' fixed ones), else the grid's columns take the table columns of the same name. Follows the view's changes,
+        ''' keeping the cursor row where it still exists.</summary>
         Public Property DataSource As Object
             Get
                 Return _source
@@ -1060,8 +1070,10 @@ Namespace Global.C1.Win.C1FlexGrid
 
         Private Sub ViewChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ListChangedEventArgs)
             FinishEdit(True)
+            Dim keep As Integer = _row
             Rows.Count = Rows.Fixed
             Rows.Count = Rows.Fixed + _view.Count
+            If keep >= Rows.Fixed AndAlso keep < Rows.Count Then _row = keep
             For i As Integer = 0 To _view.Count - 1
                 For Each c As Column In Cols.List
                     If c.Name <> "" AndAlso _view.Table.Columns.Contains(c.Name) Then Rows(Rows.Fixed + i).Data(c) = _view(i)(c.Name)
