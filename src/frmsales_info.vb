@@ -380,8 +380,30 @@ Public Class frmsales_info
     Private Sub flexGrid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles flexGrid.KeyDown
         If e.KeyCode = Keys.Enter Then
             e.Handled = True
-            Me.flexGrid.StartEditing()
+            If flexGrid.Col = 1 And btnsales.Checked Then
+                show_batches()
+            Else
+                Me.flexGrid.StartEditing()
+            End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' In a sale, Enter on the batch column drops down the item's batches (batch, rate and stock,
+    ''' under a heading row); the one chosen fills the tprice and qty columns and then takes its MRP
+    ''' as a typed batch does.
+    ''' </summary>
+    Private Sub show_batches()
+        Dim r As Integer = flexGrid.Row
+        Dim choices As New List(Of String)
+        choices.Add("Batch No|Rate|Stock")
+        Dim stock As DataTable = New Inventorycls().getStock(Trim(flexGrid(r, 0)), New clsmodules().create_stock_table(New DataSet), True)
+        For Each row As DataRow In stock.Rows
+            choices.Add(row("batch_no") & "|" & row("selling_rate") & "|" & row("qty"))
+        Next
+        Dim dropdown As New MultiColumnDropDown(flexGrid, r, 1, choices.ToArray(), 6)
+        AddHandler dropdown.Closed, Sub() flexGrid_AfterEdit(flexGrid, New C1.Win.C1FlexGrid.RowColEventArgs(r, 1))
+        dropdown.Show(Me)
     End Sub
 
     Private Sub cmbname_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbname.KeyUp

@@ -146,6 +146,31 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub BatchDropDownFillsTheLine()
+        Dim frm As frmsales_info = NewSale()
+        ac.executenonquery("update item_groups set stock_type='Batch'")
+        ac.executenonquery("update purchase_invoice set batch_no='B1', rate=11")
+        frm.btnadd.PerformClick()
+        Enter(frm, 0, "SOAP")
+        Dim r As Integer = frm.flexGrid.Rows.Count - 1
+        frm.flexGrid.Select(r, 1)
+        frm.GetType().GetMethod("flexGrid_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm.flexGrid, New KeyEventArgs(Keys.Enter)})
+        ' The drop-down lists B1 under its heading row; Enter there takes it.
+        Dim dropdown As MultiColumnDropDown = Application.OpenForms.OfType(Of MultiColumnDropDown)().Single()
+        Dim list As C1.Win.C1FlexGrid.C1FlexGrid = dropdown.Controls(0)
+        Assert.Equal("B1", list(1, 0))
+        list.Row = 1
+        dropdown.GetType().GetMethod("Accept", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dropdown, Nothing)
+        Application.DoEvents()
+        Assert.Equal("B1", frm.flexGrid(r, 1))
+        Assert.Equal(11D, frm.flexGrid(r, 3))
+        Assert.Equal(10D, frm.flexGrid(r, 4))
+        Assert.Equal(12D, frm.flexGrid(r, 2))
+        Assert.Equal(110D, frm.flexGrid(r, 8))
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub CashSaleReturnPutsStockBack()
         Dim frm As frmsales_info = NewSale()
         frm.Menusales_ret.PerformClick()
