@@ -112,7 +112,7 @@ Public Class frmfinancial_year_change
         capfile_location = Trim(txtfilename.Text)
 
         'open new formats
-        frm_main.frm_pandl.dt.Value = CDate(lblto.Text)
+        frm_main.frm_pandl.dt.Value = CDate(lblfrom.Text).AddDays(-1)
         frm_main.frm_pandl.extract()
         ProgressBar1.Value = 10
         'now get ob for next year

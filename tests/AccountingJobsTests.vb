@@ -18,9 +18,27 @@ Friend Class Dialogs
     Public ReadOnly Seen As New List(Of String)
     Private ReadOnly done As New HashSet(Of Form)
 
+    Private failure As Exception
+
     Private Class StopException
         Inherits Exception
     End Class
+
+    ''' <summary>
+    ''' Runs the clicks on a dialog once its tick is over (a click may open a dialog of its own); an
+    ''' error in them closes the dialog and is raised by Run.
+    ''' </summary>
+    Public Sub Later(ByVal f As Form, ByVal clicks As Action)
+        f.BeginInvoke(New Action(Sub()
+                                     Try
+                                         clicks()
+                                     Catch ex As StopException
+                                     Catch ex As Exception
+                                         failure = ex
+                                         f.Close()
+                                     End Try
+                                 End Sub))
+    End Sub
 
     Private timer As Timer
 
@@ -44,6 +62,7 @@ Friend Class Dialogs
             Next
             done.Clear()
         End Try
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
     Private Shared Iterator Function Controls(ByVal c As Control) As IEnumerable(Of Control)
@@ -74,7 +93,7 @@ Friend Class Dialogs
             ElseIf f.GetType().Name = "DialogForm" Then
                 Controls(f).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = FileName
                 ' Clicked after this tick, since the click may open a message box of its own.
-                f.BeginInvoke(New Action(AddressOf Controls(f).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick))
+                Later(f, AddressOf Controls(f).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick)
             ElseIf OnForm IsNot Nothing Then
                 OnForm(f)
             Else
@@ -208,7 +227,7 @@ Public Class AccountingJobsTests
                                                    h.cmbunder.Text = "Expenses (Indirect)"
                                                    h.txtob.Text = "1250.75"
                                                    h.cmbob.Text = "DB"
-                                                   h.BeginInvoke(New Action(AddressOf h.btnsave.PerformClick))
+                                                   dlg.Later(h, AddressOf h.btnsave.PerformClick)
                                                End Sub}
         dlg.Run(Sub() Click(info, "btnnew_Click"))
         Assert.Contains("Message: Save New Ledger", dlg.Seen)
@@ -227,7 +246,7 @@ Public Class AccountingJobsTests
                                               Dim h = DirectCast(f, frmheads)
                                               loaded = h.txthead.Text & "|" & h.txtob.Text & "|" & h.cmbob.Text & "|" & h.cmbunder.Text
                                               h.txtob.Text = "100"
-                                              h.BeginInvoke(New Action(AddressOf h.btnsave.PerformClick))
+                                              dlg.Later(h, AddressOf h.btnsave.PerformClick)
                                           End Sub}
         dlg.Run(Sub() Click(info, "btnedit_Click"))
         Assert.Equal("Telephone|1250.75|DB|Expenses (Indirect)", loaded)
@@ -339,20 +358,28 @@ Public Class AccountingJobsTests
         Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
         Payment(1, New Date(2024, 7, 1), "Bank", "Rent", 200)
         procedure.login_date = New Date(2025, 3, 31)
+        ' The profit and loss window was looked at this year, which limits its date to the year.
+        Dim pl = procedure.frm_main.frm_pandl
+        Click(pl, "frmprofit_loss_ac_Enter")
         Dim newfile = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".cap")
         Dim pr As New frmproperty
         pr.Show()
         Dim dlg As New Dialogs With {.StopAt = "Closing Application", .OnForm = Sub(f)
                                                                                   Dim w = DirectCast(f, frmfinancial_year_change)
                                                                                   w.txtfilename.Text = newfile
-                                                                                  w.BeginInvoke(New Action(Sub()
+                                                                                  dlg.Later(w, Sub()
                                                                                                                w.step1next.PerformClick()
                                                                                                                w.step2next.PerformClick()
                                                                                                                w.btnfinish.PerformClick()
-                                                                                                           End Sub))
+                                                                                                           End Sub)
                                                                               End Sub}
         ' The wizard ends the program after its last message; the test stops it there.
-        dlg.Run(Sub() Click(pr, "btnyearsetting_Click"))
+        Try
+            dlg.Run(Sub() Click(pr, "btnyearsetting_Click"))
+        Finally
+            pl.dt.MinDate = DateTimePicker.MinimumDateTime
+            pl.dt.MaxDate = DateTimePicker.MaximumDateTime
+        End Try
         Assert.True(dlg.Stopped)
         procedure.capfile_location = newfile
         Assert.Equal(New Date(2025, 4, 1), CDate(Value("select period from company")))
@@ -387,11 +414,11 @@ Public Class AccountingJobsTests
         pr.Show()
         Dim dlg As New Dialogs With {.FileName = lastyear, .StopAt = "Closing Application", .OnForm = Sub(f)
                                                                                                       Dim w = DirectCast(f, frmfinancial_year_updateob)
-                                                                                                      w.BeginInvoke(New Action(Sub()
+                                                                                                      dlg.Later(w, Sub()
                                                                                                                                    w.btnbrowse.PerformClick()
                                                                                                                                    w.step1next.PerformClick()
                                                                                                                                    w.btnfinish.PerformClick()
-                                                                                                                               End Sub))
+                                                                                                                               End Sub)
                                                                                                   End Sub}
         dlg.Run(Sub() Click(pr, "btnyearsetting_Click"))
         Assert.True(dlg.Stopped)
