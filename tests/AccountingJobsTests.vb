@@ -473,6 +473,14 @@ Public Class AccountingJobsTests
         Payment(1, New Date(2024, 6, 11), "Bank", "Rent", 200)
         Dim f As New frmgledger_repo
         f.Show()
+        ' The ledgers of a group chosen in the selection window, each from its opening balance.
+        Dim choose = DirectCast(f.GetType().GetField("frm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), frmgledger_repo_select)
+        f.update_cmb()
+        f.chkgroupselect.Checked = True
+        choose.lstgroup.SetItemChecked(choose.lstgroup.Items.IndexOf("Expenses (Indirect)"), True)
+        Click(f, "btnpreview_Click")
+        Assert.Equal({"Rent|Opening Balance|0.00DB", "Rent|payment 1|200.00DB"}, f.lstView.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(2).Text & "|" & i.SubItems(5).Text & i.SubItems(6).Text))
+
         f.setvalue("Bank", procedure.fyear, procedure.login_date)
         Dim rows = f.lstViewind.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(1).Text & "|" & i.SubItems(2).Text & "|" & i.SubItems(6).Text & i.SubItems(7).Text).ToArray()
         Assert.Equal({"Opening Balance| |1,000.00DB", "receipt 1|Receipt|1,500.00DB", "payment 1|Payment|1,300.00DB"}, rows)
