@@ -146,20 +146,13 @@ Public Class AccountingJobsTests
         Return rows.Sum(Function(r) CDec(r("debit"))) = rows.Sum(Function(r) CDec(r("credit")))
     End Function
 
-    Private Sub Receipt(ByVal no As Integer, ByVal day As Date, ByVal by As String, ByVal head As String, ByVal amount As Decimal)
+    ''' <summary>A one-line receipt or payment voucher through vra_receipt / vra_payment.</summary>
+    Private Sub Voucher(ByVal receipt As Boolean, ByVal no As Integer, ByVal day As Date, ByVal by As String, ByVal head As String, ByVal amount As Decimal)
         Dim d As New taskschema
         Dim line As taskschema.vraRow = d.vra.NewRow()
         line.Head = head : line.Particular = " " : line.debit = 0 : line.amount = amount
         d.vra.AddvraRow(line)
-        ac.vra_receipt(False, by, no, day, "receipt " & no, d)
-    End Sub
-
-    Private Sub Payment(ByVal no As Integer, ByVal day As Date, ByVal by As String, ByVal head As String, ByVal amount As Decimal)
-        Dim d As New taskschema
-        Dim line As taskschema.vraRow = d.vra.NewRow()
-        line.Head = head : line.Particular = " " : line.debit = 0 : line.amount = amount
-        d.vra.AddvraRow(line)
-        ac.vra_payment(False, by, no, day, "payment " & no, d)
+        If receipt Then ac.vra_receipt(False, by, no, day, "receipt " & no, d) Else ac.vra_payment(False, by, no, day, "payment " & no, d)
     End Sub
 
     ' ---------------------------------------------------------------- the jobs
@@ -253,7 +246,7 @@ Public Class AccountingJobsTests
         Assert.Equal(100D, Value("select ob from heads where head='Telephone'"))
 
         ' Delete: refused while postings exist, done once they are gone.
-        Payment(1, procedure.login_date, "CASH", "Telephone", 40)
+        Voucher(False, 1, procedure.login_date, "CASH", "Telephone", 40)
         info.flexgrid.Row = row
         dlg = New Dialogs
         dlg.Run(Sub() Click(info, "btndelete_Click"))
@@ -355,8 +348,8 @@ Public Class AccountingJobsTests
         ' 50 of the capital is profit brought forward from an earlier year.
         ac.executenonquery("update heads set ob=950 where head='Capital'")
         ac.executenonquery("update defaults set capitalob=50")
-        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
-        Payment(1, New Date(2024, 7, 1), "Bank", "Rent", 200)
+        Voucher(True, 1, New Date(2024, 6, 10), "CASH", "Sales", 500)
+        Voucher(False, 1, New Date(2024, 7, 1), "Bank", "Rent", 200)
         procedure.login_date = New Date(2025, 3, 31)
         ' The profit and loss window was looked at this year, which limits its date to the year.
         Dim pl = procedure.frm_main.frm_pandl
@@ -399,8 +392,8 @@ Public Class AccountingJobsTests
     Public Sub OpeningBalancesUpdatedFromPreviousYear()
         ' Last year's file: same company, year from 1 April 2024, with postings; this year's file
         ' from 1 April 2025, logged in on its first day.
-        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
-        Payment(1, New Date(2024, 7, 1), "Bank", "Rent", 200)
+        Voucher(True, 1, New Date(2024, 6, 10), "CASH", "Sales", 500)
+        Voucher(False, 1, New Date(2024, 7, 1), "Bank", "Rent", 200)
         Dim lastyear = company
         Dim thisyear = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".cap")
         File.Copy(lastyear, thisyear)
@@ -451,8 +444,8 @@ Public Class AccountingJobsTests
 
     <Fact>
     Public Sub DayBookListedAndPrinted()
-        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
-        Payment(1, New Date(2024, 6, 11), "Bank", "Rent", 200)
+        Voucher(True, 1, New Date(2024, 6, 10), "CASH", "Sales", 500)
+        Voucher(False, 1, New Date(2024, 6, 11), "Bank", "Rent", 200)
         Dim f As New frmcashbook_repo
         f.Show()
         f.opgdaybook.Checked = True
@@ -469,8 +462,8 @@ Public Class AccountingJobsTests
 
     <Fact>
     Public Sub GeneralLedgerAndBankReconcile()
-        Receipt(1, New Date(2024, 6, 10), "Bank", "Sales", 500)
-        Payment(1, New Date(2024, 6, 11), "Bank", "Rent", 200)
+        Voucher(True, 1, New Date(2024, 6, 10), "Bank", "Sales", 500)
+        Voucher(False, 1, New Date(2024, 6, 11), "Bank", "Rent", 200)
         Dim f As New frmgledger_repo
         f.Show()
         ' The ledgers of a group chosen in the selection window, each from its opening balance.
@@ -503,23 +496,27 @@ Public Class AccountingJobsTests
 
     <Fact>
     Public Sub TrialBalanceTotalsAgree()
-        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
-        Payment(1, New Date(2024, 6, 11), "Bank", "Rent", 200)
+        Voucher(True, 1, New Date(2024, 6, 10), "CASH", "Sales", 500)
+        Voucher(False, 1, New Date(2024, 6, 11), "Bank", "Rent", 200)
         Dim f As New frmtrial_balance
         f.Show()
         f.extract()
         Dim total = Enumerable.Range(1, f.flexgrid.Rows.Count - 1).First(Function(i) CStr(f.flexgrid(i, 1)) = "Grand Total")
         Assert.Equal(1500D, CDec(f.flexgrid(total, 2)))
         Assert.Equal(1500D, CDec(f.flexgrid(total, 3)))
-        Dim dlg As New Dialogs
-        dlg.Run(AddressOf f.print_repo)
-        Assert.Equal(Value("select sum(credit) from trial_balance", procedure.cinistring), Value("select sum(debit) from trial_balance", procedure.cinistring))
+        ' One group chosen from the list: its ledgers with the group's total and no grand total.
+        f.updatecombo()
+        f.chkgroupwise.Checked = True
+        f.cmbgpselect.Text = "Expenses (Indirect)"
+        Click(f, "btnextract_Click")
+        Dim rows = Enumerable.Range(1, f.flexgrid.Rows.Count - 1).Select(Function(i) CStr(f.flexgrid(i, 1)) & "|" & CStr(f.flexgrid(i, 2))).ToArray()
+        Assert.Equal({"Total for Expenses (Indirect)|200.00", "Rent|200.00"}, rows)
     End Sub
 
     <Fact>
     Public Sub ProfitAndLossCarriedToBalanceSheet()
-        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
-        Payment(1, New Date(2024, 6, 11), "Bank", "Rent", 200)
+        Voucher(True, 1, New Date(2024, 6, 10), "CASH", "Sales", 500)
+        Voucher(False, 1, New Date(2024, 6, 11), "Bank", "Rent", 200)
         Dim bs As New frmBalance_sheet
         bs.Show()
         bs.extract()
@@ -540,8 +537,8 @@ Public Class AccountingJobsTests
 
     <Fact>
     Public Sub MonthlyDetailsOpenTheLedgerOfAMonth()
-        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
-        Receipt(2, New Date(2024, 8, 5), "CASH", "Sales", 120)
+        Voucher(True, 1, New Date(2024, 6, 10), "CASH", "Sales", 500)
+        Voucher(True, 2, New Date(2024, 8, 5), "CASH", "Sales", 120)
         Dim f As New frmmonthly_Details
         f.Show()
         f.extract("Sales")
@@ -576,7 +573,7 @@ Public Class AccountingJobsTests
 
     <Fact>
     Public Sub DeletedVoucherNoLongerCountsInBalances()
-        Receipt(1, New Date(2024, 6, 10), "Bank", "Sales", 500)
+        Voucher(True, 1, New Date(2024, 6, 10), "Bank", "Sales", 500)
         Dim ob As Decimal, side As String = ""
         ac.getheadob("Bank", New Date(2024, 7, 1), ob, side)
         Assert.Equal(1500D, ob)
@@ -591,7 +588,7 @@ Public Class AccountingJobsTests
     Public Sub CashReceiptRaisesCashOnTheDebitSide()
         ' A cash receipt is posted on the income head only (type C); the cash ledger reads it from
         ' there the other way round.
-        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 500)
+        Voucher(True, 1, New Date(2024, 6, 10), "CASH", "Sales", 500)
         Dim ob As Decimal, side As String = ""
         ac.getheadob("CASH", New Date(2024, 6, 11), ob, side)
         Assert.Equal(500D, ob) : Assert.Equal("DB", side)
@@ -601,9 +598,9 @@ Public Class AccountingJobsTests
 
     <Fact>
     Public Sub ReceiptUnderAnotherNumberLeavesTheCounter()
-        Receipt(5, New Date(2024, 6, 10), "CASH", "Sales", 10)
+        Voucher(True, 5, New Date(2024, 6, 10), "CASH", "Sales", 10)
         Assert.Equal(1L, Value("select receiptno from defaults"))
-        Receipt(1, New Date(2024, 6, 10), "CASH", "Sales", 10)
+        Voucher(True, 1, New Date(2024, 6, 10), "CASH", "Sales", 10)
         Assert.Equal(2L, Value("select receiptno from defaults"))
     End Sub
 
