@@ -381,9 +381,10 @@ Partial Public Class taskschema
         End Function
     End Class
 
-    Public Class profit_lossRow
+    ''' <summary>The two sides that profit_loss and Balance_sheet rows share: expence ... and Income ...</summary>
+    Public MustInherit Class TwoSidedRow
         Inherits TypedRow
-        Friend Sub New(ByVal rb As DataRowBuilder)
+        Protected Sub New(ByVal rb As DataRowBuilder)
             MyBase.New(rb)
         End Sub
         Public Property echild As String
@@ -434,6 +435,13 @@ Partial Public Class taskschema
                 Me("iamount") = value
             End Set
         End Property
+    End Class
+
+    Public Class profit_lossRow
+        Inherits TwoSidedRow
+        Friend Sub New(ByVal rb As DataRowBuilder)
+            MyBase.New(rb)
+        End Sub
     End Class
 
     ''' <summary>Same two sides as profit_loss: liabilities (expence ...) and assets (Income ...).</summary>
@@ -454,58 +462,10 @@ Partial Public Class taskschema
     End Class
 
     Public Class Balance_sheetRow
-        Inherits TypedRow
+        Inherits TwoSidedRow
         Friend Sub New(ByVal rb As DataRowBuilder)
             MyBase.New(rb)
         End Sub
-        Public Property echild As String
-            Get
-                Return GetValue(Of String)("echild")
-            End Get
-            Set(ByVal value As String)
-                Me("echild") = value
-            End Set
-        End Property
-        Public Property expence As String
-            Get
-                Return GetValue(Of String)("expence")
-            End Get
-            Set(ByVal value As String)
-                Me("expence") = value
-            End Set
-        End Property
-        Public Property eamount As Decimal
-            Get
-                Return GetValue(Of Decimal)("eamount")
-            End Get
-            Set(ByVal value As Decimal)
-                Me("eamount") = value
-            End Set
-        End Property
-        Public Property ichild As String
-            Get
-                Return GetValue(Of String)("ichild")
-            End Get
-            Set(ByVal value As String)
-                Me("ichild") = value
-            End Set
-        End Property
-        Public Property Income As String
-            Get
-                Return GetValue(Of String)("Income")
-            End Get
-            Set(ByVal value As String)
-                Me("Income") = value
-            End Set
-        End Property
-        Public Property iamount As Decimal
-            Get
-                Return GetValue(Of Decimal)("iamount")
-            End Get
-            Set(ByVal value As Decimal)
-                Me("iamount") = value
-            End Set
-        End Property
     End Class
 
     Public Class Monthwise_repoDataTable
