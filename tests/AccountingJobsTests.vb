@@ -126,15 +126,6 @@ Public Class AccountingJobsTests
         ac.executenonquery("INSERT into heads (head,ob,obtype,group_name) VALUES ('Capital',1000,'CR','Capital Account')")
     End Sub
 
-    ''' <summary>Runs a form's private handler as its control would.</summary>
-    Private Shared Sub Click(ByVal target As Object, ByVal handler As String)
-        Try
-            target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, New Object() {target, EventArgs.Empty})
-        Catch ex As TargetInvocationException
-            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
-        End Try
-    End Sub
-
     Private Function Value(ByVal sql As String, Optional ByVal cn As String = Nothing) As Object
         Dim r = If(cn Is Nothing, New accountcls().selectsql(sql), New DBhandle(cn).selectsql(sql))
         Value = If(r.Read(), r(0), Nothing)

@@ -21,39 +21,6 @@ Public Class InventoryJobsTests
         Environment.CurrentDirectory = folder
     End Sub
 
-    ''' <summary>Runs a form's private handler, as its button or menu would.</summary>
-    Private Shared Sub Click(ByVal frm As Object, ByVal handler As String)
-        frm.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(frm, New Object() {frm, EventArgs.Empty})
-    End Sub
-
-    ''' <summary>
-    ''' Runs the action while a timer answers every modal window it opens (MsgBox, ShowDialog) with
-    ''' the result; returns the names and captions of the windows answered.
-    ''' </summary>
-    Private Shared Function Answering(ByVal result As DialogResult, ByVal action As Action) As List(Of String)
-        Return Answering(Sub(f) f.DialogResult = result, action)
-    End Function
-
-    Private Shared Function Answering(ByVal answer As Action(Of Form), ByVal action As Action) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim t As New Timer With {.Interval = 30}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If f.Modal AndAlso f.Visible Then
-                                       seen.Add(f.Name & ":" & f.Text)
-                                       answer(f)
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop()
-        End Try
-        Return seen
-    End Function
-
     ''' <summary>A supplier, the purchase, return and VAT ledgers, and one batch item at 4% VAT.</summary>
     Private Shared Sub Ledgers()
         Dim ac As New accountcls

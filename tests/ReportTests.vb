@@ -17,21 +17,10 @@ Public Class ReportTests
     ''' a window it leaves open is answered with OK.
     ''' </summary>
     Private Shared Sub Answering(ByVal answer As Action(Of Form), ByVal action As Action)
-        Dim t As New Timer With {.Interval = 30}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                   If f.Modal AndAlso f.Visible Then
-                                       answer(f)
-                                       If f.Visible Then f.DialogResult = DialogResult.OK
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop()
-        End Try
+        TestCompany.Answering(Sub(f)
+                                  answer(f)
+                                  If f.Visible Then f.DialogResult = DialogResult.OK
+                              End Sub, action)
     End Sub
 
     ''' <summary>Answers a message box Yes (the box keeps its own result when DialogResult is set).</summary>
@@ -39,11 +28,6 @@ Public Class ReportTests
         For Each b In f.Controls.OfType(Of Button)()
             If b.Text = "Yes" Then b.PerformClick()
         Next
-    End Sub
-
-    ''' <summary>Runs a form's private handler, as its button or menu would.</summary>
-    Private Shared Sub Click(ByVal frm As Object, ByVal handler As String)
-        frm.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(frm, New Object() {frm, EventArgs.Empty})
     End Sub
 
     ''' <summary>

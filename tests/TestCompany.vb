@@ -1,3 +1,5 @@
+Imports System.Linq
+Imports System.Reflection
 Imports System.IO
 Imports Accounting
 
@@ -10,6 +12,15 @@ Imports Accounting
 ''' config.ini and REPORTS.MDB.
 ''' </summary>
 Public Module TestCompany
+    ''' <summary>
+    ''' Mono's file dialog opens the folder it showed last, kept in ~/.mono/mwf_config, and hangs
+    ''' when that folder is gone, so the tests' file dialogs start without it.
+    ''' </summary>
+    Sub New()
+        Dim config As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), ".mono", "mwf_config")
+        If File.Exists(config) Then File.Delete(config)
+    End Sub
+
     ''' <summary>The program's build output: tests/bin/CONFIG/net48 -> src/bin/CONFIG/net48.</summary>
     Public ReadOnly Property ProgramFolder As String
         Get
@@ -33,5 +44,42 @@ Public Module TestCompany
         procedure.login_date = New Date(2024, 6, 10)
         procedure.dstask = New taskschema
         Return procedure.capfile_location
+    End Function
+
+    ''' <summary>Runs a form's private handler as its control would, raising what the handler raises.</summary>
+    Public Sub Click(ByVal target As Object, ByVal handler As String)
+        Try
+            target.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).Invoke(target, New Object() {target, EventArgs.Empty})
+        Catch ex As TargetInvocationException
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Runs the action while a timer answers every modal window it opens (MsgBox, ShowDialog) with
+    ''' the result; returns the names and captions of the windows answered.
+    ''' </summary>
+    Public Function Answering(ByVal result As DialogResult, ByVal action As Action) As List(Of String)
+        Return Answering(Sub(f) f.DialogResult = result, action)
+    End Function
+
+    Public Function Answering(ByVal answer As Action(Of Form), ByVal action As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim t As New Timer With {.Interval = 30}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If f.Modal AndAlso f.Visible Then
+                                       seen.Add(f.Name & ":" & f.Text)
+                                       answer(f)
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+        End Try
+        Return seen
     End Function
 End Module
