@@ -254,6 +254,20 @@ Module procedure
         backup()
         System.IO.File.Delete(work_place & "\REPORTS.MDB")
     End Sub
+    ''' <summary>
+    ''' Under Mono the main window shows a copy of an MDI child's menu, made once; as a top-level item
+    ''' of that copy (sender) drops down, its items take the Enabled and Checked of the child's own.
+    ''' </summary>
+    Sub menu_popup(ByVal sender As MenuItem, ByVal own As Menu)
+        For Each item As MenuItem In own.MenuItems
+            If item.Text = sender.Text Then
+                For i As Integer = 0 To item.MenuItems.Count - 1
+                    sender.MenuItems(i).Enabled = item.MenuItems(i).Enabled
+                    sender.MenuItems(i).Checked = item.MenuItems(i).Checked
+                Next
+            End If
+        Next
+    End Sub
     Function getmainformsize() As Size
         Dim frmsize As System.Drawing.Size
         frmsize.Width = (frm_main.ClientSize.Width - 4)
@@ -663,6 +677,12 @@ CDB_Err:
                 MsgBox("Company is Created, Set the Company Parameter using the Propertys Company info tab.", MsgBoxStyle.Exclamation, "Welcome")
                 Dim act As New accountcls
                 act.executenonquery("update company set period= " & first_date.ToOADate)
+                Dim cn As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & capfile_location & ";Jet OLEDB:Encrypt Database=True;Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
+                Dim cmd As New OleDbCommand("update company set last_date_of_entry = ?", cn)
+                cmd.Parameters.Add("[last_date_of_entry]", OleDbType.Date).Value = first_date
+                cn.Open()
+                cmd.ExecuteNonQuery()
+                cn.Close()
                 act = Nothing
                 Return True
             End If

@@ -174,7 +174,7 @@ Public Class frmBalance_sheet
 
     End Sub
 
-    Private Sub frmBalance_sheet_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub frmBalance_sheet_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
         lbltoday.Text = Format(Now, "Long Date")
         setdtperiod(dt)
     End Sub

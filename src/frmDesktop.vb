@@ -43,7 +43,7 @@ Public Class frmDesktop
    End Sub
 
 
-   Private Sub frmDesktop_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+   Private Sub frmDesktop_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
       ' Re-read from login_date on every Enter rather than once at load, so the label stays in
       ' step with later changes to the login date.
       lbllentrydate.Text = Format(login_date, "dd-MM-yyyy")

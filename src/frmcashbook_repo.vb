@@ -66,7 +66,7 @@ Public Class frmcashbook_repo
     ''' <summary>
     ''' Runs each time focus enters the form, not only once.
     ''' </summary>
-    Private Sub frmcashbook_repo_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Enter
+    Private Sub frmcashbook_repo_Enter(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Enter, MyBase.Activated
         setdtperiod(dte)
         setdtperiod(dtb)
         lbltoday.Text = Format(Now, "Long Date")

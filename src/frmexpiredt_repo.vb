@@ -185,7 +185,7 @@ Partial Public Class frmexpiredt_repo
         update_flexgrid()
     End Sub
 
-    Private Sub frmstocksummary_repo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub frmstocksummary_repo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
         lbltoday.Text = Format(Now, "Long Date")
     End Sub
 End Class

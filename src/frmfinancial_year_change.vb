@@ -150,6 +150,8 @@ Public Class frmfinancial_year_change
         ' Dates are stored as OLE Automation numbers, so both the last entry date and the period
         ' start are written as ToOADate values.
         Ap.executenonquery("update company set last_date_of_entry= " & CDate(lblfrom.Text).ToOADate & ", period =" & CDate(lblfrom.Text).ToOADate)
+        ' Close_company writes the login date into the new file at the end, so it is its first day too.
+        login_date = CDate(lblfrom.Text)
         ' Voucher numbers restart at 1, the year's profit is added to the capital brought forward,
         ' and closing stock becomes opening stock.
         Ap.executenonquery("update defaults set receiptno= 1,paymentno= 1,adjno= 1,capitalob=capitalob+pandlamount,stock_ob=stock_cb")

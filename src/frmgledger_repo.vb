@@ -266,7 +266,7 @@ Public Class frmgledger_repo
         btnpreview_Click(sender, e)
     End Sub
 
-    Private Sub frmgledger_repo_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Enter
+    Private Sub frmgledger_repo_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Enter, Me.Activated
         lbltoday.Text = Format(Now(), "Long Date")
         setdtperiod(dtb)
         setdtperiod(dte)

@@ -56,7 +56,7 @@ Public Class frminventry_info
     ''' The label is set only on Enter, so it stays blank until then. "Long Date" follows the
     ''' current culture's long date pattern.
     ''' </summary>
-    Private Sub frminventry_info_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub frminventry_info_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
         lbltoday.Text = Format(Now(), "Long Date")
     End Sub
 

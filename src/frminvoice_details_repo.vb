@@ -374,7 +374,7 @@ Public Class frminvoice_details_repo
     ''' <summary>
     ''' Runs each time the form is entered, so the date label stays current.
     ''' </summary>
-    Private Sub frmstock_ledger_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub frmstock_ledger_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
         lbltoday.Text = Format(Now, "Long Date")
         setdtperiod(dtb)
         setdtperiod(dte)

@@ -218,7 +218,7 @@ Partial Public Class frmmonthly_Details
         Process.Start("monthly_details.xls")
 
     End Sub
-    Private Sub frmmonthly_Details_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub frmmonthly_Details_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
 
         lbltoday.Text = Format$(Microsoft.VisualBasic.Now, "Long Date")
     End Sub

@@ -113,7 +113,7 @@ Partial Public Class frmprofit_loss_ac
         chkdetailed_CheckedChanged(sender, e)
 
     End Sub
-    Private Sub frmprofit_loss_ac_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub frmprofit_loss_ac_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
         lbltoday.Text = Format(Now(), "Long Date")
         setdtperiod(dt)
     End Sub

@@ -468,6 +468,10 @@ Public Class frmpurchase_info
         txtnetamount.Text = Val(txttotal.Text) + Val(txtvat.Text) + Val(txtaddother.Text) - Val(txtlessother.Text)
     End Sub
 
+    Private Sub MainMenu_Popup(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menumainedit.Popup, Menumainpurchase.Popup
+        menu_popup(sender, MainMenu)
+    End Sub
+
     Private Sub Menudeletepurchase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menudeletepurchase.Click
         Dim inv As Inventorycls
         inv = New Inventorycls
@@ -703,7 +707,7 @@ Public Class frmpurchase_info
         frm_main.StatusBar.Panels(0).Text = "Ready"
     End Sub
 
-    Private Sub frmpurchase_info_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub frmpurchase_info_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
         lbltoday.Text = Format(Now, "Long Date")
         setdtperiod(dt)
     End Sub

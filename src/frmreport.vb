@@ -381,7 +381,7 @@ Public Class frmreport
 
     End Sub
 
-    Private Sub frmreport_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub frmreport_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
         lbltoday.Text = Format(Now, "Long Date")
     End Sub
     Private Sub flexgrid_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles flexgrid.DoubleClick

@@ -265,6 +265,10 @@ Public Class frmsales_info
         dstask.item_stock.Clear()
     End Sub
 
+    Private Sub MainMenu_Popup(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menumainedit.Popup, Menumainsales.Popup
+        menu_popup(sender, MainMenu)
+    End Sub
+
     Private Sub Menudeletesales_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menudeletesales.Click
         If MsgBox("Delete Existing Details", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Warning") = MsgBoxResult.Yes Then
             Dim inv As New Inventorycls
@@ -463,7 +467,7 @@ Public Class frmsales_info
         frm_main.StatusBar.Panels(0).Text = "Ready"
     End Sub
 
-    Private Sub frmsales_info_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub frmsales_info_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
         lbltoday.Text = Format(Now, "Long Date")
         setdtperiod(dt)
     End Sub

@@ -67,7 +67,7 @@ Public Class frmstockmonthly_repo
 
     End Sub
 
-    Private Sub frmcashbook_repo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub frmcashbook_repo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
         lbltoday.Text = Format(Now(), "Long Date")
         setdtperiod(dts)
         setdtperiod(dtc)

@@ -275,7 +275,7 @@ Partial Public Class frmstocksummary_repo
         Accept()
     End Sub
 
-    Private Sub frmstocksummary_repo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub frmstocksummary_repo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
         ' "Long Date" follows the system's long date format.
         lbltoday.Text = Format(Now, "Long Date")
     End Sub

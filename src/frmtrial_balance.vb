@@ -90,7 +90,7 @@ Partial Public Class frmtrial_balance
 
     End Sub
 
-    Private Sub frmtrial_balance_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub frmtrial_balance_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
 
         Me.lbltoday.Text = Format(Now, "Long Date")
         setdtperiod(dt)

@@ -58,7 +58,7 @@ Public Class frmvat_repo
         flex.Rows(flex.Rows.Count - 1).StyleNew.Font = New Font("tahoma", 10, FontStyle.Bold)
     End Sub
 
-    Private Sub frmcashbook_repo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub frmcashbook_repo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
         lbltoday.Text = Format(Now, "Long Date")
         procedure.setdtperiod(dte)
         procedure.setdtperiod(dtb)

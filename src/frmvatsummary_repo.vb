@@ -39,7 +39,7 @@ Public Class frmvatsummary_repo
     ''' <summary>
     ''' Runs on every Enter of the form. The today label and both pickers are set again each time.
     ''' </summary>
-    Private Sub frmcashbook_repo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter
+    Private Sub frmcashbook_repo_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
         lbltoday.Text = Format(Now, "Long Date")
         setdtperiod(dte)
         setdtperiod(dtb)

@@ -53,6 +53,10 @@ Public Class frmvra
 
     End Sub
     'window menu
+    Private Sub MainMenu_Popup(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menufile.Popup, Menumainedit.Popup, Menumainvoucher.Popup
+        menu_popup(sender, MainMenu)
+    End Sub
+
     Private Sub Menureceipt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menureceipt.Click
         chkreceipt_Click(sender, e)
 
@@ -942,7 +946,7 @@ Public Class frmvra
 
     End Sub
 
-    Private Sub frmvra_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter
+    Private Sub frmvra_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Enter, Me.Activated
         ' The Today label is refreshed each time the form gets focus.
         lbltoday.Text = Format(Now, "Long Date")
     End Sub

@@ -166,6 +166,7 @@ Public Class AccountingJobsTests
             Dim start As New Date(If(Now.Month >= 4, Now.Year, Now.Year - 1), 4, 1)
             Assert.Equal(start, CDate(Value("select period from company")))
             Assert.Equal(start, procedure.fyear)
+            Assert.Equal(start, procedure.login_date)
 
             ' open_company recorded it in config.ini, so the list shows it; opening it from there
             ' and deleting it from the list work on that row.
@@ -253,6 +254,7 @@ Public Class AccountingJobsTests
     Public Sub ReceiptSavePrintFindModifyDelete()
         Dim v As New frmvra
         v.Show()
+        Dim shown = v.Menumainvoucher.CloneMenu()
         v.update_cmb()
         Assert.Equal("1", v.txtno.Text)
         v.flexGrid_rp.Rows.Add()
@@ -283,8 +285,10 @@ Public Class AccountingJobsTests
         Assert.Contains("Warning: Modify Existing Receipt ", dlg.Seen)
         Assert.Equal(300D, Value("select sum(credit) from cashbook where vratype='R' and vrano=1"))
         v.extract("Receipt", 1)
-        dlg.Run(Sub() Click(v, "Menudeletevoucher_Click"))
+        Assert.True(Dropped(shown, 4).Enabled)
+        dlg.Run(Sub() shown.MenuItems(4).PerformClick())
         Assert.Equal(0L, Value("select count(*) from cashbook where vratype='R'"))
+        Assert.False(Dropped(shown, 4).Enabled)
     End Sub
 
     <Fact>
@@ -366,7 +370,10 @@ Public Class AccountingJobsTests
         End Try
         Assert.True(dlg.Stopped)
         procedure.capfile_location = newfile
+        ' Its last step, after that message, closes the new file, which opens on its first day.
+        procedure.Close_company()
         Assert.Equal(New Date(2025, 4, 1), CDate(Value("select period from company")))
+        Assert.Equal(New Date(2025, 4, 1), CDate(Value("select last_date_of_entry from company")))
         Assert.Equal(0L, Value("select count(*) from cashbook"))
         Assert.Equal(500D, Value("select ob from heads where head='CASH'"))
         Assert.Equal("DB", Value("select obtype from heads where head='CASH'"))
@@ -457,9 +464,10 @@ Public Class AccountingJobsTests
         Voucher(False, 1, New Date(2024, 6, 11), "Bank", "Rent", 200)
         Dim f As New frmgledger_repo
         f.Show()
+        ' Mono raises Activated, never Enter, as the window comes up in the main window.
+        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, New Object() {EventArgs.Empty})
         ' The ledgers of a group chosen in the selection window, each from its opening balance.
         Dim choose = DirectCast(f.GetType().GetField("frm", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), frmgledger_repo_select)
-        f.update_cmb()
         f.chkgroupselect.Checked = True
         choose.lstgroup.SetItemChecked(choose.lstgroup.Items.IndexOf("Expenses (Indirect)"), True)
         Click(f, "btnpreview_Click")

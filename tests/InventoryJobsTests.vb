@@ -229,6 +229,7 @@ Public Class InventoryJobsTests
     Public Sub PurchaseModifiedThenDeleted()
         Ledgers()
         Dim frm = PurchaseForm()
+        Dim shown = frm.Menumainpurchase.CloneMenu()
         SaveBill(frm, "P1", New Object() {"Paracetamol", "B1", "31-12-2025", 10})
         frm.txtinvno.Text = "P1"
         Click(frm, "txtinvno_Validated")
@@ -246,7 +247,8 @@ Public Class InventoryJobsTests
 
         frm.txtinvno.Text = "P1"
         Click(frm, "txtinvno_Validated")
-        Assert.Single(Answering(DialogResult.Yes, Sub() Click(frm, "Menudeletepurchase_Click")))
+        Assert.True(Dropped(shown, 3).Enabled)
+        Assert.Single(Answering(DialogResult.Yes, Sub() shown.MenuItems(3).PerformClick()))
         For Each table In {"purchase_invoice", "purchase_details", "cashbook"}
             Assert.False(ac.selectsql("select * from " & table).Read(), table)
         Next

@@ -124,6 +124,7 @@ Public Class SalesTests
     <Fact>
     Public Sub SaleIsModifiedThenDeleted()
         Dim frm As frmsales_info = SavedSale()
+        Dim shown = frm.Menumainsales.CloneMenu()
         frm.txtinvno.Text = "1"
         frm.findsales("1", "S")
         Enter(frm, 4, "5")
@@ -138,7 +139,8 @@ Public Class SalesTests
         frm.txtinvno.Text = "1"
         frm.findsales("1", "S")
         Answer()
-        frm.Menudeletesales.PerformClick()
+        Assert.True(Dropped(shown, 3).Enabled)
+        shown.MenuItems(3).PerformClick()
         Assert.Equal(10D, StockOf("SOAP"))
         Assert.False(ac.selectsql("select * from cashbook where i_b_no='1'").Read())
         Assert.Equal("2", frm.txtinvno.Text)

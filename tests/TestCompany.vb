@@ -56,6 +56,15 @@ Public Module TestCompany
     End Sub
 
     ''' <summary>
+    ''' Drops down the copy of a form's menu that Mono's main window shows (made once, as the form
+    ''' opened) and returns its item at index.
+    ''' </summary>
+    Public Function Dropped(ByVal copy As MenuItem, ByVal index As Integer) As MenuItem
+        GetType(MenuItem).GetMethod("OnPopup", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(copy, New Object() {EventArgs.Empty})
+        Return copy.MenuItems(index)
+    End Function
+
+    ''' <summary>
     ''' Runs the action while a timer answers every modal window it opens (MsgBox, ShowDialog) with
     ''' the result; returns the names and captions of the windows answered.
     ''' </summary>
