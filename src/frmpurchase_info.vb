@@ -274,6 +274,7 @@ Public Class frmpurchase_info
         End If
         If MsgBox("Delete the selected Row Item Name " & flexGrid(flexGrid.Row, 0), MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Warning") = MsgBoxResult.Yes Then
             flexGrid.Rows.Remove(flexGrid.Row)
+            calculate_amt()
         End If
         ' Once no item row remains, saving and deleting are turned off in the buttons and both
         ' menus.

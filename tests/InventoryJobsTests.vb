@@ -253,6 +253,18 @@ Public Class InventoryJobsTests
     End Sub
 
     <Fact>
+    Public Sub DeletedPurchaseLineLeavesTheTotals()
+        Ledgers()
+        Dim frm = PurchaseForm()
+        SaveBill(frm, "P1", New Object() {"Paracetamol", "B1", "31-12-2025", 10}, New Object() {"Paracetamol", "B2", "31-12-2025", 5})
+        frm.txtinvno.Text = "P1"
+        Click(frm, "txtinvno_Validated")
+        frm.flexGrid.Row = 1
+        Answering(DialogResult.Yes, Sub() Click(frm, "btndelete_Click"))
+        Assert.Equal({50D, 2D, 52D}, {CDec(frm.txttotal.Text), CDec(frm.txtvat.Text), CDec(frm.txtnetamount.Text)})
+    End Sub
+
+    <Fact>
     Public Sub F1FindsTheItemByGroup()
         Ledgers()
         Dim ac As New accountcls
