@@ -410,7 +410,7 @@ Public Class frmsales_info
         If e.KeyData = Keys.F1 Then
             Dim finditem As New frmfinditem
             finditem.ShowDialog(itemchoices, groups)
-            If finditem.flex_grd.Row > 1 Then cmbname.Text = finditem.flex_grd(finditem.flex_grd.Row, 0)
+            If finditem.flex_grd.Row > 0 Then cmbname.Text = finditem.flex_grd(finditem.flex_grd.Row, 0)
         End If
         ' Ctrl+Enter opens the item master, then reloads all lists so a new item appears.
         If e.Control And e.KeyCode = Keys.Enter Then

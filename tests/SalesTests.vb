@@ -146,6 +146,19 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub F1TakesTheFirstItemListed()
+        Dim frm As frmsales_info = NewSale()
+        Dim f1 = Sub(f As Form)
+                     Dim find = DirectCast(f, frmfinditem)
+                     find.flex_grd.Row = 1
+                     find.GetType().GetMethod("flex_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(find, {find.flex_grd, New KeyEventArgs(Keys.Return)})
+                 End Sub
+        Answering(f1, Sub() frm.GetType().GetMethod("cmbname_KeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm.cmbname, New KeyEventArgs(Keys.F1)}))
+        Assert.Equal("SOAP", frm.cmbname.Text)
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub BatchDropDownFillsTheLine()
         Dim frm As frmsales_info = NewSale()
         ac.executenonquery("update item_groups set stock_type='Batch'")
