@@ -74,6 +74,7 @@ ext:
             cmbsales.Items.Add(dstask.group_ledger(i).Item("name"))
             cmbsales_ret.Items.Add(dstask.group_ledger(i).Item("name"))
         Next
+        dstask.group_ledger.Clear()
         updatelst()
         ' New groups default to "None", one of the three fixed stock modes.
         cmbstock.Text = "None"

@@ -157,6 +157,14 @@ Public Class InventoryJobsTests
     End Sub
 
     <Fact>
+    Public Sub GroupsFormLeavesNoSalesHeadsAmongThePurchaseParties()
+        Ledgers()
+        Call New accountcls().executenonquery("INSERT into heads (head,ob,obtype,group_name) VALUES ('Sales A/c',0,'CR','SALES')")
+        Click(New frmItem_groups, "Item_unit_Load")
+        Assert.Equal(New Object() {"Medi Distributors"}, PurchaseForm().cmbtype.Items.Cast(Of Object).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub InventoryHubOpensItsScreens()
         Dim hub As New frminventry_info
         Dim opened = Answering(DialogResult.Cancel, Sub()
