@@ -360,6 +360,13 @@ Public Class InventoryJobsTests
         frm.btnextract_Click(frm, EventArgs.Empty)
         Assert.Equal({"Paracetamol", "P1", "10", "100"}, Cells(frm.flex_party, 1, 0, 2, 4, 6))
         Assert.Equal({"Paracetamol", "R1", "3", "30"}, Cells(frm.flex_party, 2, 0, 2, 4, 6))
+        ' Its print values each line at quantity times cost, totals that, and has no VAT columns.
+        Dim printed As New List(Of String)
+        Answering(Sub(f)
+                      printed.AddRange(CType(f, frmpreview).C1preview.Document.Pages.SelectMany(Function(p) p.Select(Function(i) i.Text)))
+                      f.DialogResult = DialogResult.Cancel
+                  End Sub, Sub() frm.print_repo())
+        Assert.EndsWith("|Rate|Amount|10-06-2024|Purchase|P1|Paracetamol|B1|10.00|10.00|100.00|10-06-2024|Purchase Return|R1|Paracetamol|B1|3.00|10.00|30.00|Total|||||||130.00", String.Join("|", printed))
 
         ' Item-wise: each line with its batch.
         frm.chkindledger.Checked = True
