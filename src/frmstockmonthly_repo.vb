@@ -137,6 +137,7 @@ Public Class frmstockmonthly_repo
                 dr("ovalue") = monthtable.Rows(count).Item("ovalue")
                 dr("bqty") = monthtable.Rows(count).Item("bqty")
                 dr("month") = monthtable.Rows(count).Item("month")
+                dr("brate") = monthtable.Rows(count).Item("brate")
                 dr("amount") = monthtable.Rows(count).Item("amount")
                 monthrepo_table.Rows.Add(dr)
             Next
@@ -159,6 +160,7 @@ Public Class frmstockmonthly_repo
                     dr("ivalue") = y
                     dr("ovalue") = z
                     dr("bqty") = monthtable.Rows(count).Item("bqty")
+                    dr("brate") = monthtable.Rows(count).Item("brate")
                     dr("amount") = monthtable.Rows(count).Item("amount")
                     monthrepo_table.Rows.Add(dr)
                     sum_iqty = 0

@@ -327,12 +327,16 @@ Public Class InventoryJobsTests
         Assert.Equal(14, frm.flex.Rows.Count)
         Assert.Equal("June", frm.flex(4, 0))
         Assert.Equal({"10", "3", "7", "84"}, Cells(frm.flex, 4, 1, 3, 5, 6))
+        ' The print carries the rate of each month and quarter.
+        Dim print = Sub() Answering(DialogResult.Cancel, Sub() frm.GetType().GetMethod("print_repo", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing))
+        print()
+        Assert.Equal("June|7|12|84", Written("select particular, bqty, brate, bvalue from Monthwisestock_repo")(3))
         ' Quarterly: the first quarter closes with June's balance.
         frm.chkmonthly.Checked = True
         Assert.Equal(6, frm.flex.Rows.Count)
         Assert.Equal({"Apr-Jun", "10", "3", "7", "84"}, Cells(frm.flex, 2, 0, 1, 3, 5, 6))
-        Answering(DialogResult.Cancel, Sub() frm.GetType().GetMethod("print_repo", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing))
-        Assert.Equal("Apr-Jun|10|3|7|84", Written("select particular, iqty, oqty, bqty, bvalue from Monthwisestock_repo")(1))
+        print()
+        Assert.Equal("Apr-Jun|10|3|7|12|84", Written("select particular, iqty, oqty, bqty, brate, bvalue from Monthwisestock_repo")(1))
         ' The quarter's row opens the item's invoices of April to June.
         frm.flex.Row = 2
         Click(frm, "flex_DoubleClick")
