@@ -157,6 +157,14 @@ Public Class InventoryJobsTests
     End Sub
 
     <Fact>
+    Public Sub GroupsFormLeavesNoSalesHeadsAmongThePurchaseParties()
+        Ledgers()
+        Call New accountcls().executenonquery("INSERT into heads (head,ob,obtype,group_name) VALUES ('Sales A/c',0,'CR','SALES')")
+        Click(New frmItem_groups, "Item_unit_Load")
+        Assert.Equal(New Object() {"Medi Distributors"}, PurchaseForm().cmbtype.Items.Cast(Of Object).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub InventoryHubOpensItsScreens()
         Dim hub As New frminventry_info
         Dim opened = Answering(DialogResult.Cancel, Sub()
@@ -255,6 +263,18 @@ Public Class InventoryJobsTests
     End Sub
 
     <Fact>
+    Public Sub DeletedPurchaseLineLeavesTheTotals()
+        Ledgers()
+        Dim frm = PurchaseForm()
+        SaveBill(frm, "P1", New Object() {"Paracetamol", "B1", "31-12-2025", 10}, New Object() {"Paracetamol", "B2", "31-12-2025", 5})
+        frm.txtinvno.Text = "P1"
+        Click(frm, "txtinvno_Validated")
+        frm.flexGrid.Row = 1
+        Answering(DialogResult.Yes, Sub() Click(frm, "btndelete_Click"))
+        Assert.Equal({50D, 2D, 52D}, {CDec(frm.txttotal.Text), CDec(frm.txtvat.Text), CDec(frm.txtnetamount.Text)})
+    End Sub
+
+    <Fact>
     Public Sub F1FindsTheItemByGroup()
         Ledgers()
         Dim ac As New accountcls
@@ -309,12 +329,16 @@ Public Class InventoryJobsTests
         Assert.Equal(14, frm.flex.Rows.Count)
         Assert.Equal("June", frm.flex(4, 0))
         Assert.Equal({"10", "3", "7", "84"}, Cells(frm.flex, 4, 1, 3, 5, 6))
+        ' The print carries the rate of each month and quarter.
+        Dim print = Sub() Answering(DialogResult.Cancel, Sub() frm.GetType().GetMethod("print_repo", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing))
+        print()
+        Assert.Equal("June|7|12|84", Written("select particular, bqty, brate, bvalue from Monthwisestock_repo")(3))
         ' Quarterly: the first quarter closes with June's balance.
         frm.chkmonthly.Checked = True
         Assert.Equal(6, frm.flex.Rows.Count)
         Assert.Equal({"Apr-Jun", "10", "3", "7", "84"}, Cells(frm.flex, 2, 0, 1, 3, 5, 6))
-        Answering(DialogResult.Cancel, Sub() frm.GetType().GetMethod("print_repo", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing))
-        Assert.Equal("Apr-Jun|10|3|7|84", Written("select particular, iqty, oqty, bqty, bvalue from Monthwisestock_repo")(1))
+        print()
+        Assert.Equal("Apr-Jun|10|3|7|12|84", Written("select particular, iqty, oqty, bqty, brate, bvalue from Monthwisestock_repo")(1))
         ' The quarter's row opens the item's invoices of April to June.
         frm.flex.Row = 2
         Click(frm, "flex_DoubleClick")
@@ -342,6 +366,13 @@ Public Class InventoryJobsTests
         frm.btnextract_Click(frm, EventArgs.Empty)
         Assert.Equal({"Paracetamol", "P1", "10", "100"}, Cells(frm.flex_party, 1, 0, 2, 4, 6))
         Assert.Equal({"Paracetamol", "R1", "3", "30"}, Cells(frm.flex_party, 2, 0, 2, 4, 6))
+        ' Its print values each line at quantity times cost, totals that, and has no VAT columns.
+        Dim printed As New List(Of String)
+        Answering(Sub(f)
+                      printed.AddRange(CType(f, frmpreview).C1preview.Document.Pages.SelectMany(Function(p) p.Select(Function(i) i.Text)))
+                      f.DialogResult = DialogResult.Cancel
+                  End Sub, Sub() frm.print_repo())
+        Assert.EndsWith("|Rate|Amount|10-06-2024|Purchase|P1|Paracetamol|B1|10.00|10.00|100.00|10-06-2024|Purchase Return|R1|Paracetamol|B1|3.00|10.00|30.00|Total|||||||130.00", String.Join("|", printed))
 
         ' Item-wise: each line with its batch.
         frm.chkindledger.Checked = True
