@@ -257,12 +257,67 @@ Public Class frmsales_info
             If Not inv.sales_save(Me, oldtran_date, modify) Then
                 MsgBox("Sales details Not Saved", MsgBoxStyle.Question, "Message")
             Else
+                ' Printed before newbill, which blanks the bill that printing reads.
+                print_bill()
                 newbill()
                 cmbtype.Focus()
             End If
         End If
         ' sales_save leaves the shared item list filled, so it is emptied here.
         dstask.item_stock.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' When salesbillprint is set, the bill on screen is written into REPORTS.MDB's bill table and
+    ''' rendered from inventory.xml's bill report: shown when billprintpreview is set, else printed.
+    ''' </summary>
+    Private Sub print_bill()
+        Dim acc As New accountcls
+        Dim dr As OleDb.OleDbDataReader = acc.selectsql("select * from defaults")
+        dr.Read()
+        Dim print As Boolean = dr("salesbillprint")
+        Dim preview As Boolean = dr("billprintpreview")
+        dr.Close()
+        If print = False Then Exit Sub
+        Dim ws As New frmStatus
+        ws.Show("Please Wait Opening Report")
+        Dim companyname As String = ""
+        Dim addressline As String = ""
+        dr = acc.selectsql("select * from company")
+        If dr.Read() Then
+            companyname = dr("name") & ""
+            addressline = dr("address1") & ""
+            For Each col As String In New String() {"address2", "address3"}
+                If Not IsDBNull(dr(col)) Then addressline = addressline & ", " & dr(col)
+            Next
+        End If
+        dr.Close()
+        Dim inword As String = New towords().a(Val(txtnetamount.Text))
+        Dim cn As New OleDb.OleDbConnection(cinistring)
+        cn.Open()
+        Call New OleDb.OleDbCommand("delete * from bill", cn).ExecuteNonQuery()
+        For i As Integer = 0 To dstask.item_stock.Count - 1
+            Dim item As taskschema.item_stockRow = dstask.item_stock(i)
+            Dim cmd As New OleDb.OleDbCommand("insert into bill (company,address,type,party,name,billno,billdt,item,batch_no,qty,rate,discount,vat_per,amount,total,vat,other,rounded,net,inword) values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", cn)
+            For Each v As Object In New Object() {companyname, addressline, IIf(btnsales.Checked, "Sales Bill", "Sales Return"), cmbtype.Text, txtname.Text, txtinvno.Text, dt.Value.ToOADate, item.item_name, item.batch_no, item.qty, item.rate, item.discount, item.vat_per, item.amount, Val(txttotal.Text), Val(txtvat.Text), Val(txtbankcharge.Text), Val(txtrounded.Text), Val(txtnetamount.Text), inword}
+                cmd.Parameters.AddWithValue("?", v)
+            Next
+            cmd.ExecuteNonQuery()
+        Next
+        cn.Close()
+        Dim pf As New frmpreview
+        pf.C1Report.Load("inventory.xml", "bill")
+        pf.C1Report.DataSource.ConnectionString = cinistring
+        pf.C1Report.Render()
+        pf.C1preview.Document = pf.C1Report.Document
+        pf.C1preview.StartPage = 0
+        pf.C1preview.Focus()
+        If preview = True Then
+            pf.ShowDialog()
+        Else
+            pf.C1preview.Print()
+        End If
+        ws.Dispose()
     End Sub
 
     Private Sub Menudeletesales_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menudeletesales.Click

@@ -19,3 +19,7 @@ CREATE TABLE Invoice_repo (vch_date OADATE, item_name TEXT, particular TEXT, vch
   vat_per MONEY DEFAULT 0, Vat_amt MONEY DEFAULT 0, nos LONG DEFAULT 0, title TEXT);
 CREATE TABLE vra (head TEXT, particular TEXT, debit MONEY DEFAULT 0, amount MONEY DEFAULT 0, company TEXT, address TEXT,
   vrano LONG DEFAULT 0, vradt OADATE, inword TEXT, narration TEXT, type TEXT, receiptby TEXT);
+CREATE TABLE bill (company TEXT, address TEXT, type TEXT, party TEXT, name TEXT, billno TEXT, billdt OADATE, item TEXT,
+  batch_no TEXT, qty MONEY DEFAULT 0, rate MONEY DEFAULT 0, discount MONEY DEFAULT 0, vat_per MONEY DEFAULT 0,
+  amount MONEY DEFAULT 0, total MONEY DEFAULT 0, vat MONEY DEFAULT 0, other MONEY DEFAULT 0, rounded MONEY DEFAULT 0,
+  net MONEY DEFAULT 0, inword TEXT);

@@ -14,7 +14,8 @@ Public Class SalesTests
         For Each h In {"'SALES A/C','SALES'", "'VAT','Duties & Taxes'", "'BANK','Bank Accounts'", "'ROUND OFF','Expenses (Indirect)'", "'RAM','Trade Debtor'"}
             ac.executenonquery("insert into heads (head,group_name) values (" & h & ")")
         Next
-        ac.executenonquery("update defaults set bank_chrg_head='BANK', addother_head='ROUND OFF', roundamt_head='ROUND OFF'")
+        ' The template prints each saved bill, which finds no printer here.
+        ac.executenonquery("update defaults set bank_chrg_head='BANK', addother_head='ROUND OFF', roundamt_head='ROUND OFF', salesbillprint=0")
         ac.executenonquery("insert into item_groups (group_name,sales,sales_ret,purchase,purchase_ret,stock_type,show_expiredt) values ('GENERAL','SALES A/C','SALES A/C','SALES A/C','SALES A/C','Quantity',False)")
         ac.executenonquery("insert into unit_type (type,decimal_part) values ('NOS',0)")
     End Sub
@@ -61,8 +62,7 @@ Public Class SalesTests
         frm.btnadd.PerformClick()
         Enter(frm, 0, "SOAP")
         Enter(frm, 4, "3")
-        Answer()
-        frm.btnsave.PerformClick()
+        Answering(DialogResult.Yes, Sub() frm.btnsave.PerformClick())
         Return frm
     End Function
 
@@ -119,6 +119,23 @@ Public Class SalesTests
         Assert.Equal("0.5", frm.txtrounded.Text)
         Assert.Equal("32", frm.txtnetamount.Text)
         frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SavedBillIsWrittenForItsPrint()
+        ' The bill report is read from the working folder, as the program reads it from its own.
+        Environment.CurrentDirectory = ProgramFolder
+        ac.executenonquery("update defaults set salesbillprint=-1, billprintpreview=-1")
+        SavedSale().Close()
+        Dim r = New DBhandle(procedure.cinistring).selectsql("select item, qty, amount, net, inword from bill")
+        Assert.True(r.Read())
+        Assert.Equal("SOAP", r("item"))
+        Assert.Equal(3D, r("qty"))
+        Assert.Equal(30D, r("amount"))
+        Assert.Equal(32D, r("net"))
+        Assert.Equal("Thirty Two Only", r("inword"))
+        Assert.False(r.Read())
+        r.Close()
     End Sub
 
     <Fact>
