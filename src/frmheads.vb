@@ -113,6 +113,7 @@ Public Class frmheads
                 If Not answer = MsgBoxResult.Yes Then Exit Sub
                 mymessage.Show("Please Wait Saving..")
                 Addhead()
+                new_head = False
             Else
                 answer = MsgBox("Modify Existing Ledger : " & head_id, MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Message")
                 If Not answer = MsgBoxResult.Yes Then Exit Sub
@@ -340,7 +341,6 @@ Public Class frmheads
                 MsgBox("Same Head Name Found, Enter Different One", MsgBoxStyle.OKOnly + MsgBoxStyle.Question, "Message")
             End If
             txthead.SelectAll()
-            txthead.Focus()
             btnsave.Enabled = False
         End If
 
@@ -352,7 +352,6 @@ Public Class frmheads
                 MsgBox("Same Head Name Found, Enter Different One", MsgBoxStyle.OKOnly + MsgBoxStyle.Question, "Message")
             End If
             txtalias.SelectAll()
-            txtalias.Focus()
             btnsave.Enabled = False
         End If
         accounttable = Nothing

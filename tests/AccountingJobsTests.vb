@@ -214,7 +214,8 @@ Public Class AccountingJobsTests
                                                    dlg.Later(h, AddressOf h.btnsave.PerformClick)
                                                End Sub}
         dlg.Run(Sub() Click(info, "btnnew_Click"))
-        Assert.Contains("Message: Save New Ledger", dlg.Seen)
+        ' Only the confirmation: the boxes validated as the form closes find no duplicate.
+        Assert.Equal({"Message: Save New Ledger"}, dlg.Seen)
         Dim r = ac.stpr_head_find_name("Telephone")
         Assert.True(r.Read())
         Assert.Equal(1250.75D, r("ob"))
@@ -247,6 +248,24 @@ Public Class AccountingJobsTests
         dlg.Run(Sub() Click(info, "btndelete_Click"))
         Assert.Null(Value("select head from heads where head='Telephone'"))
         Assert.DoesNotContain("Telephone", Enumerable.Range(0, info.flexgrid.Rows.Count).Select(Function(i) CStr(info.flexgrid(i, 0))))
+    End Sub
+
+    <Fact>
+    Public Sub DuplicateHeadWarnedOnceWhenLeftForTheAlias()
+        Dim h As New frmheads, active As Control = Nothing
+        Dim dlg As New Dialogs With {.OnForm = Sub(f)
+                                                   h.txthead.Focus()
+                                                   h.txthead.Text = "Rent"
+                                                   dlg.Later(h, Sub()
+                                                                    h.txtalias.Focus()
+                                                                    active = h.ActiveControl
+                                                                    h.Hide()
+                                                                End Sub)
+                                               End Sub}
+        dlg.Run(Sub() h.Showdialog(True, "", ""))
+        Assert.Equal({"Message: Same Head Name Found, Enter Different One"}, dlg.Seen)
+        Assert.Same(h.txtalias, active)
+        Assert.False(h.btnsave.Enabled)
     End Sub
 
     <Fact>
