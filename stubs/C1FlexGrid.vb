@@ -676,8 +676,8 @@ Namespace Global.C1.Win.C1FlexGrid
                         [Select](_row, vc(nxt))
                     ElseIf i >= 0 AndAlso i < shown.Count - 1 Then
                         [Select](shown(i + 1), vc(0))
-                    ElseIf action = KeyActionEnum.MoveAcrossOut AndAlso Parent IsNot Nothing Then
-                        Parent.SelectNextControl(Me, True, True, True, True)
+                    ElseIf action = KeyActionEnum.MoveAcrossOut AndAlso FindForm() IsNot Nothing Then
+                        FindForm().SelectNextControl(Me, True, True, True, True)
                     End If
             End Select
         End Sub

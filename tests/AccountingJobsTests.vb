@@ -307,6 +307,22 @@ Public Class AccountingJobsTests
     End Sub
 
     <Fact>
+    Public Sub EnterOnTheLastAmountGoesOnToAdd()
+        Dim v As New frmvra
+        v.Show()
+        v.update_cmb()
+        v.flexGrid_rp.Rows.Add()
+        v.flexGrid_rp(1, 0) = "Sales"
+        v.flexGrid_rp.StartEditing(1, 1)
+        v.flexGrid_rp.Editor.Text = "250"
+        Dim ed = v.flexGrid_rp.Editor
+        ed.GetType().GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ed, New Object() {New KeyEventArgs(Keys.Enter)})
+        ' The next control in the form's tab order, not the voucher number that would reload the voucher.
+        Assert.Same(v.btnadd, v.ActiveControl)
+        Assert.Equal(250D, CDec(v.flexGrid_rp(1, 1)))
+    End Sub
+
+    <Fact>
     Public Sub PaymentByBankAndJournal()
         Dim v As New frmvra
         v.Show()
