@@ -18,7 +18,8 @@ Partial Public Class frmtrial_balance
         Dim obj As New accountcls
         ' The day after the chosen date is passed here; extract_group passes the same, so change
         ' both together.
-        dstask = obj.trial_balance(dt.Value.AddDays(1), chkinclude)
+        dstask.trial_balance.Clear()
+        dstask.trial_balance.Merge(obj.trial_balance(dt.Value.AddDays(1), chkinclude).trial_balance)
         obj = Nothing
         updatelistview()
     End Sub

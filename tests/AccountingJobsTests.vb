@@ -507,10 +507,15 @@ Public Class AccountingJobsTests
         dlg.Run(Sub() Click(f, "Menupreview_Click"))
         Assert.Equal(3L, Value("select count(*) from GLPRINT", procedure.cinistring))
 
-        ' Reconcile: the bank's postings are listed; the receipt is dated by the bank and saved.
+        ' Reconcile, after a trial balance: the bank's postings are listed in the grid; the receipt
+        ' is dated by the bank and saved.
+        Dim tb As New frmtrial_balance
+        tb.Show()
+        tb.extract()
         f.cmbselect.Text = "Bank"
         Click(f, "btnbankreconcile_Click")
         Assert.Equal(2, dstask.GLPRINT.Count)
+        Assert.Equal(2, f.BindingContext(f.DataGridrec.DataSource, f.DataGridrec.DataMember).Count)
         Assert.Equal("1,300.00 DB", f.txtcompanybalance.Text)
         dstask.GLPRINT(0).recdate = New Date(2024, 6, 12)
         Click(f, "DataGridrec_Validated")
