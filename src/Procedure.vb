@@ -515,7 +515,7 @@ Module procedure
             End If
         Next
         'Checking Company Name In the MetaData
-        If cmpname.Substring(0, compared_string.Length) = compared_string Then
+        If Left(cmpname, compared_string.Length) = compared_string Then
             Return True
         End If
 

@@ -165,6 +165,13 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub RegistrationOfACompanyWithoutANameRefusesAnInvalidEntry()
+        ' A new company has no name until Settings gives it one; an entry that is not a registration
+        ' is refused as for a named company.
+        Assert.False(procedure.checkvalidity("", New String("x"c, 40)))
+    End Sub
+
+    <Fact>
     Public Sub RegistrationRefusesAZipWithoutTheRegistrationEntry()
         Dim file As String = Path.GetTempFileName()
         Using z As ZipFile = ZipFile.Create(file)
