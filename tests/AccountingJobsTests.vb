@@ -215,7 +215,8 @@ Public Class AccountingJobsTests
                                                    dlg.Later(h, AddressOf h.btnsave.PerformClick)
                                                End Sub}
         dlg.Run(Sub() Click(info, "btnnew_Click"))
-        Assert.Contains("Message: Save New Ledger", dlg.Seen)
+        ' Only the confirmation: the boxes validated as the form closes find no duplicate.
+        Assert.Equal({"Message: Save New Ledger"}, dlg.Seen)
         Dim r = ac.stpr_head_find_name("Telephone")
         Assert.True(r.Read())
         Assert.Equal(1250.75D, r("ob"))
@@ -248,6 +249,24 @@ Public Class AccountingJobsTests
         dlg.Run(Sub() Click(info, "btndelete_Click"))
         Assert.Null(Value("select head from heads where head='Telephone'"))
         Assert.DoesNotContain("Telephone", Enumerable.Range(0, info.flexgrid.Rows.Count).Select(Function(i) CStr(info.flexgrid(i, 0))))
+    End Sub
+
+    <Fact>
+    Public Sub DuplicateHeadWarnedOnceWhenLeftForTheAlias()
+        Dim h As New frmheads, active As Control = Nothing
+        Dim dlg As New Dialogs With {.OnForm = Sub(f)
+                                                   h.txthead.Focus()
+                                                   h.txthead.Text = "Rent"
+                                                   dlg.Later(h, Sub()
+                                                                    h.txtalias.Focus()
+                                                                    active = h.ActiveControl
+                                                                    h.Hide()
+                                                                End Sub)
+                                               End Sub}
+        dlg.Run(Sub() h.Showdialog(True, "", ""))
+        Assert.Equal({"Message: Same Head Name Found, Enter Different One"}, dlg.Seen)
+        Assert.Same(h.txtalias, active)
+        Assert.False(h.btnsave.Enabled)
     End Sub
 
     <Fact>
@@ -289,6 +308,22 @@ Public Class AccountingJobsTests
         dlg.Run(Sub() shown.MenuItems(4).PerformClick())
         Assert.Equal(0L, Value("select count(*) from cashbook where vratype='R'"))
         Assert.False(Dropped(shown, 4).Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub EnterOnTheLastAmountGoesOnToAdd()
+        Dim v As New frmvra
+        v.Show()
+        v.update_cmb()
+        v.flexGrid_rp.Rows.Add()
+        v.flexGrid_rp(1, 0) = "Sales"
+        v.flexGrid_rp.StartEditing(1, 1)
+        v.flexGrid_rp.Editor.Text = "250"
+        Dim ed = v.flexGrid_rp.Editor
+        ed.GetType().GetMethod("OnKeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ed, New Object() {New KeyEventArgs(Keys.Enter)})
+        ' The next control in the form's tab order, not the voucher number that would reload the voucher.
+        Assert.Same(v.btnadd, v.ActiveControl)
+        Assert.Equal(250D, CDec(v.flexGrid_rp(1, 1)))
     End Sub
 
     <Fact>
@@ -480,10 +515,15 @@ Public Class AccountingJobsTests
         dlg.Run(Sub() Click(f, "Menupreview_Click"))
         Assert.Equal(3L, Value("select count(*) from GLPRINT", procedure.cinistring))
 
-        ' Reconcile: the bank's postings are listed; the receipt is dated by the bank and saved.
+        ' Reconcile, after a trial balance: the bank's postings are listed in the grid; the receipt
+        ' is dated by the bank and saved.
+        Dim tb As New frmtrial_balance
+        tb.Show()
+        tb.extract()
         f.cmbselect.Text = "Bank"
         Click(f, "btnbankreconcile_Click")
         Assert.Equal(2, dstask.GLPRINT.Count)
+        Assert.Equal(2, f.BindingContext(f.DataGridrec.DataSource, f.DataGridrec.DataMember).Count)
         Assert.Equal("1,300.00 DB", f.txtcompanybalance.Text)
         dstask.GLPRINT(0).recdate = New Date(2024, 6, 12)
         Click(f, "DataGridrec_Validated")
