@@ -166,25 +166,29 @@ Public Class frmfinancial_year_change
         tst = tic.extract_stock_summary(True)
         tic = Nothing
         ProgressBar1.Value = 75
-        Ap.executenonquery("delete all * from Purchase_details")
-        Ap.executenonquery("delete all * from Purchase_invoice")
-        Ap.executenonquery("delete all * from sales_details")
-        Ap.executenonquery("delete all * from sales_invoice")
         Dim invc As New Inventorycls
         Dim rst As OleDb.OleDbDataReader
         Dim batch_no As String, batch_dt As Date
+        ' The expiry dates are read from Purchase_invoice before it is deleted below.
         For i As Integer = 0 To tst.Rows.Count - 1
             If tst.Rows(i).Item("qty") > 0 And tst.Rows(i).Item("stock_type") = "Batch" Then
                 rst = invc.stpr_getexpire_date(tst.Rows(i).Item("name"), tst.Rows(i).Item("batch_no"), tst.Rows(i).Item("mrp"))
                 If rst.Read Then
                     If IsDBNull(rst.Item("batch_dt")) = False Then
-                        batch_dt = CDate(rst.Item("batch_dt"))
+                        tst.Rows(i).Item("batch_dt") = CDate(rst.Item("batch_dt"))
                     End If
                 End If
                 rst.Close()
                 rst = Nothing
 
             End If
+        Next
+        Ap.executenonquery("delete all * from Purchase_details")
+        Ap.executenonquery("delete all * from Purchase_invoice")
+        Ap.executenonquery("delete all * from sales_details")
+        Ap.executenonquery("delete all * from sales_invoice")
+        For i As Integer = 0 To tst.Rows.Count - 1
+            If IsDBNull(tst.Rows(i).Item("batch_dt")) = False Then batch_dt = tst.Rows(i).Item("batch_dt")
             ' "None" items keep only a value on the item, while "Quantity" and "Batch" items are
             ' rebuilt as type 'O' purchase rows; any other stock_type is skipped.
             If tst.Rows(i).Item("stock_type") = "None" Then

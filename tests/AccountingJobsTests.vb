@@ -341,6 +341,10 @@ Public Class AccountingJobsTests
         ac.executenonquery("update defaults set capitalob=50")
         Voucher(True, 1, New Date(2024, 6, 10), "CASH", "Sales", 500)
         Voucher(False, 1, New Date(2024, 7, 1), "Bank", "Rent", 200)
+        ' Opening stock of batch B1, expiring on 31 December 2025.
+        ac.executenonquery("insert into item_groups (group_name,stock_type) values ('Medicines','Batch')")
+        ac.executenonquery("insert into items (name,gpname) values ('Paracetamol','Medicines')")
+        ac.executenonquery("insert into purchase_invoice (type,item,qty,mrp,lc,batch_no,batch_dt) values ('O','Paracetamol',5,12,10,'B1'," & New Date(2025, 12, 31).ToOADate & ")")
         procedure.login_date = New Date(2025, 3, 31)
         ' The profit and loss window was looked at this year, which limits its date to the year.
         Dim pl = procedure.frm_main.frm_pandl
@@ -374,6 +378,7 @@ Public Class AccountingJobsTests
         Assert.Equal(0D, Value("select ob from heads where head='Sales'"))
         Assert.Equal(350D, Value("select capitalob from defaults"))
         Assert.True(TrialBalanceAgrees(New Date(2025, 4, 1)))
+        Assert.Equal(New Date(2025, 12, 31), CDate(Value("select batch_dt from purchase_invoice where batch_no='B1'")))
         ' The year that was closed keeps its postings.
         procedure.capfile_location = company
         Assert.Equal(3L, Value("select count(*) from cashbook"))
