@@ -456,7 +456,7 @@ Module procedure
             If bkpfileName = "Long Date with .bkp extention" Then
                 bkpfileName = Format(Now, "dd-MMMM-yyyy")
             Else
-                bkpfileName = Right(capfile_location, Len(capfile_location) - (InStrRev(capfile_location, "\")))
+                bkpfileName = IO.Path.GetFileName(Replace(capfile_location, "\", "/"))
             End If
 
             If IO.Directory.Exists(bkp_dir) = False Then
@@ -470,7 +470,7 @@ Module procedure
             End If
 
             Try
-                bkpfileName = bkp_dir & bkpfileName & ".zip"
+                bkpfileName = IO.Path.Combine(bkp_dir, bkpfileName & ".zip")
                 Dim bfile As New C1ZipFile()
                 bfile.Create(bkpfileName)
                 bfile.Open(bkpfileName)

@@ -67,11 +67,19 @@ Public Class ReportTests
 
     <Fact>
     Public Sub BackupNowZipsTheCompanyFileUnderTheDate()
-        Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString()) & "/"
-        Directory.CreateDirectory(folder)
+        ' The folder as a folder browser gives it, without a separator at its end.
+        Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())).FullName
         Call New accountcls().executenonquery("update Propertyes set backupdir='" & folder & "'")
         Answering(AddressOf Yes, Sub() procedure.backup(True))
-        AssertZipHoldsCompany(folder & Format(Now, "dd-MMMM-yyyy") & ".zip")
+        AssertZipHoldsCompany(Path.Combine(folder, Format(Now, "dd-MMMM-yyyy") & ".zip"))
+    End Sub
+
+    <Fact>
+    Public Sub BackupNowZipsTheCompanyFileUnderItsName()
+        Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())).FullName
+        Call New accountcls().executenonquery("update Propertyes set backupdir='" & folder & "', backupfile='Company File Name'")
+        Answering(AddressOf Yes, Sub() procedure.backup(True))
+        AssertZipHoldsCompany(Path.Combine(folder, Path.GetFileName(company) & ".zip"))
     End Sub
 
     ''' <summary>The company's name and TIN, a local sale of 1000 at 4% and a local purchase of 1000 at 12.5% on 10 May 2024.</summary>
