@@ -156,24 +156,16 @@ Public Class clsmodules
 End Class
 
 Public Class FolderBrowser
-    Inherits System.Windows.Forms.Design.FolderNameEditor
 
-    ' Invokes the dialog
+    ' Invokes the dialog; returns the chosen folder, or "" when cancelled
     Public Shared Function ShowDialog() As String
-        ' FolderNameEditor.FolderBrowser is a protected nested class, so it can only be created
-        ' from a subclass; that is why this class inherits FolderNameEditor.
         Dim FolderBrowserDlg As New _
-            System.Windows.Forms.Design.FolderNameEditor.FolderBrowser
+            System.Windows.Forms.FolderBrowserDialog
         
         FolderBrowserDlg.Description = "Select a Directory to Scan"
-        ' Only real file system folders can be chosen, not virtual shell folders.
-        FolderBrowserDlg.Style = _
-            FolderBrowserStyles.RestrictToFilesystem
 
-        ' The dialog result is not checked; the method returns whatever DirectoryPath holds after
-        ' the dialog closes.
-        FolderBrowserDlg.ShowDialog()
-        Return FolderBrowserDlg.DirectoryPath
+        If FolderBrowserDlg.ShowDialog() <> DialogResult.OK Then Return ""
+        Return FolderBrowserDlg.SelectedPath
 
     End Function
 End Class

@@ -82,6 +82,14 @@ Public Class ReportTests
         AssertZipHoldsCompany(Path.Combine(folder, Path.GetFileName(company) & ".zip"))
     End Sub
 
+    <Fact>
+    Public Sub BackupFolderBrowseCancelledKeepsTheFolder()
+        Dim frm As New frmproperty
+        frm.txtdirectory.Text = Path.GetTempPath()
+        TestCompany.Answering(DialogResult.Cancel, Sub() Click(frm, "btnbackupbrowse_Click"))
+        Assert.Equal(Path.GetTempPath(), frm.txtdirectory.Text)
+    End Sub
+
     ''' <summary>The company's name and TIN, a local sale of 1000 at 4% and a local purchase of 1000 at 12.5% on 10 May 2024.</summary>
     Private Shared Sub Bills()
         Dim ac As New accountcls
