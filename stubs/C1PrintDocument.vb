@@ -125,9 +125,10 @@ Namespace Global.C1.C1PrintDocument
             y += h
         End Sub
 
-        ' Draws page index with its header; g is in units of 1/96 inch.
+        ' Draws page index with its header; g is in units of 1/96 inch. NoClip: Mono's printer graphics
+        ' drop a line whose height does not fit the rectangle measured on the screen.
         Public Sub DrawPage(ByVal g As Graphics, ByVal index As Integer)
-            Dim sf As New StringFormat
+            Dim sf As New StringFormat(StringFormatFlags.NoClip)
             If PageHeader.Height > 0 AndAlso PageHeader.RenderText.Text <> "" Then
                 Dim t As String = PageHeader.RenderText.Text.Replace("[@@PageNo@@]", CStr(index + 1)).Replace("[@@PageCount@@]", CStr(Pages.Count))
                 sf.Alignment = Aligned(PageHeader.RenderText.Style.TextAlignHorz)
