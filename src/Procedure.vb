@@ -317,7 +317,8 @@ Module procedure
         If cbo.Text = "" Then Exit Sub
         Dim found, done As Boolean
         If e.KeyCode = 8 Then cbo.Text = Mid(cbo.Text, 1, Len(cbo.Text) - 1)
-        If e.KeyCode = 37 Or e.KeyCode = 39 Or e.KeyCode = 38 Or e.KeyCode = 40 Or e.KeyCode = 33 Or e.KeyCode = 34 Or e.KeyCode = 36 Or e.KeyCode = 35 Then Exit Sub
+        ' The arrow and paging keys, and Shift, Ctrl and Alt (16-18), which would complete the text again.
+        If e.KeyCode = 37 Or e.KeyCode = 39 Or e.KeyCode = 38 Or e.KeyCode = 40 Or e.KeyCode = 33 Or e.KeyCode = 34 Or e.KeyCode = 36 Or e.KeyCode = 35 Or e.KeyCode = 16 Or e.KeyCode = 17 Or e.KeyCode = 18 Then Exit Sub
         found = False
         Dim m_strFind, strComplete As String
         Dim index As Integer

@@ -7,7 +7,7 @@ CREATE TABLE Company (name TEXT COLLATE NOCASE, mail_name TEXT COLLATE NOCASE, a
   address2 TEXT COLLATE NOCASE, address3 TEXT COLLATE NOCASE, tin_no TEXT COLLATE NOCASE, it_no TEXT COLLATE NOCASE,
   phone TEXT COLLATE NOCASE, email TEXT COLLATE NOCASE, period OADATE, last_date_of_entry OADATE,
   hide_Company YESNO DEFAULT 0, Backup_before_open YESNO DEFAULT 0, adminpassword TEXT, company_meta TEXT);
-INSERT INTO Company (period, last_date_of_entry) VALUES (45383, 45383); -- 1 April 2024
+INSERT INTO Company (name, period, last_date_of_entry) VALUES ('', 45383, 45383); -- 1 April 2024, no name until Company Info is saved
 
 CREATE TABLE Propertyes (backupdir TEXT, backupfile TEXT, Frequency LONG DEFAULT 0, autobackup YESNO DEFAULT 0,
   compresebackup YESNO DEFAULT 0, lst_bkp_date OADATE, lst_compac_date OADATE);

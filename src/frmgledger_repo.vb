@@ -138,7 +138,9 @@ Public Class frmgledger_repo
         Dim ac_pr As New accountcls
 
         ' Cleared once, before all the loops below, because every getledger call receives and
-        ' returns the same dstask.
+        ' returns the same dstask. The reconcile grid is unbound meanwhile: Mono's DataGrid, left
+        ' bound to a list that empties and refills, no longer moves its current cell.
+        DataGridrec.DataSource = Nothing
         dstask.GLPRINT.Clear()
 
         If chkindledger.Checked = print Then
@@ -174,8 +176,9 @@ Public Class frmgledger_repo
             Next
         End If
         ac_pr = Nothing
-        ' The reconcile grid is bound to GLPRINT in Load, so the list views are only refilled when
-        ' the panel is hidden.
+        DataGridrec.DataSource = dstask.GLPRINT
+        ' The reconcile grid shows GLPRINT, so the list views are only refilled when the panel is
+        ' hidden.
         If pnlreconcile.Visible = False Then lstviewupdate()
         btnpreview.Focus()
     End Sub

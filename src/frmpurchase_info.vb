@@ -517,6 +517,8 @@ Public Class frmpurchase_info
     End Sub
     Private Sub cmbtype_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbtype.KeyPress
         If e.KeyChar = ChrW(13) Then
+            ' Handled, or Mono's ComboBox drops the chosen party after the Enter.
+            e.Handled = True
             txtinvno.Focus()
         End If
     End Sub

@@ -506,6 +506,8 @@ Public Class frmsales_info
     ''' </summary>
     Private Sub header_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbtype.KeyPress, txtinvno.KeyPress, txtrefno.KeyPress, dt.KeyPress, txtname.KeyPress, txtadd1.KeyPress, txtadd2.KeyPress, txtadd3.KeyPress
         If e.KeyChar = ChrW(13) Then
+            ' Handled, or Mono's ComboBox drops the chosen party after the Enter.
+            e.Handled = True
             If sender Is txtadd3 Then btnadd.Focus() Else pnldetails.SelectNextControl(sender, True, True, False, False)
         End If
     End Sub

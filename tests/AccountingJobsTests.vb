@@ -530,7 +530,11 @@ Public Class AccountingJobsTests
         Assert.Equal(2, dstask.GLPRINT.Count)
         Assert.Equal(2, f.BindingContext(f.DataGridrec.DataSource, f.DataGridrec.DataMember).Count)
         Assert.Equal("1,300.00 DB", f.txtcompanybalance.Text)
-        dstask.GLPRINT(0).recdate = New Date(2024, 6, 12)
+        ' The receipt's Bank Date is typed into its cell; moving to the next row commits it.
+        f.DataGridrec.CurrentCell = New DataGridCell(0, 3)
+        Typed(DirectCast(f.DataGridrec.TableStyles(0).GridColumnStyles(3), DataGridTextBoxColumn).TextBox, "12-06-2024")
+        f.DataGridrec.CurrentCell = New DataGridCell(1, 3)
+        Assert.Equal(New Date(2024, 6, 12), dstask.GLPRINT(0).recdate)
         Click(f, "DataGridrec_Validated")
         Assert.Equal("200.00", f.txtbnreflected_credit.Text)
         dlg.Run(Sub() Click(f, "btnreconcile_save_Click"))

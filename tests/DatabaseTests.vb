@@ -15,6 +15,8 @@ Public Class DatabaseTests
         Assert.True(r.Read())
         Assert.Equal(New Date(2024, 4, 1), r("period"))
         Assert.Equal(False, r("hide_Company"))
+        ' No name until Company Info is saved: the year change compares it as text.
+        Assert.Equal("", r("name"))
         r.Close()
     End Sub
 

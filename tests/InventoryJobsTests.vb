@@ -178,7 +178,11 @@ Public Class InventoryJobsTests
     <Fact>
     Public Sub PurchaseSavesAndFindsBack()
         Ledgers()
+        Call New accountcls().executenonquery("INSERT into heads (head,ob,obtype,group_name) VALUES ('Mark Agencies',0,'CR','Trade Creditor')")
         Dim frm = PurchaseForm()
+        ' The supplier is typed, capitals and all, and Enter moves on.
+        frm.cmbtype.Text = ""
+        Typed(frm.cmbtype, "Medi Distributors")
         Assert.Equal("Medi Distributors", frm.cmbtype.Text)
         Dim asked = SaveBill(frm, "P1", New Object() {"Paracetamol", "B1", "31-12-2025", 10})
         Assert.Single(asked)

@@ -58,7 +58,10 @@ Public Class SalesTests
     ''' <summary>Bill 1 to RAM: 3 SOAP at 10 with 5% VAT, saved.</summary>
     Private Function SavedSale() As frmsales_info
         Dim frm As frmsales_info = NewSale()
-        frm.cmbtype.Text = "RAM"
+        frm.cmbtype.Text = ""
+        Typed(frm.cmbtype, "RAM")
+        ' On to Add, as Enter through the rest of the header goes.
+        frm.btnadd.Focus()
         frm.btnadd.PerformClick()
         Enter(frm, 0, "SOAP")
         Enter(frm, 4, "3")

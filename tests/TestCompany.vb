@@ -65,6 +65,27 @@ Public Module TestCompany
     End Function
 
     ''' <summary>
+    ''' Types the text into the control as the keyboard does (Shift held for capitals), then Enter,
+    ''' whose key-up goes to the control that the form's Enter moves on to.
+    ''' </summary>
+    Public Sub Typed(ByVal target As Control, ByVal text As String)
+        For Each ch As Char In text
+            If Char.IsUpper(ch) Then Key(target, &H100, 16)
+            Key(target, &H100, AscW(Char.ToUpper(ch)))
+            Key(target, &H102, AscW(ch))
+            Key(target, &H101, AscW(Char.ToUpper(ch)))
+            If Char.IsUpper(ch) Then Key(target, &H101, 16)
+        Next
+        Key(target, &H100, 13)
+        Key(target, &H102, 13)
+    End Sub
+
+    ''' <summary>One key message (WM_KEYDOWN, WM_CHAR, WM_KEYUP) through the control's WndProc.</summary>
+    Private Sub Key(ByVal target As Control, ByVal msg As Integer, ByVal code As Integer)
+        GetType(Control).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, New Object() {Message.Create(target.Handle, msg, New IntPtr(code), IntPtr.Zero)})
+    End Sub
+
+    ''' <summary>
     ''' Runs the action while a timer answers every modal window it opens (MsgBox, ShowDialog) with
     ''' the result; returns the names and captions of the windows answered.
     ''' </summary>
