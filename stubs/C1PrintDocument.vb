@@ -125,10 +125,9 @@ Namespace Global.C1.C1PrintDocument
             y += h
         End Sub
 
-        ' Draws page index with its header; g is in units of 1/96 inch. NoClip: Mono's printer graphics
-        ' drop a line whose height does not fit the rectangle measured on the screen.
+        ' Draws page index with its header; g is in units of 1/96 inch.
         Public Sub DrawPage(ByVal g As Graphics, ByVal index As Integer)
-            Dim sf As New StringFormat(StringFormatFlags.NoClip)
+            Dim sf As New StringFormat
             If PageHeader.Height > 0 AndAlso PageHeader.RenderText.Text <> "" Then
                 Dim t As String = PageHeader.RenderText.Text.Replace("[@@PageNo@@]", CStr(index + 1)).Replace("[@@PageCount@@]", CStr(Pages.Count))
                 sf.Alignment = Aligned(PageHeader.RenderText.Style.TextAlignHorz)
@@ -154,8 +153,9 @@ Namespace Global.C1.C1PrintDocument
 
         Protected Overrides Sub OnPrintPage(ByVal e As System.Drawing.Printing.PrintPageEventArgs)
             MyBase.OnPrintPage(e)
-            e.Graphics.PageUnit = GraphicsUnit.Pixel
-            e.Graphics.ScaleTransform(e.Graphics.DpiX / 96, e.Graphics.DpiY / 96)
+            ' Points, 72 an inch: Mono's printer graphics place text by the page unit and not by DpiX.
+            e.Graphics.PageUnit = GraphicsUnit.Point
+            e.Graphics.ScaleTransform(72 / 96, 72 / 96)
             DrawPage(e.Graphics, printIndex)
             printIndex += 1
             e.HasMorePages = printIndex < Pages.Count
