@@ -83,6 +83,7 @@ Public Class frmaccount_info
                 ' False and the name from column 0 select the existing ledger; the grid reloads
                 ' after Showdialog returns.
                 head.Showdialog(False, CStr(flexgrid(flexgrid.Row, 0)), "")
+                head.Dispose()
                 head = Nothing
                 PopulateListFromDS()
             End If
@@ -94,6 +95,7 @@ Public Class frmaccount_info
         head.clearfield()
         head.Owner = Me
         head.Showdialog(True, "", "")
+        head.Dispose()
         PopulateListFromDS()
     End Sub
 

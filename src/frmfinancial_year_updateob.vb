@@ -171,7 +171,7 @@ Public Class frmfinancial_year_updateob
         ' selected file.
         dr = cls.selectsql("select * from Company")
         If dr.Read() = trp Then
-            cname = dr("name")
+            cname = dr("name") & ""
             period = dr("period")
 
         End If
@@ -187,7 +187,7 @@ Public Class frmfinancial_year_updateob
             dr = Nothing
             Exit Sub
         End If
-        If Trim(cname) <> dr("name") Then
+        If Trim(cname) <> dr("name") & "" Then
             MsgBox("Selected CAP File " & txtfilename.Text & " Company name is Different", MsgBoxStyle.Question, "Message")
             capfile_location = orgfile
             Exit Sub

@@ -56,6 +56,7 @@ Public Class frmpurchase_info
             frm.clearfield()
             frm.Owner = Me
             frm.Showdialog(True, "", "purchase")
+            frm.Dispose()
             update_cmb()
         End If
     End Sub
@@ -158,7 +159,7 @@ Public Class frmpurchase_info
             MsgBox("Invoice Number Can't be empty", MsgBoxStyle.Question, "Not Saved")
             Exit Sub
         End If
-        If Me.cmbtype.SelectedIndex = -1 Then
+        If Me.cmbtype.FindStringExact(Trim(Me.cmbtype.Text)) = -1 Then
             MsgBox("Select the Party", MsgBoxStyle.Question, "Not Saved")
             Exit Sub
         End If
@@ -184,9 +185,9 @@ Public Class frmpurchase_info
             item.vat_per = flexGrid(i, 7)
             item.vat = flexGrid(i, 8)
             item.amount = flexGrid(i, 9)
-            item.vat_head = flexGrid(i, 10)
-            item.invoice_head = flexGrid(i, 11)
-            item.invoiceret_head = flexGrid(i, 12)
+            item.vat_head = flexGrid(i, 10) & ""
+            item.invoice_head = flexGrid(i, 11) & ""
+            item.invoiceret_head = flexGrid(i, 12) & ""
 
             ' The row is added before the check below. If the check fails, the partial table stays
             ' in place until the next save clears it.

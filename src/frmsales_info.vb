@@ -215,7 +215,7 @@ Public Class frmsales_info
             MsgBox("Invoice Number Can't be empty", MsgBoxStyle.Question, "Not Saved")
             Exit Sub
         End If
-        If Me.cmbtype.SelectedIndex = -1 Then
+        If Me.cmbtype.FindStringExact(Trim(Me.cmbtype.Text)) = -1 Then
             MsgBox("Select the Party", MsgBoxStyle.Question, "Not Saved")
             Exit Sub
         End If
@@ -488,6 +488,7 @@ Public Class frmsales_info
             frm.clearfield()
             frm.Owner = Me
             frm.Showdialog(True, "", "sales")
+            frm.Dispose()
             update_cmb()
         End If
     End Sub

@@ -82,6 +82,7 @@ Public Class frmvra
             fh.clearfield()
             fh.Owner = Me
             fh.Showdialog(True, "", "")
+            fh.Dispose()
             ' Reload the ledger lists so a head added in the dialog can be picked at once.
             update_cmb()
         End If
@@ -198,11 +199,9 @@ Public Class frmvra
         Dim dr As OleDb.OleDbDataReader = ac.selectsql("select * from defaults")
         If dr.Read = True Then
             txtno.Text = dr.Item("receiptno")
-            ' When vraprint is off, the preview menu is disabled. print_voucher and print_journal
+            ' The preview menu is enabled only while vraprint is on. print_voucher and print_journal
             ' check that flag, so nothing is printed.
-            If dr.Item("vraprint") = False Then
-                Menupreview.Enabled = False
-            End If
+            Menupreview.Enabled = dr.Item("vraprint")
             If dr.Item("vraprintpreview") = True Then
                 Menupreview.Checked = True
             Else
@@ -410,9 +409,7 @@ Public Class frmvra
         Dim dr As OleDb.OleDbDataReader = ac.selectsql("select * from defaults")
         If dr.Read = True Then
             txtno.Text = dr.Item("paymentno")
-            If dr.Item("vraprint") = False Then
-                Menupreview.Enabled = False
-            End If
+            Menupreview.Enabled = dr.Item("vraprint")
             If dr.Item("vraprintpreview") = True Then
                 Menupreview.Checked = True
             Else
@@ -473,9 +470,7 @@ Public Class frmvra
         Dim dr As OleDb.OleDbDataReader = ac.selectsql("select * from defaults")
         If dr.Read = True Then
             txtno.Text = dr.Item("adjno")
-            If dr.Item("vraprint") = False Then
-                Menupreview.Enabled = False
-            End If
+            Menupreview.Enabled = dr.Item("vraprint")
             If dr.Item("vraprintpreview") = True Then
                 Menupreview.Checked = True
             Else
@@ -941,6 +936,7 @@ Public Class frmvra
             fh.clearfield()
             fh.Owner = Me
             fh.Showdialog(True, "", "")
+            fh.Dispose()
             update_cmb()
         End If
 

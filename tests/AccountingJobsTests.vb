@@ -429,7 +429,8 @@ Public Class AccountingJobsTests
     <Fact>
     Public Sub OpeningBalancesUpdatedFromPreviousYear()
         ' Last year's file: same company, year from 1 April 2024, with postings; this year's file
-        ' from 1 April 2025, logged in on its first day.
+        ' from 1 April 2025, logged in on its first day. Company Info applied with no name stored NULL.
+        ac.executenonquery("update company set name=null")
         Voucher(True, 1, New Date(2024, 6, 10), "CASH", "Sales", 500)
         Voucher(False, 1, New Date(2024, 7, 1), "Bank", "Rent", 200)
         Dim lastyear = company

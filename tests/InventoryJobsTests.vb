@@ -209,6 +209,25 @@ Public Class InventoryJobsTests
     End Sub
 
     <Fact>
+    Public Sub ErasedPartyIsRefused()
+        Ledgers()
+        Dim frm = PurchaseForm()
+        Typed(frm.cmbtype, "Medi Distributors")
+        frm.cmbtype.Text = ""
+        Assert.Equal({":Not Saved"}, SaveBill(frm, "P1", New Object() {"Paracetamol", "B1", Nothing, 10}).ToArray())
+        Assert.False(New accountcls().selectsql("select * from cashbook").Read())
+    End Sub
+
+    <Fact>
+    Public Sub PurchaseOfAGroupWithoutReturnLedgerSaves()
+        Ledgers()
+        ' The stock group window stores the ledgers it is not given as NULL.
+        Call New accountcls().executenonquery("update item_groups set purchase_ret=null")
+        Assert.Single(SaveBill(PurchaseForm(), "P1", New Object() {"Paracetamol", "B1", Nothing, 10}))
+        Assert.True(New accountcls().selectsql("select * from purchase_invoice").Read())
+    End Sub
+
+    <Fact>
     Public Sub PurchaseReturnTakesBatchFromThePurchase()
         Ledgers()
         Dim frm = PurchaseForm()

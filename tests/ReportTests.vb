@@ -163,11 +163,18 @@ Public Class ReportTests
     <Fact>
     Public Sub ReceiptSavedPrintsItsVoucher()
         Dim ac As New accountcls
-        ac.executenonquery("update defaults set vraprintpreview=true")
+        ac.executenonquery("update defaults set vraprint=false, vraprintpreview=true")
         ac.executenonquery("insert into heads (head,ob,obtype,group_name) values ('Sales',0,'CR','SALES')")
         procedure.work_place = Path.GetTempPath()
         Dim frm As New frmvra
         frm.Show()
+        Click(frm, "chkreceipt_Click")
+        ' Print Voucher is turned on in Settings > Defaults while the voucher window stays open.
+        Dim settings As New frmproperty
+        settings.Show()
+        settings.chkvraprint.Checked = True
+        Answering(AddressOf Yes, Sub() Click(settings, "btndefaultapply_Click"))
+        settings.Dispose()
         Click(frm, "chkreceipt_Click")
         frm.cmbby.Text = "CASH"
         frm.flexGrid_rp.Rows.Count = 2

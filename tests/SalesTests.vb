@@ -168,6 +168,20 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub ErasedPartyIsRefused()
+        Dim frm As frmsales_info = NewSale()
+        Typed(frm.cmbtype, "RAM")
+        frm.cmbtype.Text = ""
+        frm.btnadd.Focus()
+        frm.btnadd.PerformClick()
+        Enter(frm, 0, "SOAP")
+        Enter(frm, 4, "3")
+        Assert.Equal({":Not Saved"}, Answering(DialogResult.Yes, Sub() frm.btnsave.PerformClick()).ToArray())
+        Assert.False(ac.selectsql("select * from cashbook").Read())
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub F1TakesTheFirstItemListed()
         Dim frm As frmsales_info = NewSale()
         Dim f1 = Sub(f As Form)
