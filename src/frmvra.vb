@@ -200,7 +200,7 @@ Public Class frmvra
         If dr.Read = True Then
             txtno.Text = dr.Item("receiptno")
             ' The preview menu is enabled only while vraprint is on. print_voucher and print_journal
-            ' check that flag, so nothing is printed.
+            ' check that flag, so nothing prints while it is off.
             Menupreview.Enabled = dr.Item("vraprint")
             If dr.Item("vraprintpreview") = True Then
                 Menupreview.Checked = True

@@ -60,13 +60,18 @@ Public Class SalesTests
         Dim frm As frmsales_info = NewSale()
         frm.cmbtype.Text = ""
         Typed(frm.cmbtype, "RAM")
+        Billed(frm)
+        Return frm
+    End Function
+
+    ''' <summary>Adds a line of 3 SOAP and saves the bill, answering Yes; returns the windows answered.</summary>
+    Private Function Billed(ByVal frm As frmsales_info) As List(Of String)
         ' On to Add, as Enter through the rest of the header goes.
         frm.btnadd.Focus()
         frm.btnadd.PerformClick()
         Enter(frm, 0, "SOAP")
         Enter(frm, 4, "3")
-        Answering(DialogResult.Yes, Sub() frm.btnsave.PerformClick())
-        Return frm
+        Return Answering(DialogResult.Yes, Sub() frm.btnsave.PerformClick())
     End Function
 
     Private Function StockOf(ByVal item As String) As Decimal
@@ -172,11 +177,7 @@ Public Class SalesTests
         Dim frm As frmsales_info = NewSale()
         Typed(frm.cmbtype, "RAM")
         frm.cmbtype.Text = ""
-        frm.btnadd.Focus()
-        frm.btnadd.PerformClick()
-        Enter(frm, 0, "SOAP")
-        Enter(frm, 4, "3")
-        Assert.Equal({":Not Saved"}, Answering(DialogResult.Yes, Sub() frm.btnsave.PerformClick()).ToArray())
+        Assert.Equal({":Not Saved"}, Billed(frm).ToArray())
         Assert.False(ac.selectsql("select * from cashbook").Read())
         frm.Close()
     End Sub
