@@ -447,6 +447,7 @@ Public Class frmproperty
             Next
             form.txtFileName.Text = form.txtFileName.Text & login_date.Year.ToString & "-" & login_date.AddYears(1).Year.ToString & ".cap"
             form.ShowDialog()
+            form.Dispose()
             form = Nothing
             dtfinancialyearstart.Value = fyear
         ElseIf login_date = dtfinancialyearstart.Value Then
@@ -455,6 +456,7 @@ Public Class frmproperty
             step1.lblstep1.Text = "Select the Previous financial year " & fyear.AddYears(-1).ToShortDateString & "-" & fyear.AddDays(-1).ToShortDateString & " Cap file to Continue."
             step1.ShowDialog()
             step1.Close()
+            step1.Dispose()
             dtfinancialyearstart.Value = fyear
         Else
         End If

@@ -18,6 +18,7 @@ Public Class frmDesktop
       With FRMOBJ
          .Owner = CType(Me, System.Windows.Forms.Form)
          .ShowDialog()
+         .Dispose()
       End With
    End Sub
 

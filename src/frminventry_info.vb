@@ -20,6 +20,7 @@ Public Class frminventry_info
         Dim opf As New frmItem_unit
         opf.Owner = Me
         opf.ShowDialog()
+        opf.Dispose()
     End Sub
 
 
@@ -27,6 +28,7 @@ Public Class frminventry_info
         Dim opf As New frmItem_groups
         opf.Owner = Me
         opf.ShowDialog()
+        opf.Dispose()
     End Sub
 
 
@@ -34,6 +36,7 @@ Public Class frminventry_info
         Dim opf As New frmItem_details
         opf.Owner = Me
         opf.ShowDialog()
+        opf.Dispose()
     End Sub
 
     ''' <summary>

@@ -152,6 +152,7 @@ Public Class frmmain
             Dim frm As New frmproperty
             frm.Owner = Me
             frm.ShowDialog()
+            frm.Dispose()
 
         End If
         If e.Button.Text = "Report" Then

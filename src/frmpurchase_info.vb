@@ -520,6 +520,8 @@ Public Class frmpurchase_info
         If e.KeyChar = ChrW(13) Then
             ' Handled, or Mono's ComboBox drops the chosen party after the Enter.
             e.Handled = True
+            ' Mono gives Ctrl+Enter as Enter too; the focus stays for the KeyUp that opens the ledger.
+            If ModifierKeys = Keys.Control Then Exit Sub
             txtinvno.Focus()
         End If
     End Sub
@@ -562,6 +564,7 @@ Public Class frmpurchase_info
             Dim frm As New frmItem_details
             frm.Owner = Me
             frm.ShowDialog()
+            frm.Dispose()
             update_cmb()
         End If
         AutoComplete(cmbname, e, True)

@@ -476,6 +476,7 @@ Public Class frmsales_info
             Dim frm As New frmItem_details
             frm.Owner = Me
             frm.ShowDialog()
+            frm.Dispose()
             update_cmb()
         End If
         AutoComplete(cmbname, e, True)
@@ -509,6 +510,8 @@ Public Class frmsales_info
         If e.KeyChar = ChrW(13) Then
             ' Handled, or Mono's ComboBox drops the chosen party after the Enter.
             e.Handled = True
+            ' Mono gives Ctrl+Enter as Enter too; the focus stays for the KeyUp that opens the ledger.
+            If ModifierKeys = Keys.Control Then Exit Sub
             If sender Is txtadd3 Then btnadd.Focus() Else pnldetails.SelectNextControl(sender, True, True, False, False)
         End If
     End Sub

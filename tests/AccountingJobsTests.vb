@@ -167,12 +167,18 @@ Public Class AccountingJobsTests
             Assert.Equal(start, CDate(Value("select period from company")))
             Assert.Equal(start, procedure.fyear)
             Assert.Equal(start, procedure.login_date)
+            Dim info As New frmproperty
+            info.Show()
+            info.txtcompanyname.Text = "Alpha Traders"
+            dlg.Run(Sub() Click(info, "btncompany_apply_Click"))
+            info.Dispose()
 
-            ' open_company recorded it in config.ini, so the list shows it; opening it from there
-            ' and deleting it from the list work on that row.
+            ' open_company recorded it in config.ini, so the list shows it with the name that
+            ' Company Info gave; opening it from there and deleting it from the list work on that row.
             st = New frmstartup
             st.load_company()
             Assert.Equal(2, st.flexgrid.Rows.Count)
+            Assert.Equal("Alpha Traders", st.flexgrid(1, 0))
             Assert.Equal(file, Trim(CStr(st.flexgrid(1, 1))))
             st.flexgrid.Row = 1
             Click(st, "flexgrid_DoubleClick")
