@@ -43,15 +43,16 @@ Public Class frmsales_info
 
     ''' <summary>
     ''' The reports open this form and call findsales without update_cmb, so the lists are also
-    ''' filled when it is first shown.
+    ''' filled when it is first shown, with the next bill number of the current mode on screen.
     ''' </summary>
     Private Sub frmsales_info_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         update_cmb()
+        newbill()
     End Sub
 
     ''' <summary>
-    ''' Fills the party list (debtors, then the cash ledger, which is left shown), the item lists,
-    ''' and puts the next bill number of the current mode on screen.
+    ''' Fills the party list (debtors, then the cash ledger, which is left shown) and the item lists;
+    ''' the bill on screen stays, so Ctrl+Enter can add a ledger or an item to it.
     ''' </summary>
     Sub update_cmb()
         dt.Value = login_date
@@ -93,7 +94,6 @@ Public Class frmsales_info
         ' The hidden cmbname becomes the in-cell editor for the item column, so its Validated
         ' event fills the current row.
         flexGrid.Cols(0).Editor = cmbname
-        newbill()
     End Sub
 
     ''' <summary>

@@ -183,15 +183,21 @@ Public Class SalesTests
     End Sub
 
     <Fact>
-    Public Sub F1TakesTheFirstItemListed()
+    Public Sub ItemCellF1TakesTheFirstItemAndCtrlEnterKeepsTheBill()
         Dim frm As frmsales_info = NewSale()
+        Dim keyUp = Sub(k As Keys) frm.GetType().GetMethod("cmbname_KeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm.cmbname, New KeyEventArgs(k)})
         Dim f1 = Sub(f As Form)
                      Dim find = DirectCast(f, frmfinditem)
                      find.flex_grd.Row = 1
                      find.GetType().GetMethod("flex_KeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(find, {find.flex_grd, New KeyEventArgs(Keys.Return)})
                  End Sub
-        Answering(f1, Sub() frm.GetType().GetMethod("cmbname_KeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm.cmbname, New KeyEventArgs(Keys.F1)}))
+        Answering(f1, Sub() keyUp(Keys.F1))
         Assert.Equal("SOAP", frm.cmbname.Text)
+        ' Ctrl+Enter opens the item window, then reloads the lists with the bill's line kept.
+        frm.btnadd.PerformClick()
+        Enter(frm, 0, "SOAP")
+        Assert.Equal({"frmItem_details:Item Details"}, Answering(DialogResult.Cancel, Sub() keyUp(Keys.Control Or Keys.Enter)).ToArray())
+        Assert.Equal("SOAP", frm.flexGrid(1, 0))
         frm.Close()
     End Sub
 
