@@ -51,10 +51,11 @@ Public Class frmsales_info
     End Sub
 
     ''' <summary>
-    ''' Fills the party list (debtors, then the cash ledger, which is left shown) and the item lists;
-    ''' the bill on screen stays, so Ctrl+Enter can add a ledger or an item to it.
+    ''' Fills the party list (debtors, then the cash ledger, which is shown when no party is) and the
+    ''' item lists; the bill on screen and its party stay, so Ctrl+Enter can add a ledger or an item to it.
     ''' </summary>
     Sub update_cmb()
+        Dim party As String = cmbtype.Text
         dt.Value = login_date
         cmbtype.Items.Clear()
         Dim i
@@ -71,6 +72,7 @@ Public Class frmsales_info
             cmbtype.Items.Add(dstask.group_ledger(i).item("name"))
             cmbtype.Text = dstask.group_ledger(i).item("name")
         Next
+        If party <> "" Then cmbtype.Text = party
         dstask.group_ledger.Clear()
         Dim inv As New Inventorycls
         Dim dr As OleDb.OleDbDataReader = inv.stpr_group_getall()

@@ -193,11 +193,13 @@ Public Class SalesTests
                  End Sub
         Answering(f1, Sub() keyUp(Keys.F1))
         Assert.Equal("SOAP", frm.cmbname.Text)
-        ' Ctrl+Enter opens the item window, then reloads the lists with the bill's line kept.
+        ' Ctrl+Enter opens the item window, then reloads the lists with the bill's party and line kept.
+        frm.cmbtype.Text = "RAM"
         frm.btnadd.PerformClick()
         Enter(frm, 0, "SOAP")
         Assert.Equal({"frmItem_details:Item Details"}, Answering(DialogResult.Cancel, Sub() keyUp(Keys.Control Or Keys.Enter)).ToArray())
         Assert.Equal("SOAP", frm.flexGrid(1, 0))
+        Assert.Equal("RAM", frm.cmbtype.Text)
         frm.Close()
     End Sub
 
