@@ -57,7 +57,7 @@ Public Class frmpurchase_info
             frm.Owner = Me
             frm.Showdialog(True, "", "purchase")
             frm.Dispose()
-            update_cmb()
+            update_cmb(True)
         End If
     End Sub
 
@@ -92,8 +92,9 @@ Public Class frmpurchase_info
         ' Keeps only the header row.
         flexGrid.Rows.Count = 1
     End Sub
-    Sub update_cmb()
-        dt.Value = login_date
+    Sub update_cmb(Optional ByVal keep_date As Boolean = False)
+        Dim party As String = cmbtype.Text
+        If Not keep_date Then dt.Value = login_date
         cmbtype.Items.Clear()
         Dim i
         Dim acc As New accountcls
@@ -101,9 +102,10 @@ Public Class frmpurchase_info
         Dim newRow As DataRow
         For i = 0 To dstask.group_ledger.Count - 1
             cmbtype.Items.Add(dstask.group_ledger(i).item("name"))
-            ' Setting Text inside the loop leaves the last ledger name shown.
+            ' Setting Text inside the loop leaves the last ledger name shown when no party was on screen.
             cmbtype.Text = dstask.group_ledger(i).item("name")
         Next
+        If party <> "" Then cmbtype.Text = party
         ' The shared dataset table is emptied so the next call does not add to stale rows.
         dstask.group_ledger.Clear()
         Dim grp As New Inventorycls
@@ -565,7 +567,7 @@ Public Class frmpurchase_info
             frm.Owner = Me
             frm.ShowDialog()
             frm.Dispose()
-            update_cmb()
+            update_cmb(True)
         End If
         AutoComplete(cmbname, e, True)
     End Sub

@@ -52,11 +52,11 @@ Public Class frmsales_info
 
     ''' <summary>
     ''' Fills the party list (debtors, then the cash ledger, which is shown when no party is) and the
-    ''' item lists; the bill on screen and its party stay, so Ctrl+Enter can add a ledger or an item to it.
+    ''' item lists; the bill on screen and its party stay (and its date with keep_date), so Ctrl+Enter can add a ledger or an item to it.
     ''' </summary>
-    Sub update_cmb()
+    Sub update_cmb(Optional ByVal keep_date As Boolean = False)
         Dim party As String = cmbtype.Text
-        dt.Value = login_date
+        If Not keep_date Then dt.Value = login_date
         cmbtype.Items.Clear()
         Dim i
         Dim acc As New accountcls
@@ -479,7 +479,7 @@ Public Class frmsales_info
             frm.Owner = Me
             frm.ShowDialog()
             frm.Dispose()
-            update_cmb()
+            update_cmb(True)
         End If
         AutoComplete(cmbname, e, True)
     End Sub
@@ -492,7 +492,7 @@ Public Class frmsales_info
             frm.Owner = Me
             frm.Showdialog(True, "", "sales")
             frm.Dispose()
-            update_cmb()
+            update_cmb(True)
         End If
     End Sub
 

@@ -298,12 +298,14 @@ Public Class InventoryJobsTests
     End Sub
 
     <Fact>
-    Public Sub F1FindsTheItemByGroup()
+    Public Sub ItemCellF1FindsTheItemByGroupAndCtrlEnterKeepsTheBill()
         Ledgers()
         Dim ac As New accountcls
         ac.executenonquery("insert into item_groups (group_name,stock_type) values ('Tools','Quantity')")
         ac.executenonquery("insert into items (name,gpname,unit) values ('Spanner','Tools','Nos')")
+        ac.executenonquery("INSERT into heads (head,ob,obtype,group_name) VALUES ('Mark Agencies',0,'CR','Trade Creditor')")
         Dim frm = PurchaseForm()
+        Dim keyUp = Sub(k As Keys) frm.GetType().GetMethod("cmbname_KeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, New Object() {frm.cmbname, New KeyEventArgs(k)})
         Dim listed As New List(Of String)
         ' In the finder: the Tools group is chosen, the first row listed is picked with Enter.
         Dim f1 = Sub(f As Form)
@@ -315,10 +317,16 @@ Public Class InventoryJobsTests
                      find.flex_grd.Row = 1
                      find.GetType().GetMethod("flex_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(find, New Object() {find.flex_grd, New KeyEventArgs(Keys.Return)})
                  End Sub
-        Dim opened = Answering(f1, Sub() frm.GetType().GetMethod("cmbname_KeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, New Object() {frm.cmbname, New KeyEventArgs(Keys.F1)}))
+        Dim opened = Answering(f1, Sub() keyUp(Keys.F1))
         Assert.Equal("frmfinditem", opened(0).Split(":"c)(0))
         Assert.Equal(New String() {"Spanner/Tools"}, listed.ToArray())
         Assert.Equal("Spanner", frm.cmbname.Text)
+        ' Ctrl+Enter opens the item window, then reloads the lists with the bill's party and date kept.
+        frm.cmbtype.Text = "Mark Agencies"
+        frm.dt.Value = login_date.AddDays(-2)
+        Assert.Equal({"frmItem_details:Item Details"}, Answering(DialogResult.Cancel, Sub() keyUp(Keys.Control Or Keys.Enter)).ToArray())
+        Assert.Equal("Mark Agencies", frm.cmbtype.Text)
+        Assert.Equal(login_date.AddDays(-2), frm.dt.Value)
     End Sub
 
     <Fact>

@@ -193,13 +193,15 @@ Public Class SalesTests
                  End Sub
         Answering(f1, Sub() keyUp(Keys.F1))
         Assert.Equal("SOAP", frm.cmbname.Text)
-        ' Ctrl+Enter opens the item window, then reloads the lists with the bill's party and line kept.
+        ' Ctrl+Enter opens the item window, then reloads the lists with the bill's party, date and line kept.
         frm.cmbtype.Text = "RAM"
+        frm.dt.Value = login_date.AddDays(-2)
         frm.btnadd.PerformClick()
         Enter(frm, 0, "SOAP")
         Assert.Equal({"frmItem_details:Item Details"}, Answering(DialogResult.Cancel, Sub() keyUp(Keys.Control Or Keys.Enter)).ToArray())
         Assert.Equal("SOAP", frm.flexGrid(1, 0))
         Assert.Equal("RAM", frm.cmbtype.Text)
+        Assert.Equal(login_date.AddDays(-2), frm.dt.Value)
         frm.Close()
     End Sub
 
