@@ -209,6 +209,7 @@ Public Class frmBalance_sheet
 
         frmpreview.C1preview.Focus()
         frmpreview.ShowDialog()
+        frmpreview.Dispose()
 
     End Sub
 End Class

@@ -172,6 +172,7 @@ Public Class frmcashbook_repo
         preview.C1preview.Focus()
         ' ShowDialog blocks until the preview closes, so the status window stays open until then.
         preview.ShowDialog()
+        preview.Dispose()
 
     End Sub
 

@@ -620,6 +620,7 @@ Public Class frmgledger_repo
         frmpreview.C1preview.Focus()
         ' ShowDialog blocks, so the caller's status window stays open until the preview closes.
         frmpreview.ShowDialog()
+        frmpreview.Dispose()
     End Sub
 
     Public Sub update_cmb()

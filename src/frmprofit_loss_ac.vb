@@ -147,5 +147,6 @@ Partial Public Class frmprofit_loss_ac
         frm.C1preview.StartPage = 0
         frm.C1preview.Focus()
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 End Class

@@ -219,6 +219,7 @@ Public Class frmreport
                 End If
             End If
         Loop
+        dr.Close()
 
         dr = ac.selectsql("SELECT sum(sales_invoice.vat_amt) AS vat_amt, sum(sales_invoice.qty*sales_invoice.rate) AS amount, sum(sales_invoice.qty*sales_invoice.discount) AS discount FROM (sales_invoice INNER JOIN sales_details ON (sales_invoice.type=sales_details.type) AND (sales_invoice.bill_no=sales_details.bill_no)) INNER JOIN heads ON sales_details.head=heads.head  WHERE heads.interstate_party=true and (sales_invoice.bill_dt between " & fdt.ToOADate & " and " & tdt.ToOADate & ") and sales_invoice.type='S'")
         If dr.Read Then
@@ -251,6 +252,7 @@ Public Class frmreport
 
             End If
         Loop
+        dr.Close()
 
         ' Work is done on a copy so the template keeps its placeholders. Any earlier
         ' Vat_Computation.xls is overwritten.

@@ -153,6 +153,7 @@ Partial Public Class frmstocksummary_repo
         objcrep.C1preview.Focus()
 
         objcrep.ShowDialog()
+        objcrep.Dispose()
 
     End Sub
     Private Sub update_flexgrid()

@@ -56,7 +56,7 @@ Partial Public Class frmtrial_balance
         print_repo()
         sn.Dispose()
     End Sub
-    Private Sub updatelistview()
+    Private Sub updatelistview(Optional ByVal grand_total As Boolean = True)
 
         ' Keeps only the header row and drops the previous rows before refilling.
         flexgrid.Rows.Count = 1
@@ -79,9 +79,9 @@ Partial Public Class frmtrial_balance
         flexgrid.Subtotal(C1.Win.C1FlexGrid.AggregateEnum.Clear)
 
         For z = 2 To flexgrid.Cols.Count - 1
-            ' A grand total is added only for the unfiltered list, since a filtered list holds one
-            ' group.
-            If chkgroupwise.Checked = False Then
+            ' A grand total is added only for the full list (extract), since a group's list
+            ' (extract_group) holds one group.
+            If grand_total Then
                 flexgrid.Subtotal(C1.Win.C1FlexGrid.AggregateEnum.Sum, 0, -1, z, "Grand Total")
             End If
             ' Sums columns 2 and 3 per value of the hidden group column; {0} takes the group name.
@@ -131,7 +131,7 @@ Partial Public Class frmtrial_balance
         Next
         obja = Nothing
 
-        updatelistview()
+        updatelistview(False)
     End Sub
 
     Sub updatecombo()
@@ -174,6 +174,7 @@ Partial Public Class frmtrial_balance
         frm.C1preview.StartPage = 0
         frm.C1preview.Focus()
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 

@@ -64,6 +64,7 @@ Public Class frmvatsummary_repo
         Dim ptotal As Decimal = 0
         Dim pvat As Decimal = 0
         ao = New accountcls
+        Dim heading As Integer = flex.Rows.Count
         flex.Rows.Add()
         flex.Item(flex.Rows.Count - 1, 0) = "Purchase"
         flex.Item(flex.Rows.Count - 1, 3) = "P"
@@ -119,8 +120,8 @@ Public Class frmvatsummary_repo
 
 
         End While
-        ' A total of zero or less leaves no total row. The last two rows are then removed, and
-        ' they are the two headings only when no detail line was added after them.
+        ' A total of zero or less leaves no total row, and the section (its two headings and any
+        ' lines) is removed.
         If ptotal > 0 Then
             flex.Rows.Add()
             flex.Item(flex.Rows.Count - 1, 0) = "                 Total Input Tax"
@@ -131,8 +132,7 @@ Public Class frmvatsummary_repo
             ' Blank row that separates this section from the next.
             flex.Rows.Add()
         Else
-            flex.Rows.Remove(flex.Rows.Count - 1)
-            flex.Rows.Remove(flex.Rows.Count - 1)
+            flex.Rows.Count = heading
         End If
 
         ro.Close()
@@ -148,6 +148,7 @@ Public Class frmvatsummary_repo
         Dim ptotal As Decimal = 0
         Dim pvat As Decimal = 0
         ao = New accountcls
+        Dim heading As Integer = flex.Rows.Count
         flex.Rows.Add()
         flex.Item(flex.Rows.Count - 1, 0) = "Purchase Return"
         flex.Item(flex.Rows.Count - 1, 3) = "PR"
@@ -201,8 +202,7 @@ Public Class frmvatsummary_repo
             flex.Rows(flex.Rows.Count - 1).StyleNew.Font = New Font("Tahoma", 10, FontStyle.Bold)
             flex.Rows.Add()
         Else
-            flex.Rows.Remove(flex.Rows.Count - 1)
-            flex.Rows.Remove(flex.Rows.Count - 1)
+            flex.Rows.Count = heading
         End If
 
         ro.Close()
@@ -221,6 +221,7 @@ Public Class frmvatsummary_repo
         Dim pvat As Decimal = 0
         Dim discount As Decimal = 0
         ao = New accountcls
+        Dim heading As Integer = flex.Rows.Count
         flex.Rows.Add()
         flex.Item(flex.Rows.Count - 1, 0) = "Sales"
         flex.Item(flex.Rows.Count - 1, 3) = "S"
@@ -290,8 +291,7 @@ Public Class frmvatsummary_repo
             flex.Rows(flex.Rows.Count - 1).StyleNew.Font = New Font("Tahoma", 10, FontStyle.Bold)
             flex.Rows.Add()
         Else
-            flex.Rows.Remove(flex.Rows.Count - 1)
-            flex.Rows.Remove(flex.Rows.Count - 1)
+            flex.Rows.Count = heading
         End If
 
 
@@ -311,6 +311,7 @@ Public Class frmvatsummary_repo
         Dim discount As Decimal = 0
 
         ao = New accountcls
+        Dim heading As Integer = flex.Rows.Count
         flex.Rows.Add()
         flex.Item(flex.Rows.Count - 1, 0) = "Credit Note"
         flex.Item(flex.Rows.Count - 1, 3) = "C"
@@ -374,8 +375,7 @@ Public Class frmvatsummary_repo
             flex.Rows(flex.Rows.Count - 1).StyleNew.Font = New Font("Tahoma", 10, FontStyle.Bold)
             flex.Rows.Add()
         Else
-            flex.Rows.Remove(flex.Rows.Count - 1)
-            flex.Rows.Remove(flex.Rows.Count - 1)
+            flex.Rows.Count = heading
         End If
 
 
@@ -468,6 +468,7 @@ Public Class frmvatsummary_repo
         frmpre.C1preview.StartPage = 0
         frmpre.C1preview.Focus()
         frmpre.ShowDialog()
+        frmpre.Dispose()
 
     End Sub
     ''' <summary>
