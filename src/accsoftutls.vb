@@ -37,6 +37,7 @@ Public Class DBhandle
             ' Fill adds the rows to the table named TABLE in ds and creates that table if it is
             ' not there yet; the same DataSet object is also returned.
             objda.Fill(ds, TABLE)
+            mycon.Close()
             fillds = ds
         Catch wbe As OleDbException
             Dim ex As OleDbException = wbe
@@ -50,8 +51,11 @@ Public Class DBhandle
         mycon = New OleDbConnection(cstring)
         objcmd = New OleDbCommand(strquery, mycon)
         mycon.Open()
-        objcmd.ExecuteNonQuery()
-        mycon.Close()
+        Try
+            objcmd.ExecuteNonQuery()
+        Finally
+            mycon.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' The connection string is kept and used by every later call.

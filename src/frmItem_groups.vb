@@ -136,6 +136,7 @@ ext:
             lstview.Items.Add(drr.Item("group_name"))
             cmbunder.Items.Add(drr.Item("group_name"))
         Loop
+        drr.Close()
         dacc = Nothing
         lstview.Refresh()
     End Sub
@@ -208,6 +209,7 @@ ext:
                 lstview.SetSelected(i, False)
             Next
         End If
+        drr.Close()
         drr = Nothing
         dacc = Nothing
     End Sub

@@ -24,6 +24,7 @@ Public Class frmItem_unit
         Else
             trans.executenonquery("insert into unit_type (type,decimal_part) values ('" & sqltext(editType.Text) & "'," & Val(editdecimal.Text) & " )")
         End If
+        mydr.Close()
 
         trans = Nothing
         updatelst()
@@ -51,6 +52,7 @@ Public Class frmItem_unit
             editType.Text = mydr("type")
             editdecimal.Text = mydr("decimal_part")
         End If
+        mydr.Close()
         trans = Nothing
     End Sub
 
@@ -73,6 +75,7 @@ Public Class frmItem_unit
         Do While mydr.Read()
             lstview.Items.Add(mydr("type"))
         Loop
+        mydr.Close()
         trans = Nothing
         lstview.Refresh()
     End Sub

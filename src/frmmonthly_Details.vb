@@ -88,6 +88,7 @@ Partial Public Class frmmonthly_Details
                 r.Item("type") = tbldr
                 monthTable.Rows.Add(r)
             End If
+            dr1.Close()
         Next
 
         monthly()
