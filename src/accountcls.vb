@@ -558,12 +558,16 @@ Public Function vra_receipt(ByVal modify As Boolean, ByVal byname As String, ByV
             type = "R"
         End If
     End If
+    dtr.Close()
     head = ""
     For i = 0 To dst.vra.Rows.Count - 1
+        ' A line whose head is not found (by name or alias) is posted under its own text.
+        head = dst.vra(i).Head
         dtr = stpr_head_find_name(dst.vra(i).Head)
         If dtr.Read() = True Then
             head = dtr.Item("head")
         End If
+        dtr.Close()
 
         ' The date is stored as its OLE Automation number from ToOADate, and every date_time match
         ' in this class compares against that same form.
@@ -624,12 +628,16 @@ Public Function vra_payment(ByVal modify As Boolean, ByVal byname As String, ByV
             type = "P"
         End If
     End If
+    dtr.Close()
     head = ""
     For i = 0 To dst.vra.Rows.Count - 1
+        ' A line whose head is not found (by name or alias) is posted under its own text.
+        head = dst.vra(i).Head
         dtr = stpr_head_find_name(dst.vra(i).Head)
         If dtr.Read() = True Then
             head = dtr.Item("head")
         End If
+        dtr.Close()
 
         query = "INSERT INTO cashbook (date_time, head, particular, debit, type, vrano, vratype) VALUES (" & dt.ToOADate & _
         ",'" & sqltext(head) & "','" & sqltext(particular) & "'," & dst.vra(i).amount & ",'" & type & "'," & nos & ",'P') "
@@ -681,6 +689,9 @@ Public Function vra_Journal(ByVal modify As Boolean, ByVal nos As Integer, ByVal
     head = ""
     type1 = "J"
     For i = 0 To dst.vra.Rows.Count - 1
+        ' A line whose head is not found is posted under its own text as a "J" line.
+        head = dst.vra(i).Head
+        type1 = "J"
         dtr = stpr_head_find_name(dst.vra(i).Head)
         If dtr.Read() = True Then
             If dtr.Item("group_type") = "Cash-in-hand" Then
@@ -690,6 +701,7 @@ Public Function vra_Journal(ByVal modify As Boolean, ByVal nos As Integer, ByVal
             End If
             head = dtr.Item("head")
         End If
+        dtr.Close()
         query = "INSERT INTO cashbook (date_time, head, particular, debit,credit, type, vrano, vratype) VALUES (" & dt.ToOADate & _
         ",'" & sqltext(head) & "','" & sqltext(dst.vra(i).Particular) & "'," & dst.vra(i).debit & "," & dst.vra(i).amount & ",'" & type1 & "'," & nos & ",'J') "
         executenonquery(query)

@@ -112,6 +112,7 @@ Public Class frmaccount_info
                 ' Only a group name exactly equal to "Cash-in-hand" blocks the delete here.
                 If dr("group_name") = "Cash-in-hand" Then
                     MsgBox("Cash Account can't be Deleted", MsgBoxStyle.Question, "Message")
+                    dr.Close()
                     Exit Sub
                 End If
             End If

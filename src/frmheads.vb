@@ -108,18 +108,21 @@ Public Class frmheads
             End If
 
             Dim mymessage As New frmStatus
+            Dim saved As Boolean
             If new_head = True Then
                 answer = MsgBox("Save New Ledger", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Message")
                 If Not answer = MsgBoxResult.Yes Then Exit Sub
                 mymessage.Show("Please Wait Saving..")
-                Addhead()
-                new_head = False
+                saved = Addhead()
+                If saved Then new_head = False
             Else
                 answer = MsgBox("Modify Existing Ledger : " & head_id, MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Message")
                 If Not answer = MsgBoxResult.Yes Then Exit Sub
                 mymessage.Show("Please Wait Updating..")
-                Updatehead()
+                saved = Updatehead()
             End If
+            ' A failed insert or update is reported and the form stays open with the entries.
+            If Not saved Then mymessage.Dispose() : MsgBox("Ledger Not Saved", MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, "Not Saved") : Exit Sub
             mymessage.Show("Completed")
             mymessage.Dispose()
 
@@ -191,7 +194,8 @@ Public Class frmheads
         End If
 
     End Sub
-    Private Sub Addhead()
+    ''' <summary>True once the ledger is inserted; False when the insert failed.</summary>
+    Private Function Addhead() As Boolean
         Dim mystring As String
         Dim accounttable As accountcls
         Dim myobj As frmaccount_info
@@ -199,7 +203,7 @@ Public Class frmheads
         Try
 
             ' Save Head
-            If Not IsValidForm() Then Exit Sub
+            If Not IsValidForm() Then Exit Function
             ' Val reads only the leading number and gives 0 for empty text. Str puts a leading
             ' space before a positive value, so "1250.75" is written as " 1250.75". The Boolean
             ' goes in unquoted as True or False.
@@ -211,20 +215,22 @@ Public Class frmheads
             myobj = New frmaccount_info
             myobj.PopulateListFromDS()
             myobj = Nothing
+            Return True
 
         Catch ex As Exception
             Trace.WriteLine("Date Time : " & Now & ", Message : " & ex.Message & "," & ex.StackTrace)
 
         End Try
 
-    End Sub
-    Private Sub Updatehead()
+    End Function
+    ''' <summary>True once the ledger is updated; False when the update failed.</summary>
+    Private Function Updatehead() As Boolean
         Dim mystring As String
         Dim accounttable As accountcls
 
         Try
             ' Update Head
-            If Not IsValidForm() Then Exit Sub
+            If Not IsValidForm() Then Exit Function
             ' The WHERE clause uses head_id, the name captured when the dialog opened, so renaming
             ' the head in txthead still updates the right row.
             mystring = "UPDATE heads SET head = " & procedure.PrepareStr(txthead.Text) & ", group_name = " & procedure.PrepareStr(cmbunder.Text) & ", alias = " & procedure.PrepareStr(txtalias.Text) & " ,ob = " & Str(Val(txtob.Text)) & ",obtype= " & procedure.PrepareStr(cmbob.Text) & " ,name = " & procedure.PrepareStr(txtname.Text) & " ,address1 = " & procedure.PrepareStr(txtadd1.Text) & " ,address2 = " & procedure.PrepareStr(txtadd2.Text) & " ,address3 = " & procedure.PrepareStr(txtadd3.Text) & " ,tin_no = " & procedure.PrepareStr(txttin_no.Text) & " ,phone = " & procedure.PrepareStr(txtphone.Text) & " ,interstate_party = " & CStr(chkinterstate.Checked) & " ,email = " & procedure.PrepareStr(txtemail.Text) & " WHERE head = " & procedure.PrepareStr(head_id)
@@ -232,12 +238,13 @@ Public Class frmheads
             accounttable = New accountcls
             accounttable.executenonquery(mystring)
             accounttable = Nothing
+            Return True
 
         Catch ex As Exception
             Trace.WriteLine("Date Time : " & Now & ", Message : " & ex.Message & "," & ex.StackTrace)
         End Try
 
-    End Sub
+    End Function
     Private Function IsValidForm() As Boolean
         ' The head is trimmed but the group is not, so a group of only spaces counts as filled.
         If (Len(Trim(txthead.Text)) = 0) Or (Len(cmbunder.Text) = 0) Then
@@ -343,6 +350,7 @@ Public Class frmheads
             txthead.SelectAll()
             btnsave.Enabled = False
         End If
+        myreader.Close()
 
         myreader = accounttable.stpr_head_find_name(txtalias.Text)
         If (myreader.Read() = True) And (new_head = True) Then
@@ -354,6 +362,7 @@ Public Class frmheads
             txtalias.SelectAll()
             btnsave.Enabled = False
         End If
+        myreader.Close()
         accounttable = Nothing
 
     End Sub

@@ -84,7 +84,7 @@ Public Class frmvra
             fh.Showdialog(True, "", "")
             fh.Dispose()
             ' Reload the ledger lists so a head added in the dialog can be picked at once.
-            update_cmb()
+            update_cmb(True)
         End If
         If e.KeyCode = Keys.Tab Or e.KeyCode = Keys.Enter Then
             txtparticular.Focus()
@@ -163,6 +163,7 @@ Public Class frmvra
             ' match the one used by stpr_cashbook_find_voucher.
             If MsgBox("DO YOU WANT TO DELETE THE Receipt : " & txtno.Text, MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "Warning") = MsgBoxResult.No Then Exit Sub
             Dim dr As OleDb.OleDbDataReader = ac.stpr_cashbook_delete_voucher(txtno.Text, "R")
+            If Not dr Is Nothing Then dr.Close()
             dr = Nothing
             ' Re-entering the mode loads the next number from defaults and clears the grids.
             chkreceipt_Click(sender, e)
@@ -170,6 +171,7 @@ Public Class frmvra
         If chkvoucher.Checked = True Then
             If MsgBox("DO YOU WANT TO DELETE THE Voucher : " & txtno.Text, MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "Warning") = MsgBoxResult.No Then Exit Sub
             Dim dr As OleDb.OleDbDataReader = ac.stpr_cashbook_delete_voucher(txtno.Text, "P")
+            If Not dr Is Nothing Then dr.Close()
             chkvoucher_Click(sender, e)
             dr = Nothing
 
@@ -177,6 +179,7 @@ Public Class frmvra
         If chkjournal.Checked = True Then
             If MsgBox("DO YOU WANT TO DELETE THE Journal : " & txtno.Text, MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "Warning") = MsgBoxResult.No Then Exit Sub
             Dim dr As OleDb.OleDbDataReader = ac.stpr_cashbook_delete_voucher(txtno.Text, "J")
+            If Not dr Is Nothing Then dr.Close()
             chkjournal_Click(sender, e)
             dr = Nothing
         End If
@@ -620,10 +623,12 @@ Public Class frmvra
         End If
         caltamt()
     End Sub
-    Public Sub update_cmb()
+    Public Sub update_cmb(Optional ByVal keep_date As Boolean = False)
         Dim i As Object
-        ' Each reload also resets the date to login_date.
-        dt.Value = login_date
+        Dim account As String = cmbby.Text
+        ' A reload resets the date to login_date, except with keep_date (Ctrl+Enter while a voucher
+        ' is on screen), which keeps its date and account.
+        If Not keep_date Then dt.Value = login_date
         Dim acs As New accountcls
         cmbby.Items.Clear()
         acs.groups_ledger("Bank Accounts", dstask)
@@ -635,12 +640,14 @@ Public Class frmvra
         acs.groups_ledger("Cash-in-hand", dstask)
         For i = 0 To dstask.group_ledger.Count - 1
             cmbby.Items.Add(dstask.group_ledger(i)("name"))
-            ' With several cash ledgers, cmbby and cash_head end on the last one listed.
+            ' With several cash ledgers, cmbby (unless keep_date puts the account back below) and
+            ' cash_head end on the last one listed.
             cmbby.Text = dstask.group_ledger(i)("name")
             cash_head = dstask.group_ledger(i)("name")
 
 
         Next
+        If keep_date And account <> "" Then cmbby.Text = account
 
         dstask.group_ledger.Clear()
 
@@ -937,7 +944,7 @@ Public Class frmvra
             fh.Owner = Me
             fh.Showdialog(True, "", "")
             fh.Dispose()
-            update_cmb()
+            update_cmb(True)
         End If
 
     End Sub

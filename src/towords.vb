@@ -222,8 +222,9 @@ Public Class towords
         End While
 
         ' Only "." is searched for, so the amount's string form must use it as decimal separator.
+        ' A whole amount written with zero decimals (a Decimal such as 250.00) has no paise.
         intNum2 = InStr(1, varNum, ".", vbBinaryCompare)
-        If intNum2 > 0 Then
+        If intNum2 > 0 And varNum <> Int(varNum) Then
             strNum = Mid(varNum, intNum2 + 1, intNum2 + 2)
             ' A single decimal digit means tenths: .5 is fifty paise.
             If Len(strNum) = 1 Then

@@ -258,6 +258,34 @@ Public Class AccountingJobsTests
     End Sub
 
     <Fact>
+    Public Sub LedgerNotSavedIsReportedAndKeptOnScreen()
+        ' A name with an apostrophe breaks the statement: the new ledger and the edit are reported
+        ' as not saved, and the dialog stays open with what was typed.
+        Dim info As New frmaccount_info
+        info.Show()
+        Dim kept As String = ""
+        Dim dlg As New Dialogs With {.OnForm = Sub(f)
+                                                   Dim h = DirectCast(f, frmheads)
+                                                   h.txthead.Text = "D'Souza Traders"
+                                                   h.cmbunder.Text = "Sundry Debtor"
+                                                   dlg.Later(h, Sub()
+                                                                    h.btnsave.PerformClick()
+                                                                    kept &= h.Visible & "|" & h.txthead.Text & ";"
+                                                                    h.Close()
+                                                                End Sub)
+                                               End Sub}
+        dlg.Run(Sub() Click(info, "btnnew_Click"))
+        Assert.Equal({"Message: Save New Ledger", "Not Saved: Ledger Not Saved"}, dlg.Seen)
+        Assert.Equal(0L, Value("select count(*) from heads where head like 'D%Souza Traders'"))
+        info.flexgrid.Row = 4
+        dlg.Seen.Clear()
+        dlg.Run(Sub() Click(info, "btnedit_Click"))
+        Assert.Equal({"Message: Modify Existing Ledger : Rent", "Not Saved: Ledger Not Saved"}, dlg.Seen)
+        Assert.Equal("True|D'Souza Traders;True|D'Souza Traders;", kept)
+        Assert.Equal("Rent", Value("select head from heads where head='Rent'"))
+    End Sub
+
+    <Fact>
     Public Sub DuplicateHeadWarnedOnceWhenLeftForTheAlias()
         Dim h As New frmheads, active As Control = Nothing
         Dim dlg As New Dialogs With {.OnForm = Sub(f)
@@ -296,6 +324,8 @@ Public Class AccountingJobsTests
         Assert.Equal(250D, Value("select credit from cashbook where vratype='R' and vrano=1 and head='Sales' and type='C'"))
         Assert.Equal("2", v.txtno.Text)
         Assert.Equal("Two Hundred Fifty Only", Value("select inword from vra", procedure.cinistring))
+        ' The same amount as a Decimal with zero paise has no paise in words.
+        Assert.Equal("Two Hundred Fifty Only", New towords().a(250.00D))
         Assert.Equal("Receipt", Value("select type from vra", procedure.cinistring))
 
         ' Find brings it back, modify replaces its lines, delete removes it.
@@ -351,6 +381,13 @@ Public Class AccountingJobsTests
         v.extract("Payment", 1)
         Assert.Equal("Bank", v.cmbby.Text)
         Assert.Equal("Rent", v.flexGrid_rp(1, 0))
+        ' Ctrl+Enter in the ledger cell opens the heads dialog; the reload keeps the voucher's date and account.
+        v.dt.Value = New Date(2024, 6, 8)
+        dlg = New Dialogs
+        dlg.Run(Sub() v.GetType().GetMethod("cmbhead_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(v, New Object() {v.cmbhead, New KeyEventArgs(Keys.Control Or Keys.Enter)}))
+        Assert.Equal({"frmheads"}, dlg.Seen)
+        Assert.Equal("Bank", v.cmbby.Text)
+        Assert.Equal(New Date(2024, 6, 8), v.dt.Value)
 
         Click(v, "chkjournal_Click")
         v.flexGrid_j.Rows.Add()
@@ -649,6 +686,25 @@ Public Class AccountingJobsTests
         Assert.Equal(500D, ob) : Assert.Equal("DB", side)
         ac.getheadob("Sales", New Date(2024, 6, 11), ob, side)
         Assert.Equal(500D, ob) : Assert.Equal("CR", side)
+    End Sub
+
+    <Fact>
+    Public Sub VoucherLineOfAnUnknownHeadIsPostedUnderItsOwnName()
+        ' The second line names no ledger: it is posted under its own name, not the line's before it.
+        Dim d As New taskschema
+        For Each h In {"CASH", "Misc Income"}
+            Dim line As taskschema.vraRow = d.vra.NewRow()
+            line.Head = h : line.Particular = " " : line.debit = 0 : line.amount = 10
+            d.vra.AddvraRow(line)
+        Next
+        ac.vra_receipt(False, "Bank", 1, New Date(2024, 6, 10), "", d)
+        ac.vra_payment(False, "Bank", 1, New Date(2024, 6, 10), "", d)
+        Assert.Equal(10D, Value("select credit from cashbook where vratype='R' and head='Misc Income'"))
+        Assert.Equal(10D, Value("select debit from cashbook where vratype='P' and head='Misc Income'"))
+        ' In a journal it is an ordinary line, not a cash line as the CASH line before it.
+        d.vra(0).debit = 10 : d.vra(0).amount = 0
+        ac.vra_Journal(False, 1, New Date(2024, 6, 10), d)
+        Assert.Equal("J", Value("select type from cashbook where vratype='J' and head='Misc Income'"))
     End Sub
 
     <Fact>
