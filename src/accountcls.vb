@@ -43,6 +43,7 @@ Public Function fillds(ByVal strselect As String, ByRef ds As Data.DataSet, ByVa
         objda = New OleDbDataAdapter(strselect, cn)
         cn.Open()
         objda.Fill(ds, TABLE)
+        cn.Close()
         Return ds
     Catch sqlerr As OleDbException
         fillds = Nothing

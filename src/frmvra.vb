@@ -766,6 +766,7 @@ Public Class frmvra
                 pf.C1preview.Print()
 
             End If
+            pf.Dispose()
             ws.Dispose()
         End If
     End Sub
@@ -830,6 +831,7 @@ Public Class frmvra
                 pf.C1preview.Print()
 
             End If
+            pf.Dispose()
             ws.Dispose()
         End If
     End Sub
