@@ -319,9 +319,9 @@ Public Class Inventorycls
         Dim objcmd As New OleDb.OleDbCommand("cashbook_invoice_delete", objconn)
         With objcmd
             .CommandType = CommandType.StoredProcedure
-            ' The type is two characters wide because callers pass "PR" and "SR" as well as "P"
-            ' and "S".
-            .Parameters.Add("[tran_ids]", OleDb.OleDbType.Char, 2).Value = tran_id
+            ' The id takes up to 20 characters, as the bill number does. The type is two
+            ' characters wide because callers pass "PR" and "SR" as well as "P" and "S".
+            .Parameters.Add("[tran_ids]", OleDb.OleDbType.Char, 20).Value = tran_id
             .Parameters.Add("[i_b_nos]", OleDb.OleDbType.Char, 20).Value = bill_no
             ' bill_dt arrives as a String and is bound to a Date parameter.
             .Parameters.Add("[i_b_dts]", OleDb.OleDbType.Date).Value = bill_dt
@@ -871,7 +871,7 @@ Public Class Inventorycls
                 costing.executenonquery(sqlstring)
             End If
             If Val(frm.txtbankcharge.Text) > 0 Then
-                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(bankamount) & "','" & sql_text(narration) & "'," & Val(frm.txtbankcharge.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'S','" & sql_text(frm.cashtype) & "') "
+                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(bankamount) & "','" & sql_text(narration) & "'," & Val(frm.txtbankcharge.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'SR','" & sql_text(frm.cashtype) & "') "
                 costing.executenonquery(sqlstring)
             End If
 

@@ -130,9 +130,9 @@ Friend Class MultiColumnDropDownlist
 	Private Sub Accept()
 		' accept the selected item (leave empty if none)
 		If _flex.Row > -1 Then
-			' Only the first field of the picked choice is written to the grid row; with no
-			' selection nothing is written.
-			_ctl(_row, 0) = _flex(_flex.Row, 0)
+			' Only the first field of the picked choice is written to the cell the list dropped
+			' from; with no selection nothing is written.
+			_ctl(_row, _col) = _flex(_flex.Row, 0)
 		End If
 
 		' done with this one

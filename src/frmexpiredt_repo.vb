@@ -108,7 +108,7 @@ Partial Public Class frmexpiredt_repo
                 If Rs.Read Then
                     If Not IsDBNull(Rs("batch_dt")) Then
                         dtp = Rs("batch_dt")
-                        If dtp >= dt.Value Then
+                        If dtp >= dt.Value.Date Then
                             ishown = True
                         End If
                     End If

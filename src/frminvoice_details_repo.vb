@@ -117,9 +117,12 @@ Public Class frminvoice_details_repo
                     newrw("batch_dt") = dr("batch_dt")
                 End If
 
-                ' Every type other than P is labelled Purchase Return.
+                ' Type P is labelled Purchase and O Opening Balance, as in the party extract;
+                ' every other type is labelled Purchase Return.
                 If dr("type") = "P" Then
                     newrw("vch_type") = "Purchase"
+                ElseIf dr("type") = "O" Then
+                    newrw("vch_type") = "Opening Balance"
                 Else
                     newrw("vch_type") = "Purchase Return"
                 End If
@@ -212,7 +215,7 @@ Public Class frminvoice_details_repo
         For counter = 0 To stockrepo_table.Rows.Count - 1
             flex_item.Rows.Add()
             flex_item(flex_item.Rows.Count - 1, 0) = stockrepo_table.Rows(counter)("item")
-            If stockrepo_table.Rows(counter)("batch_no") = "Null" Then
+            If stockrepo_table.Rows(counter)("batch_no") & "" = "Null" Then
                 flex_item(flex_item.Rows.Count - 1, 1) = ""
             Else
                 flex_item(flex_item.Rows.Count - 1, 1) = stockrepo_table.Rows(counter)("batch_no")
@@ -666,7 +669,7 @@ Public Class frminvoice_details_repo
         For counter = 0 To stockrepo_table.Rows.Count - 1
             flex_party.Rows.Add()
             flex_party(flex_party.Rows.Count - 1, 0) = stockrepo_table.Rows(counter)("item")
-            If stockrepo_table.Rows(counter)("batch_no") = "Null" Then
+            If stockrepo_table.Rows(counter)("batch_no") & "" = "Null" Then
                 flex_party(flex_party.Rows.Count - 1, 1) = ""
             Else
                 flex_party(flex_party.Rows.Count - 1, 1) = stockrepo_table.Rows(counter)("batch_no")

@@ -205,9 +205,9 @@ Public Class frmpurchase_info
             Exit Sub
         End If
         If modify = False Then
-            Randomize()
-            ' A new invoice gets an id from 1 to 99, for example 50 when Rnd() returns 0.5.
-            oldtran_id = CInt(Int(99 * Rnd() + 1))
+            ' A new invoice gets the time of its save as its id, to the millisecond, for example
+            ' 20240610143005123, so no two invoices share one.
+            oldtran_id = Format(Now, "yyyyMMddHHmmssfff")
             oldtran_date = dt.Value
         End If
         inv = New Inventorycls
@@ -222,7 +222,7 @@ Public Class frmpurchase_info
                     ' findpurchase.
                     txtinvno_Validated(sender, e)
                     inv = Nothing
-                    System.IO.File.Delete(work_place & "\purchase.xls")
+                    If btnpurchase.Checked = isTrue Then System.IO.File.Delete(work_place & "\purchase.xls") Else System.IO.File.Delete(work_place & "\purchase_ret.xls")
                     cmbtype.Focus()
                 End If
                 modify = False
@@ -235,7 +235,7 @@ Public Class frmpurchase_info
                 If Not inv.purchases_save(Me, oldtran_id, oldtran_date) Then
                     MsgBox("Purchase details Not Saved", MsgBoxStyle.Question, "Message")
                 Else
-                    System.IO.File.Delete(work_place & "\purchase_ret.xls")
+                    If btnpurchase.Checked = isTrue Then System.IO.File.Delete(work_place & "\purchase.xls") Else System.IO.File.Delete(work_place & "\purchase_ret.xls")
                     txtinvno.Text = ""
                     txtinvno_Validated(sender, e)
                     inv = Nothing

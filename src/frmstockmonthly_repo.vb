@@ -96,8 +96,8 @@ Public Class frmstockmonthly_repo
     End Sub
 
     ''' <summary>
-    ''' Rebuilds monthrepo_table from monthtable on every call, so monthtable must already hold its
-    ''' opening row from extract.
+    ''' Rebuilds monthrepo_table from monthtable on every call; monthtable holds its opening row
+    ''' once extract has found the item.
     ''' </summary>
     Private Sub monthly()
         Dim count As Integer
@@ -118,6 +118,12 @@ Public Class frmstockmonthly_repo
         z = 0
 
 
+        ' Before any extract, or after one for an item the lookup does not find, there is no
+        ' opening row, and the grid is left empty.
+        If monthtable.Rows.Count = 0 Then
+            lstviewupdate_monthly()
+            Exit Sub
+        End If
         Dim dr As DataRow = monthrepo_table.NewRow()
         dr("month") = "Opening Stock "
         dr("iqty") = monthtable.Rows(0).Item("iqty")

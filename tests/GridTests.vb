@@ -47,6 +47,20 @@ Public Class GridTests
     End Sub
 
     <Fact>
+    Public Sub DropDownListWritesThePickedChoiceIntoItsCell()
+        Dim g As New C1.Win.C1FlexGrid.C1FlexGrid
+        g.Rows.Count = 2
+        g.Cols.Count = 3
+        g(1, 0) = "Rice"
+        Dim dropdown As New MultiColumnDropDownlist(g, 1, 2, {"Code|Unit", "K|Kilo", "B|Bag"}, 6)
+        Dim list As C1.Win.C1FlexGrid.C1FlexGrid = dropdown.Controls(0)
+        list.Row = 2
+        dropdown.GetType().GetMethod("Accept", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dropdown, Nothing)
+        Assert.Equal({"Rice", "B"}, {g(1, 0), g(1, 2)})
+        g.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub TrialBalanceTotalsEachGroupAndTheWhole()
         Dim db As New accountcls
         db.executenonquery("insert into heads (head, ob, obtype, group_name) values ('Ram', 500, 'DB', 'Sundry Debtor')")

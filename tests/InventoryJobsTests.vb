@@ -186,8 +186,9 @@ Public Class InventoryJobsTests
         Assert.Equal("Medi Distributors", frm.cmbtype.Text)
         Dim asked = SaveBill(frm, "P1", New Object() {"Paracetamol", "B1", "31-12-2025", 10})
         Assert.Single(asked)
-        ' Saved: the form is cleared for the next bill.
+        ' Saved: the form is cleared for the next bill, and the lines autosaved while typing it go.
         Assert.Equal("", frm.txtinvno.Text)
+        Assert.False(IO.File.Exists(IO.Path.Combine(procedure.work_place, "purchase.xls")))
 
         frm.txtinvno.Text = "P1"
         Click(frm, "txtinvno_Validated")
@@ -205,6 +206,20 @@ Public Class InventoryJobsTests
         Assert.True(r.Read())
         Assert.Equal("Purchase A/c", r("head"))
         Assert.Equal(104D, r("debit"))
+        r.Close()
+    End Sub
+
+    <Fact>
+    Public Sub NewPurchasesEachGetTheirOwnId()
+        Ledgers()
+        Dim frm = PurchaseForm()
+        ' A hundred bills of one day: ids drawn from 1 to 99 could not all differ.
+        For i As Integer = 1 To 100
+            SaveBill(frm, "P" & i, New Object() {"Paracetamol", "B1", Nothing, 1})
+        Next
+        Dim r = New accountcls().selectsql("select count(*) as n from (select distinct tran_id from purchase_details)")
+        r.Read()
+        Assert.Equal(100L, CLng(r("n")))
         r.Close()
     End Sub
 
@@ -354,6 +369,9 @@ Public Class InventoryJobsTests
         Bought()
         Dim frm As New frmstockmonthly_repo
         Click(frm, "frmstocksummary_repo_Load")
+        ' An item the lookup does not find leaves the grid empty.
+        frm.extract("Aspirin")
+        Assert.Equal(1, frm.flex.Rows.Count)
         frm.item_name = "Paracetamol"
         frm.extract("Paracetamol")
         ' Row 1 opens, then April, May, June: 10 in, 3 out, 7 left, valued at the MRP of 12.
@@ -423,6 +441,28 @@ Public Class InventoryJobsTests
     End Sub
 
     <Fact>
+    Public Sub InvoiceDetailsShowOpeningStockAndLinesWithoutBatch()
+        Ledgers()
+        Dim ac As New accountcls
+        Dim d As String = CStr(login_date.ToOADate)
+        Dim frm As New frminvoice_details_repo
+        Click(frm, "frmtrial_balance_Load")
+        frm.update_cmb()
+        ' Opening stock dated within the range is listed as such.
+        ac.executenonquery("insert into purchase_invoice (bill_dt,item,qty,lc,batch_no,type) values (" & d & ",'Paracetamol',5,10,'Null','O')")
+        frm.chkindledger.Checked = True
+        frm.cmbselect.Text = "Paracetamol"
+        frm.btnextract_Click(frm, EventArgs.Empty)
+        Assert.Equal("Opening Balance", frm.flex_item(1, 2))
+        ' A supplier's line stored without a batch number is listed for the party.
+        ac.executenonquery("insert into purchase_invoice (bill_no,bill_dt,head,item,qty,lc,type) values ('P9'," & d & ",'Medi Distributors','Paracetamol',2,10,'P')")
+        frm.chkpartywise.Checked = True
+        frm.cmbparty.Text = "Medi Distributors"
+        frm.btnextract_Click(frm, EventArgs.Empty)
+        Assert.Equal({"Paracetamol", "P9", "2", "20"}, Cells(frm.flex_party, 1, 0, 2, 4, 6))
+    End Sub
+
+    <Fact>
     Public Sub ExpiryReportListsBatchesFromTheDate()
         Bought()
         Dim frm As New frmexpiredt_repo
@@ -433,6 +473,10 @@ Public Class InventoryJobsTests
         Assert.Equal(New Date(2025, 12, 31), frm.flexgrid(row, 3))
         Answering(DialogResult.Cancel, Sub() frm.print_repo())
         Assert.Equal(New String() {"Paracetamol|B1|31-12-2025|7"}, Written("select items, batch_no, expire_dt, qty from stock_book"))
+        ' Its own expiry day is on or after the chosen date, whatever time of day the picker holds.
+        frm.dt.Value = New Date(2025, 12, 31, 10, 30, 0)
+        Click(frm, "btnextract_Click")
+        Assert.NotEqual(-1, RowOf(frm.flexgrid, "B1", 2))
         ' A batch expiring before the chosen date is not listed.
         frm.dt.Value = New Date(2026, 1, 1)
         Click(frm, "btnextract_Click")

@@ -231,6 +231,27 @@ Public Class SalesTests
     End Sub
 
     <Fact>
+    Public Sub SaleReturnWithOtherChargeIsDeletedWhole()
+        Dim frm As frmsales_info = NewSale()
+        frm.Menusales_ret.PerformClick()
+        frm.cmbtype.Text = "CASH"
+        frm.txtbankcharge.Text = "2"
+        frm.btnadd.PerformClick()
+        Enter(frm, 0, "SOAP")
+        Enter(frm, 4, "2")
+        Answer()
+        frm.btnsave.PerformClick()
+        Assert.True(ac.selectsql("select * from cashbook where i_b_no='1' and debit=2").Read())
+        ' Deleting the return takes all its postings, the other charge's as well.
+        frm.txtinvno.Text = "1"
+        frm.findsales("1", "C")
+        Answer()
+        frm.Menudeletesales.PerformClick()
+        Assert.False(ac.selectsql("select * from cashbook where i_b_no='1'").Read())
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub CashSaleReturnPutsStockBack()
         Dim frm As frmsales_info = NewSale()
         frm.Menusales_ret.PerformClick()
