@@ -85,6 +85,7 @@ Partial Public Class frmexpiredt_repo
         newviewer.C1preview.StartPage = 0
         newviewer.C1preview.Focus()
         newviewer.ShowDialog()
+        newviewer.Dispose()
     End Sub
     Private Sub update_flexgrid()
         Dim showgroupwise As Boolean = True

@@ -562,6 +562,7 @@ Public Class frminvoice_details_repo
         preview.C1preview.StartPage = 0
         preview.C1preview.Focus()
         preview.ShowDialog()
+        preview.Dispose()
 
 
     End Sub

@@ -402,6 +402,7 @@ Public Class frmstockmonthly_repo
         frpreview.C1preview.StartPage = 0
         frpreview.C1preview.Focus()
         frpreview.ShowDialog()
+        frpreview.Dispose()
     End Sub
 
 
