@@ -50,9 +50,11 @@ Public Class frmfinancial_year_change
     Private Sub step2next_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles step2next.Click
         Dim bit As Boolean = True
         ' This check is repeated here because the file name can be typed directly without using
-        ' Browse.
+        ' Browse, or left empty.
         If System.IO.File.Exists(txtfilename.Text) = bit Then
             MsgBox("Selected File Exist", MsgBoxStyle.Critical, "Message") : txtfilename.Text = ""
+        ElseIf Trim(txtfilename.Text) = "" Then
+            MsgBox("Enter the New financial year File Name", MsgBoxStyle.Critical, "Message")
         Else
             step3.Visible = True : step2.Visible = False
         End If
@@ -174,7 +176,8 @@ Public Class frmfinancial_year_change
         ' The expiry dates are read from Purchase_invoice before it is deleted below.
         For i As Integer = 0 To tst.Rows.Count - 1
             If tst.Rows(i).Item("qty") > 0 And tst.Rows(i).Item("stock_type") = "Batch" Then
-                rst = invc.stpr_getexpire_date(tst.Rows(i).Item("name"), tst.Rows(i).Item("batch_no"), tst.Rows(i).Item("mrp"))
+                ' A blank batch is stored as the text "Null", so it is looked up by that text.
+                rst = invc.stpr_getexpire_date(tst.Rows(i).Item("name"), IIf(Trim(tst.Rows(i).Item("batch_no")) = "", "Null", tst.Rows(i).Item("batch_no")), tst.Rows(i).Item("mrp"))
                 If rst.Read Then
                     If IsDBNull(rst.Item("batch_dt")) = False Then
                         tst.Rows(i).Item("batch_dt") = CDate(rst.Item("batch_dt"))
@@ -190,7 +193,9 @@ Public Class frmfinancial_year_change
         Ap.executenonquery("delete all * from sales_details")
         Ap.executenonquery("delete all * from sales_invoice")
         For i As Integer = 0 To tst.Rows.Count - 1
-            If IsDBNull(tst.Rows(i).Item("batch_dt")) = False Then batch_dt = tst.Rows(i).Item("batch_dt")
+            ' A row without an expiry date gets the empty date (30-12-1899), as a purchase without one
+            ' does, not the previous row's date.
+            If IsDBNull(tst.Rows(i).Item("batch_dt")) = False Then batch_dt = tst.Rows(i).Item("batch_dt") Else batch_dt = Nothing
             ' "None" items keep only a value on the item, while "Quantity" and "Batch" items are
             ' rebuilt as type 'O' purchase rows; any other stock_type is skipped.
             If tst.Rows(i).Item("stock_type") = "None" Then

@@ -390,6 +390,9 @@ Public Class AccountingJobsTests
         ac.executenonquery("insert into item_groups (group_name,stock_type) values ('Medicines','Batch')")
         ac.executenonquery("insert into items (name,gpname) values ('Paracetamol','Medicines')")
         ac.executenonquery("insert into purchase_invoice (type,item,qty,mrp,lc,batch_no,batch_dt) values ('O','Paracetamol',5,12,10,'B1'," & New Date(2025, 12, 31).ToOADate & ")")
+        ' Batch V1 has no expiry date; Zinc's batch is blank (stored "Null"), expiring on 30 June 2026.
+        ac.executenonquery("insert into items (name,gpname) values ('Vitamin','Medicines'), ('Zinc','Medicines')")
+        ac.executenonquery("insert into purchase_invoice (type,item,qty,mrp,lc,batch_no,batch_dt) values ('O','Vitamin',3,8,6,'V1',null), ('O','Zinc',4,20,15,'Null'," & New Date(2026, 6, 30).ToOADate & ")")
         procedure.login_date = New Date(2025, 3, 31)
         ' The profit and loss window was looked at this year, which limits its date to the year.
         Dim pl = procedure.frm_main.frm_pandl
@@ -399,9 +402,13 @@ Public Class AccountingJobsTests
         pr.Show()
         Dim dlg As New Dialogs With {.StopAt = "Closing Application", .OnForm = Sub(f)
                                                                                   Dim w = DirectCast(f, frmfinancial_year_change)
-                                                                                  w.txtfilename.Text = newfile
+                                                                                  w.txtfilename.Text = ""
                                                                                   dlg.Later(w, Sub()
                                                                                                                w.step1next.PerformClick()
+                                                                                                               ' An empty file name is refused.
+                                                                                                               w.step2next.PerformClick()
+                                                                                                               Assert.False(w.step3.Visible)
+                                                                                                               w.txtfilename.Text = newfile
                                                                                                                w.step2next.PerformClick()
                                                                                                                w.btnfinish.PerformClick()
                                                                                                            End Sub)
@@ -427,6 +434,8 @@ Public Class AccountingJobsTests
         Assert.Equal(350D, Value("select capitalob from defaults"))
         Assert.True(TrialBalanceAgrees(New Date(2025, 4, 1)))
         Assert.Equal(New Date(2025, 12, 31), CDate(Value("select batch_dt from purchase_invoice where batch_no='B1'")))
+        Assert.Equal(New Date(1899, 12, 30), CDate(Value("select batch_dt from purchase_invoice where batch_no='V1'")))
+        Assert.Equal(New Date(2026, 6, 30), CDate(Value("select batch_dt from purchase_invoice where item='Zinc'")))
         ' The year that was closed keeps its postings.
         procedure.capfile_location = company
         Assert.Equal(3L, Value("select count(*) from cashbook"))
