@@ -105,7 +105,8 @@ Partial Public Class frmexpiredt_repo
             ishown = False
             If item_stock.Rows(i).Item("show_expire_dt") = True And item_stock.Rows(i).Item("qty") > 0 Then
                 Dim Rs As OleDb.OleDbDataReader
-                Rs = ic.stpr_getexpire_date(item_stock.Rows(i).Item("name"), item_stock.Rows(i).Item("batch_no"), item_stock.Rows(i).Item("mrp"))
+                ' A blank batch is stored as the text "Null", so it is looked up by that text.
+                Rs = ic.stpr_getexpire_date(item_stock.Rows(i).Item("name"), IIf(Trim(item_stock.Rows(i).Item("batch_no")) = "", "Null", item_stock.Rows(i).Item("batch_no")), item_stock.Rows(i).Item("mrp"))
                 If Rs.Read Then
                     If Not IsDBNull(Rs("batch_dt")) Then
                         dtp = Rs("batch_dt")

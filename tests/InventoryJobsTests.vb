@@ -481,6 +481,10 @@ Public Class InventoryJobsTests
         frm.dt.Value = New Date(2026, 1, 1)
         Click(frm, "btnextract_Click")
         Assert.Equal(-1, RowOf(frm.flexgrid, "B1", 2))
+        ' A line bought without a batch number is listed by its own expiry date.
+        SaveBill(PurchaseForm(), "P2", New Object() {"Paracetamol", Nothing, "31-01-2026", 4})
+        Click(frm, "btnextract_Click")
+        Assert.Equal({"Paracetamol", "Null", "4"}, Cells(frm.flexgrid, RowOf(frm.flexgrid, "Null", 2), 1, 2, 4))
     End Sub
 
     <Fact>
