@@ -107,39 +107,44 @@ Public Class frmstartup
         If File.Exists(Application.StartupPath & "\config.ini") = lvalue Then
             Dim dta As New DBhandle(configstring)
             Dim objdreader As OleDbDataReader = dta.selectsql("select * from company")
-            Do While objdreader.Read
-                If Not IsDBNull(objdreader.Item("name")) Then
-                    strcompanyname = objdreader.Item("name")
-                Else
-                    strcompanyname = ""
-                End If
-                If Not IsDBNull(objdreader.Item("path")) Then
-                    strCapfileLoc = objdreader.Item("path")
-                Else
-                    strCapfileLoc = ""
-                End If
-                ' With the filter off, missing files are listed as well.
-                If chkshowexistfiles.Checked = False Then
-                    Dim fi As System.IO.FileInfo = New System.IO.FileInfo(Trim(strCapfileLoc))
-                    flexgrid.Rows.Add()
-                    flexgrid.Item(flexgrid.Rows.Count - 1, 0) = strcompanyname
-                    flexgrid.Item(flexgrid.Rows.Count - 1, 1) = strCapfileLoc
-                    flexgrid.Item(flexgrid.Rows.Count - 1, 2) = fi.LastAccessTime
-                    fi = Nothing
-                Else
-                    ' The path is trimmed for the check but stored untrimmed, so readers of column
-                    ' 1 trim it again.
-                    If File.Exists(Trim(strCapfileLoc)) = lvalue Then
-                        Dim fi As System.IO.FileInfo = New System.IO.FileInfo(Trim(strCapfileLoc))
+            Try
+                Do While objdreader.Read
+                    If Not IsDBNull(objdreader.Item("name")) Then
+                        strcompanyname = objdreader.Item("name")
+                    Else
+                        strcompanyname = ""
+                    End If
+                    If Not IsDBNull(objdreader.Item("path")) Then
+                        strCapfileLoc = objdreader.Item("path")
+                    Else
+                        strCapfileLoc = ""
+                    End If
+                    ' With the filter off, missing files are listed as well; a row without a path has
+                    ' no file to give a time.
+                    If chkshowexistfiles.Checked = False Then
+                        Dim fi As System.IO.FileInfo = Nothing
+                        If Trim(strCapfileLoc).Length > 0 Then fi = New System.IO.FileInfo(Trim(strCapfileLoc))
                         flexgrid.Rows.Add()
                         flexgrid.Item(flexgrid.Rows.Count - 1, 0) = strcompanyname
                         flexgrid.Item(flexgrid.Rows.Count - 1, 1) = strCapfileLoc
-                        flexgrid.Item(flexgrid.Rows.Count - 1, 2) = fi.LastAccessTime
+                        If fi IsNot Nothing Then flexgrid.Item(flexgrid.Rows.Count - 1, 2) = fi.LastAccessTime
                         fi = Nothing
+                    Else
+                        ' The path is trimmed for the check but stored untrimmed, so readers of column
+                        ' 1 trim it again.
+                        If File.Exists(Trim(strCapfileLoc)) = lvalue Then
+                            Dim fi As System.IO.FileInfo = New System.IO.FileInfo(Trim(strCapfileLoc))
+                            flexgrid.Rows.Add()
+                            flexgrid.Item(flexgrid.Rows.Count - 1, 0) = strcompanyname
+                            flexgrid.Item(flexgrid.Rows.Count - 1, 1) = strCapfileLoc
+                            flexgrid.Item(flexgrid.Rows.Count - 1, 2) = fi.LastAccessTime
+                            fi = Nothing
+                        End If
                     End If
-                End If
-            Loop
-            objdreader.Close()
+                Loop
+            Finally
+                objdreader.Close()
+            End Try
             objdreader = Nothing
             dta = Nothing
             If flexgrid.Rows.Count > 1 Then

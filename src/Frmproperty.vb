@@ -300,8 +300,9 @@ Public Class frmproperty
         Dim lngresult As Integer
         Dim opencap As New DBhandle(configstring)
 
+        ' Unchecked clears the startup company here; checked reads it below, before asking to replace it.
         chres = GetAttr(Application.StartupPath & "\config.ini")
-        If (chres And FileAttribute.ReadOnly) <> FileAttribute.ReadOnly Then
+        If (chres And FileAttribute.ReadOnly) <> FileAttribute.ReadOnly And chkstartup.Checked = False Then
             opencap.executenonquery("update settings set allwaysopen= ''")
         End If
         chres = Nothing
@@ -491,7 +492,14 @@ Public Class frmproperty
             If chkshow_in_startup_page.Checked = True Then
                 opencap.executenonquery("delete from company where path = '" & Replace(capfile_location, "'", "''") & "'")
             Else
-                opencap.executenonquery("insert into company (name,path) values ('" & Replace(txtcompanyname.Text, "'", "''") & "', ' " & Replace(capfile_location, "'", "''") & " ')")
+                ' The path goes in as it is, so the delete above and the start-up list's Delete find it.
+                Dim cn As New OleDb.OleDbConnection(configstring)
+                Dim cmd As New OleDb.OleDbCommand("insert into company (name,path) values (?, ?)", cn)
+                cmd.Parameters.Add("[name]", OleDb.OleDbType.Char, 255).Value = txtcompanyname.Text
+                cmd.Parameters.Add("[path]", OleDb.OleDbType.Char, 255).Value = capfile_location
+                cn.Open()
+                cmd.ExecuteNonQuery()
+                cn.Close()
             End If
         End If
         chres = Nothing

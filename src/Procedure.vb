@@ -60,12 +60,22 @@ Module procedure
         forms(forms.Length - 1).FormBorderStyle = Windows.Forms.FormBorderStyle.None
         forms(forms.Length - 1).ControlBox = False
         forms(forms.Length - 1).MdiParent = frm_main
+        AddHandler forms(forms.Length - 1).FormClosing, AddressOf keep_child_open
         forms(forms.Length - 1).Size = getmainformsize()
         CType(forms(forms.Length - 1), Control).Show()
         If forms.Length > 1 Then
             frm_main.ToolBar.Buttons.Item(0).Enabled = True
         End If
         ReDim Preserve forms(forms.Length)
+    End Sub
+    ''' <summary>
+    ''' The child windows are kept and shown again by openform, which takes forms(i) for MdiChildren(i),
+    ''' and Back/Forward keep an index into MdiChildren. Windows gives a child without a control box no
+    ''' way to close; Mono closes and disposes it on Ctrl+F4 or its window menu's Close, so a close by
+    ''' the user is refused. Closing the main window still closes them.
+    ''' </summary>
+    Sub keep_child_open(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+        If e.CloseReason = CloseReason.UserClosing Then e.Cancel = True
     End Sub
     Function open_company_as_accounting()
         frm_main.MenuInventoryinfo.Visible = False
@@ -86,6 +96,7 @@ Module procedure
         Dim password As String = ""
         hide_company = False
         Dim temparypath As String = capfile_location
+        Dim temparyyear As DateTime = fyear
         capfile_location = company
 
         Dim act As New accountcls
@@ -117,6 +128,8 @@ Module procedure
             frmp.ShowDialog(password)
             If frmp.txtpassword.Text <> password Then
                 frmp = Nothing
+                capfile_location = temparypath
+                fyear = temparyyear
                 Return False
             End If
             frmp = Nothing
@@ -293,16 +306,16 @@ Module procedure
         If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> "." And Asc(e.KeyChar) <> 8 And mask = "N" Then
             e.Handled = True
         End If
-        If (Asc(e.KeyChar) < Asc("A") Or Asc(e.KeyChar) > Asc("z") Or Asc(e.KeyChar) = 8 Or Asc(e.KeyChar) > Asc("Z") And Asc(e.KeyChar) < Asc("a")) And mask = "C" Then
+        If (Asc(e.KeyChar) < Asc("A") Or Asc(e.KeyChar) > Asc("z") Or Asc(e.KeyChar) > Asc("Z") And Asc(e.KeyChar) < Asc("a")) And Asc(e.KeyChar) <> 8 And mask = "C" Then
             e.Handled = True
         End If
         If e.KeyChar = ChrW(Keys.Enter) And focusnext = True Then
             Dim con As New System.Windows.Forms.Control
             con = frms.GetNextControl(cntrl, True)
-            While con.GetType.ToString = "System.Windows.Forms.Label"
+            While con IsNot Nothing AndAlso con.GetType.ToString = "System.Windows.Forms.Label"
                 con = frms.GetNextControl(con, True)
             End While
-            con.Focus()
+            If con IsNot Nothing Then con.Focus()
             con = Nothing
         End If
 
@@ -395,6 +408,8 @@ Module procedure
         Dim textfont As New System.Drawing.Font(txt_to_display.Font.Name, txt_to_display.Font.Size, txt_to_display.Font.Style)
         ' --- Clean off previous drawings
         e.Graphics.Clear(txt_to_display.BackColor)
+        ' An empty text measures 0 by 0, which the gradient brush does not take.
+        If txt_to_display.Text.Length = 0 Then Exit Sub
         'Centering the text
         Dim siz As SizeF = e.Graphics.MeasureString(txt_to_display.Text, textfont)
         Dim m_rectangle As RectangleF
@@ -492,11 +507,10 @@ Module procedure
                 bfile.Entries.Add(capfile_location)
                 bfile.Close()
                 bfile = Nothing
-
+                act.executenonquery("update Propertyes set lst_bkp_date=" & Now.ToOADate)
             Catch ex As Exception
-
+                MsgBox("Backup not taken" & vbCr & ex.Message, MsgBoxStyle.Critical, "Backup")
             End Try
-            act.executenonquery("update Propertyes set lst_bkp_date=" & Now.ToOADate)
             frmstatus.Dispose()
             frmstatus = Nothing
 

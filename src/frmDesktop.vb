@@ -45,8 +45,8 @@ Public Class frmDesktop
 
 
    Private Sub frmDesktop_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Enter, MyBase.Activated
-      ' Re-read from login_date on every Enter rather than once at load, so the label stays in
-      ' step with later changes to the login date.
+      ' Re-read from login_date on every activation (Mono raises Activated, not Enter, for an MDI
+      ' child) and when the Login Date dialog closes, so the label stays in step with the login date.
       lbllentrydate.Text = Format(login_date, "dd-MM-yyyy")
 
    End Sub
@@ -61,6 +61,8 @@ Public Class frmDesktop
       Dim frmlogin_dateobj As New frmlogin_date
       frmlogin_dateobj.ShowDialog()
       frmlogin_dateobj = Nothing
+      ' The desktop stays the active child over the dialog, so no Activated follows it.
+      frmDesktop_Enter(sender, e)
 
    End Sub
 

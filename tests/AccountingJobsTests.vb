@@ -197,6 +197,20 @@ Public Class AccountingJobsTests
             pr.chkshow_in_startup_page.Checked = True
             Click(pr, "chkshow_in_startup_page_Click")
             Assert.Null(Value("select path from company", procedure.configstring))
+            ' Shown again, the row comes back with the file's path; hidden again, it goes again.
+            pr.chkshow_in_startup_page.Checked = False
+            Click(pr, "chkshow_in_startup_page_Click")
+            Assert.Equal(file, Value("select path from company", procedure.configstring))
+            pr.chkshow_in_startup_page.Checked = True
+            Click(pr, "chkshow_in_startup_page_Click")
+            Assert.Null(Value("select path from company", procedure.configstring))
+
+            ' With the filter off, a row without a path is listed as well.
+            Call New DBhandle(procedure.configstring).executenonquery("insert into company (name,path) values ('Gone',NULL)")
+            st = New frmstartup
+            st.chkshowexistfiles.Checked = False
+            Assert.Equal(2, st.flexgrid.Rows.Count)
+            Assert.Equal("Gone", st.flexgrid(1, 0))
         Finally
             For Each f In placed
                 IO.File.Delete(f)
@@ -377,6 +391,15 @@ Public Class AccountingJobsTests
         Assert.Equal(New Date(2024, 9, 2), procedure.login_date)
         Assert.Equal("Login Date " & Format(New Date(2024, 9, 2), "short date"), procedure.frm_main.StatusBar.Panels(1).Text)
         Assert.Equal(New Date(2025, 3, 31), f.login_dt.MaxDate)
+
+        ' From the desktop's Login Date button: the desktop shows the date set there.
+        Dim dlg As New Dialogs With {.OnForm = Sub(d)
+                                                  Dim ld = CType(d, frmlogin_date)
+                                                  ld.login_dt.Value = New Date(2024, 9, 3)
+                                                  ld.GetType().GetMethod("login_dt_KeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ld, New Object() {ld.login_dt, New KeyPressEventArgs(ChrW(Keys.Enter))})
+                                              End Sub}
+        dlg.Run(Sub() Click(procedure.frm_main.frm_desktop, "btnlogin_date_Click"))
+        Assert.Equal("03-09-2024", procedure.frm_main.frm_desktop.lbllentrydate.Text)
     End Sub
 
     <Fact>
@@ -475,6 +498,14 @@ Public Class AccountingJobsTests
         ' Automatic daily backup, last taken two days ago: closing the company asks and takes it.
         Dim dir = procedure.work_place & Path.DirectorySeparatorChar
         ac.executenonquery("update Propertyes set backupdir='" & dir & "', autobackup=-1, Frequency=0, lst_bkp_date=" & Now.AddDays(-2).ToOADate)
+        ' A zip that can't be written (a folder holds its name) is reported and leaves the backup due.
+        Dim zip = dir & Format(Now, "dd-MMMM-yyyy") & ".zip"
+        Directory.CreateDirectory(zip)
+        Dim failed As New Dialogs
+        failed.Run(AddressOf procedure.Close_company)
+        Assert.Contains(failed.Seen, Function(s) s.StartsWith("Backup: Backup not taken"))
+        Assert.Equal(Now.AddDays(-2).Date, CDate(Value("select lst_bkp_date from Propertyes")).Date)
+        Directory.Delete(zip)
         File.WriteAllText(Path.Combine(procedure.work_place, "REPORTS.MDB"), "")
         procedure.login_date = New Date(2024, 8, 14)
         Dim dlg As New Dialogs
@@ -698,5 +729,17 @@ Public Class AccountingJobsTests
         Assert.False(opened)
         Assert.Contains(dlg.Seen, Function(s) s.StartsWith("Company Not Opened"))
         Assert.Equal(company, procedure.capfile_location)
+
+        ' Nor is a company whose admin password is not given: the open company and its year stay.
+        Dim locked = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".cap")
+        File.Copy(company, locked)
+        Call New DBhandle("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & locked).executenonquery("update company set adminpassword='abc', period=" & New Date(2023, 4, 1).ToOADate)
+        Dim refused As New Dialogs
+        opened = True
+        refused.Run(Sub() opened = procedure.open_company(locked))
+        Assert.False(opened)
+        Assert.Contains("frmpassword", refused.Seen)
+        Assert.Equal(company, procedure.capfile_location)
+        Assert.Equal(New Date(2024, 4, 1), procedure.fyear)
     End Sub
 End Class
