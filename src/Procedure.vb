@@ -426,7 +426,7 @@ Module procedure
         If strValue.Trim = "" Then
             Return "NULL"
         Else
-            Return "'" + strValue.Trim + "'"
+            Return "'" + strValue.Trim.Replace("'", "''") + "'"
         End If
     End Function
     Function file_is_readonly(ByVal file_nm As String) As Boolean

@@ -273,8 +273,10 @@ Public Class AccountingJobsTests
 
     <Fact>
     Public Sub LedgerNotSavedIsReportedAndKeptOnScreen()
-        ' A name with an apostrophe breaks the statement: the new ledger and the edit are reported
-        ' as not saved, and the dialog stays open with what was typed.
+        ' The database refuses the writes: the new ledger and the edit are reported as not saved,
+        ' and the dialog stays open with what was typed.
+        ac.executenonquery("CREATE TRIGGER refused BEFORE INSERT ON heads BEGIN SELECT RAISE(ABORT, 'refused'); END")
+        ac.executenonquery("CREATE TRIGGER refused_edit BEFORE UPDATE ON heads BEGIN SELECT RAISE(ABORT, 'refused'); END")
         Dim info As New frmaccount_info
         info.Show()
         Dim kept As String = ""
@@ -297,6 +299,10 @@ Public Class AccountingJobsTests
         Assert.Equal({"Message: Modify Existing Ledger : Rent", "Not Saved: Ledger Not Saved"}, dlg.Seen)
         Assert.Equal("True|D'Souza Traders;True|D'Souza Traders;", kept)
         Assert.Equal("Rent", Value("select head from heads where head='Rent'"))
+        ' Once the database takes it, the name with its apostrophe is saved as typed.
+        ac.executenonquery("DROP TRIGGER refused")
+        dlg.Run(Sub() Click(info, "btnnew_Click"))
+        Assert.Equal("D'Souza Traders", Value("select head from heads where head like 'D%Souza Traders'"))
     End Sub
 
     <Fact>
