@@ -568,42 +568,45 @@ Public Class frmgledger_repo
         Dim cninsert As New OleDbConnection(cinistring)
         Dim cmdinsert As OleDbCommand
         cninsert.Open()
-        For sl_no = 0 To (dstask.GLPRINT.Count - 1)
+        Try
+            For sl_no = 0 To (dstask.GLPRINT.Count - 1)
 
-            ' A voucher number above 0 takes precedence over bill_no. For example, vrano 0 with
-            ' bill_no "B7" stores "B7".
-            If dstask.GLPRINT.Item(sl_no).vrano > 0 Or Len(dstask.GLPRINT.Item(sl_no).bill_no) > 0 Then
-                If dstask.GLPRINT.Item(sl_no).vrano > 0 Then
-                    re = CStr(dstask.GLPRINT.Item(sl_no).vrano)
+                ' A voucher number above 0 takes precedence over bill_no. For example, vrano 0 with
+                ' bill_no "B7" stores "B7".
+                If dstask.GLPRINT.Item(sl_no).vrano > 0 Or Len(dstask.GLPRINT.Item(sl_no).bill_no) > 0 Then
+                    If dstask.GLPRINT.Item(sl_no).vrano > 0 Then
+                        re = CStr(dstask.GLPRINT.Item(sl_no).vrano)
+                    Else
+                        re = CStr(dstask.GLPRINT.Item(sl_no).bill_no)
+                    End If
                 Else
                     re = CStr(dstask.GLPRINT.Item(sl_no).bill_no)
                 End If
-            Else
-                re = CStr(dstask.GLPRINT.Item(sl_no).bill_no)
-            End If
-            If Not IsDBNull(dstask.GLPRINT.Item(sl_no).vratype) Then
-                vratype = CStr(dstask.GLPRINT.Item(sl_no).vratype)
-            Else
-                vratype = ""
-            End If
-            ' nos is always 1, and each row carries the same title with the date range.
-            cmdinsert = New OleDbCommand("insert into GLPRINT (nos,dt,head,particular,debit,credit,balance,vrano,vratype,type,title) values(1,?,?,?,?,?,?,?,?,?,?)", cninsert)
-            ' The date is sent as an OLE Automation double.
-            cmdinsert.Parameters.AddWithValue("dt", dstask.GLPRINT.Item(sl_no)._DATE.ToOADate())
-            cmdinsert.Parameters.AddWithValue("head", dstask.GLPRINT.Item(sl_no).HEAD)
-            cmdinsert.Parameters.AddWithValue("particular", dstask.GLPRINT.Item(sl_no).Particular)
-            cmdinsert.Parameters.AddWithValue("debit", dstask.GLPRINT.Item(sl_no).Debit)
-            cmdinsert.Parameters.AddWithValue("credit", dstask.GLPRINT.Item(sl_no).Credit)
-            cmdinsert.Parameters.AddWithValue("balance", dstask.GLPRINT.Item(sl_no).BALANCE)
-            cmdinsert.Parameters.AddWithValue("vrano", re)
-            cmdinsert.Parameters.AddWithValue("vratype", vratype)
-            cmdinsert.Parameters.AddWithValue("type", dstask.GLPRINT.Item(sl_no).Type)
-            cmdinsert.Parameters.AddWithValue("title", tapr)
-            cmdinsert.ExecuteNonQuery()
-            cmdinsert.Dispose()
+                If Not IsDBNull(dstask.GLPRINT.Item(sl_no).vratype) Then
+                    vratype = CStr(dstask.GLPRINT.Item(sl_no).vratype)
+                Else
+                    vratype = ""
+                End If
+                ' nos is always 1, and each row carries the same title with the date range.
+                cmdinsert = New OleDbCommand("insert into GLPRINT (nos,dt,head,particular,debit,credit,balance,vrano,vratype,type,title) values(1,?,?,?,?,?,?,?,?,?,?)", cninsert)
+                ' The date is sent as an OLE Automation double.
+                cmdinsert.Parameters.AddWithValue("dt", dstask.GLPRINT.Item(sl_no)._DATE.ToOADate())
+                cmdinsert.Parameters.AddWithValue("head", dstask.GLPRINT.Item(sl_no).HEAD)
+                cmdinsert.Parameters.AddWithValue("particular", dstask.GLPRINT.Item(sl_no).Particular)
+                cmdinsert.Parameters.AddWithValue("debit", dstask.GLPRINT.Item(sl_no).Debit)
+                cmdinsert.Parameters.AddWithValue("credit", dstask.GLPRINT.Item(sl_no).Credit)
+                cmdinsert.Parameters.AddWithValue("balance", dstask.GLPRINT.Item(sl_no).BALANCE)
+                cmdinsert.Parameters.AddWithValue("vrano", re)
+                cmdinsert.Parameters.AddWithValue("vratype", vratype)
+                cmdinsert.Parameters.AddWithValue("type", dstask.GLPRINT.Item(sl_no).Type)
+                cmdinsert.Parameters.AddWithValue("title", tapr)
+                cmdinsert.ExecuteNonQuery()
+                cmdinsert.Dispose()
 
-        Next
-        cninsert.Close()
+            Next
+        Finally
+            cninsert.Close()
+        End Try
         Dim frmpreview As New frmpreview
         ' The report layout follows the mode: single ledger uses its own layout in account.xml.
         If chkindledger.Checked = False Then
