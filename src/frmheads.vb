@@ -212,7 +212,8 @@ Public Class frmheads
             accounttable.executenonquery(mystring)
             accounttable = Nothing
 
-            myobj = New frmaccount_info
+            ' The main window's ledger list, kept open, shows the new ledger.
+            myobj = frm_main.frmaccountinfo
             myobj.PopulateListFromDS()
             myobj = Nothing
             Return True

@@ -401,11 +401,19 @@ Public Class AccountingJobsTests
         v.extract("Payment", 1)
         Assert.Equal("Bank", v.cmbby.Text)
         Assert.Equal("Rent", v.flexGrid_rp(1, 0))
-        ' Ctrl+Enter in the ledger cell opens the heads dialog; the reload keeps the voucher's date and account.
+        ' Ctrl+Enter in the ledger cell opens the heads dialog; the ledger saved there is in the
+        ' main window's ledger list, and the reload keeps the voucher's date and account.
         v.dt.Value = New Date(2024, 6, 8)
-        dlg = New Dialogs
+        dlg = New Dialogs With {.OnForm = Sub(f)
+                                              Dim h = DirectCast(f, frmheads)
+                                              h.txthead.Text = "Postage"
+                                              h.cmbunder.Text = "Expenses (Indirect)"
+                                              dlg.Later(h, AddressOf h.btnsave.PerformClick)
+                                          End Sub}
         dlg.Run(Sub() v.GetType().GetMethod("cmbhead_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(v, New Object() {v.cmbhead, New KeyEventArgs(Keys.Control Or Keys.Enter)}))
-        Assert.Equal({"frmheads"}, dlg.Seen)
+        Assert.Equal({"Message: Save New Ledger"}, dlg.Seen)
+        Dim list = procedure.frm_main.frmaccountinfo.flexgrid
+        Assert.Contains("Postage", Enumerable.Range(1, list.Rows.Count - 1).Select(Function(i) CStr(list(i, 0))))
         Assert.Equal("Bank", v.cmbby.Text)
         Assert.Equal(New Date(2024, 6, 8), v.dt.Value)
 
