@@ -130,8 +130,8 @@ Public Class frmstartup
                         If fi IsNot Nothing Then flexgrid.Item(flexgrid.Rows.Count - 1, 2) = fi.LastAccessTime
                         fi = Nothing
                     Else
-                        ' The path is trimmed for the check but stored untrimmed, so readers of column
-                        ' 1 trim it again.
+                        ' The path is trimmed for the check but stored untrimmed, so the open trims
+                        ' column 1 again.
                         If File.Exists(Trim(strCapfileLoc)) = lvalue Then
                             Dim fi As System.IO.FileInfo = New System.IO.FileInfo(Trim(strCapfileLoc))
                             flexgrid.Rows.Add()
@@ -194,8 +194,9 @@ Public Class frmstartup
         End If
 
         Dim dta As New DBhandle(configstring)
-        ' Single quotes are doubled so the path stays inside the SQL literal.
-        dta.executenonquery("delete * from company where path = '" & Replace(Trim(flexgrid.Item(flexgrid.Row, 1)), "'", "''") & "'")
+        ' Single quotes are doubled so the path stays inside the SQL literal; the path is matched as
+        ' stored, spaces and all.
+        dta.executenonquery("delete * from company where path = '" & Replace(flexgrid.Item(flexgrid.Row, 1), "'", "''") & "'")
         dta = Nothing
         load_company()
     End Sub

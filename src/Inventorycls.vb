@@ -562,18 +562,21 @@ Public Class Inventorycls
                 bankhead = rs("bank_chrg_head")
             Else
                 MsgBox("Select the BANK/Other CHARGE HEAD in Defaults Setting's Details", MsgBoxStyle.OkOnly + MsgBoxStyle.Question, "Not Saved")
+                rs.Close()
                 Return False
             End If
             If IsDBNull(rs("addother_head")) = False Then
                 bankamount = rs("addother_head")
             Else
                 MsgBox("Select the Add other Amount HEAD in Setting's Details", MsgBoxStyle.OkOnly + MsgBoxStyle.Question, "Not Saved")
+                rs.Close()
                 Return False
             End If
             If IsDBNull(rs("roundamt_head")) = False Then
                 vatamount = rs("roundamt_head")
             Else
                 MsgBox("Select the ROUNDED AMOUNT HEAD in Setting's Details", MsgBoxStyle.OkOnly + MsgBoxStyle.Question, "Not Saved")
+                rs.Close()
                 Return False
             End If
         End If

@@ -104,6 +104,7 @@ Module procedure
         dbreader = act.selectsql("select * from Company")
         If dbreader.Read = False Then
             MsgBox("Unrecognized File Format " & company, MsgBoxStyle.Critical, "Company Not Opened")
+            dbreader.Close()
             capfile_location = temparypath
             Dim act2 As New accountcls
             act2 = Nothing
@@ -128,6 +129,7 @@ Module procedure
             frmp.ShowDialog(password)
             If frmp.txtpassword.Text <> password Then
                 frmp = Nothing
+                dbreader.Close()
                 capfile_location = temparypath
                 fyear = temparyyear
                 Return False
@@ -443,7 +445,7 @@ Module procedure
     Sub showsplash()
         Application.DoEvents()
         Dim frms As New frmsplash
-        frms.Opacity = 80
+        frms.Opacity = 0.8
         frms.Show()
         Application.DoEvents()
         System.Threading.Thread.Sleep(2000)

@@ -532,6 +532,7 @@ Public Function vra_receipt(ByVal modify As Boolean, ByVal byname As String, ByV
     Dim amt As Decimal
     If modify = True Then
         dtr = stpr_cashbook_delete_voucher(nos, "R")
+        If Not dtr Is Nothing Then dtr.Close()
         dtr = Nothing
     Else
         If login_date <> dt Then
@@ -607,6 +608,7 @@ Public Function vra_payment(ByVal modify As Boolean, ByVal byname As String, ByV
     Dim amt As Decimal
     If modify = True Then
         dtr = stpr_cashbook_delete_voucher(nos, "P")
+        If Not dtr Is Nothing Then dtr.Close()
         dtr = Nothing
     Else
         If login_date <> dt Then
@@ -674,6 +676,7 @@ Public Function vra_Journal(ByVal modify As Boolean, ByVal nos As Integer, ByVal
     Dim type1, query As String
     If modify = True Then
         dtr = stpr_cashbook_delete_voucher(nos, "J")
+        If Not dtr Is Nothing Then dtr.Close()
         dtr = Nothing
     Else
         If login_date <> dt Then

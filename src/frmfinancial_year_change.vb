@@ -82,7 +82,7 @@ Public Class frmfinancial_year_change
         savedlg.OverwritePrompt = True
         savedlg.DefaultExt = "Cap"
         savedlg.Filter = "Cap files(*.cap)|*.cap|All files (*.*)|*.*"
-        savedlg.InitialDirectory = Application.ExecutablePath
+        savedlg.InitialDirectory = Application.StartupPath
         savedlg.AddExtension = True
         savedlg.RestoreDirectory = True
         savedlg.Title = "Enter Cap File Name to save"

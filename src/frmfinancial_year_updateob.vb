@@ -142,7 +142,7 @@ Public Class frmfinancial_year_updateob
         ofile.CheckFileExists = True
         ofile.DefaultExt = "Cap"
         ofile.Filter = "Cap files(*.cap)|*.cap|All files (*.*)|*.*"
-        ofile.InitialDirectory = Application.ExecutablePath
+        ofile.InitialDirectory = Application.StartupPath
         ofile.Multiselect = False
         ofile.AddExtension = True
         ofile.CheckPathExists = True
