@@ -230,17 +230,23 @@ Public Class SalesTests
         frm.Close()
     End Sub
 
-    <Fact>
-    Public Sub SaleReturnWithOtherChargeIsDeletedWhole()
+    ''' <summary>Saves a cash return of 2 SOAP, with the other charge given; returns the form.</summary>
+    Private Function SavedCashReturn(ByVal othercharge As String) As frmsales_info
         Dim frm As frmsales_info = NewSale()
         frm.Menusales_ret.PerformClick()
         frm.cmbtype.Text = "CASH"
-        frm.txtbankcharge.Text = "2"
+        frm.txtbankcharge.Text = othercharge
         frm.btnadd.PerformClick()
         Enter(frm, 0, "SOAP")
         Enter(frm, 4, "2")
         Answer()
         frm.btnsave.PerformClick()
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub SaleReturnWithOtherChargeIsDeletedWhole()
+        Dim frm As frmsales_info = SavedCashReturn("2")
         Assert.True(ac.selectsql("select * from cashbook where i_b_no='1' and debit=2").Read())
         ' Deleting the return takes all its postings, the other charge's as well.
         frm.txtinvno.Text = "1"
@@ -253,14 +259,7 @@ Public Class SalesTests
 
     <Fact>
     Public Sub CashSaleReturnPutsStockBack()
-        Dim frm As frmsales_info = NewSale()
-        frm.Menusales_ret.PerformClick()
-        frm.cmbtype.Text = "CASH"
-        frm.btnadd.PerformClick()
-        Enter(frm, 0, "SOAP")
-        Enter(frm, 4, "2")
-        Answer()
-        frm.btnsave.PerformClick()
+        Dim frm As frmsales_info = SavedCashReturn("0.00")
         Assert.Equal(12D, StockOf("SOAP"))
         ' A cash return posts no party lines: only the return and VAT heads, as cash (type C).
         Dim r = ac.selectsql("select head, type from cashbook where i_b_no='1' order by head")
