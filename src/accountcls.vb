@@ -285,6 +285,8 @@ Public Function stpr_cashbook_delete_voucher(ByVal vra_no As Double, ByVal vraty
     objprcmd.Parameters.Add("[no]", OleDbType.Double).Value = vra_no
     cn.Open()
     stpr_cashbook_delete_voucher = objprcmd.ExecuteReader(CommandBehavior.CloseConnection)
+    ' The delete reads no rows: its reader, and the connection with it, are closed here.
+    stpr_cashbook_delete_voucher.Close()
 End Function
 
 ''' <summary>
@@ -532,7 +534,6 @@ Public Function vra_receipt(ByVal modify As Boolean, ByVal byname As String, ByV
     Dim amt As Decimal
     If modify = True Then
         dtr = stpr_cashbook_delete_voucher(nos, "R")
-        If Not dtr Is Nothing Then dtr.Close()
         dtr = Nothing
     Else
         If login_date <> dt Then
@@ -608,7 +609,6 @@ Public Function vra_payment(ByVal modify As Boolean, ByVal byname As String, ByV
     Dim amt As Decimal
     If modify = True Then
         dtr = stpr_cashbook_delete_voucher(nos, "P")
-        If Not dtr Is Nothing Then dtr.Close()
         dtr = Nothing
     Else
         If login_date <> dt Then
@@ -676,7 +676,6 @@ Public Function vra_Journal(ByVal modify As Boolean, ByVal nos As Integer, ByVal
     Dim type1, query As String
     If modify = True Then
         dtr = stpr_cashbook_delete_voucher(nos, "J")
-        If Not dtr Is Nothing Then dtr.Close()
         dtr = Nothing
     Else
         If login_date <> dt Then

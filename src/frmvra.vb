@@ -163,7 +163,6 @@ Public Class frmvra
             ' match the one used by stpr_cashbook_find_voucher.
             If MsgBox("DO YOU WANT TO DELETE THE Receipt : " & txtno.Text, MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "Warning") = MsgBoxResult.No Then Exit Sub
             Dim dr As OleDb.OleDbDataReader = ac.stpr_cashbook_delete_voucher(txtno.Text, "R")
-            If Not dr Is Nothing Then dr.Close()
             dr = Nothing
             ' Re-entering the mode loads the next number from defaults and clears the grids.
             chkreceipt_Click(sender, e)
@@ -171,7 +170,6 @@ Public Class frmvra
         If chkvoucher.Checked = True Then
             If MsgBox("DO YOU WANT TO DELETE THE Voucher : " & txtno.Text, MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "Warning") = MsgBoxResult.No Then Exit Sub
             Dim dr As OleDb.OleDbDataReader = ac.stpr_cashbook_delete_voucher(txtno.Text, "P")
-            If Not dr Is Nothing Then dr.Close()
             chkvoucher_Click(sender, e)
             dr = Nothing
 
@@ -179,7 +177,6 @@ Public Class frmvra
         If chkjournal.Checked = True Then
             If MsgBox("DO YOU WANT TO DELETE THE Journal : " & txtno.Text, MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "Warning") = MsgBoxResult.No Then Exit Sub
             Dim dr As OleDb.OleDbDataReader = ac.stpr_cashbook_delete_voucher(txtno.Text, "J")
-            If Not dr Is Nothing Then dr.Close()
             chkjournal_Click(sender, e)
             dr = Nothing
         End If
