@@ -126,8 +126,7 @@ Public Class frmBalance_sheet
     End Sub
 
     Private Sub chkgrouped_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkgrouped.CheckedChanged
-        Dim a As Boolean = True
-        If chkgrouped.Checked = a Then
+        If chkgrouped.Checked Then
             chkgrouped.Text = "Ledg-Wise F6"
             Menumnugrouped.Checked = True
         End If
@@ -139,8 +138,7 @@ Public Class frmBalance_sheet
     End Sub
 
     Private Sub chkdetailed_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkdetailed.CheckedChanged
-        Dim a As Boolean = True
-        If chkdetailed.Checked = a Then
+        If chkdetailed.Checked Then
             chkdetailed.Text = "Condensed  F7"
             Menucondensed.Checked = True
         End If

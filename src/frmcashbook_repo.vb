@@ -21,7 +21,6 @@ Public Class frmcashbook_repo
     End Sub
 
     Private Sub btnpreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnpreview.Click
-        Dim gstr As Boolean = True
         ' A start date after the end date is refused and the list is left unchanged.
         If dtb.Value > dte.Value Then
             MsgBox("Please Check The Date ", MsgBoxStyle.OkOnly + MsgBoxStyle.Question, "Message")
@@ -31,10 +30,10 @@ Public Class frmcashbook_repo
             dstask.cashbook.Clear()
 
             ' The radio buttons share one panel, so only one of these calls runs.
-            If opgcashbook.Checked = gstr Then
+            If opgcashbook.Checked Then
                 dstask = abc.getcashbook("C", dtb.Value, dte.Value, dstask)
             End If
-            If opgdaybook.Checked = gstr Then
+            If opgdaybook.Checked Then
                 dstask = abc.getcashbook("D", dtb.Value, dte.Value, dstask)
             End If
             abc = Nothing
@@ -87,7 +86,6 @@ Public Class frmcashbook_repo
     ''' has no entries.
     ''' </summary>
     Private Sub print_repo()
-        Dim gstr As Boolean = True
 
         Dim adds As String = ""
         Dim tin As String = ""
@@ -102,7 +100,7 @@ Public Class frmcashbook_repo
 
         cmdtask = acc.selectsql("select * from company")
         ' With no company row, name, address, phone and tin stay empty strings.
-        If cmdtask.Read = gstr Then
+        If cmdtask.Read Then
             If Not IsDBNull(cmdtask("name")) Then
                 comp = cmdtask("name")
             End If
@@ -130,7 +128,7 @@ Public Class frmcashbook_repo
         acc = Nothing
         title = ""
         ' The title follows the button that is checked when printing, not when extracting.
-        If opgdaybook.Checked = gstr Then
+        If opgdaybook.Checked Then
             title = "Daybook Between Date : " & dtb.Value & " ,  " & dte.Value
         Else
             title = "Cashbook Between Date : " & dtb.Value & " ,  " & dte.Value

@@ -88,7 +88,6 @@ Partial Public Class frmexpiredt_repo
         newviewer.Dispose()
     End Sub
     Private Sub update_flexgrid()
-        Dim showgroupwise As Boolean = True
         Dim ic As Inventorycls
         Dim i As Integer
         Dim ishown As Boolean
@@ -120,7 +119,7 @@ Partial Public Class frmexpiredt_repo
 
             End If
 
-            If chkgroupwise.Checked = showgroupwise And ishown = True Then
+            If chkgroupwise.Checked And ishown = True Then
                 ' The name must equal the combo text exactly.
                 If cmbgpselect.Text = item_stock.Rows(i).Item("name") Then
                     Me.flexgrid.Rows.Add()
@@ -177,9 +176,8 @@ Partial Public Class frmexpiredt_repo
 
     Private Sub chkgroupwise_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkgroupwise.CheckedChanged
 
-        Dim showgroupwise As Boolean = True
 
-        If chkgroupwise.Checked = showgroupwise Then
+        If chkgroupwise.Checked Then
             cmbgpselect.Enabled = True
         Else
             cmbgpselect.Enabled = False

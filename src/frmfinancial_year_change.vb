@@ -48,10 +48,9 @@ Public Class frmfinancial_year_change
     End Sub
 
     Private Sub step2next_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles step2next.Click
-        Dim bit As Boolean = True
         ' This check is repeated here because the file name can be typed directly without using
         ' Browse, or left empty.
-        If System.IO.File.Exists(txtfilename.Text) = bit Then
+        If System.IO.File.Exists(txtfilename.Text) Then
             MsgBox("Selected File Exist", MsgBoxStyle.Critical, "Message") : txtfilename.Text = ""
         ElseIf Trim(txtfilename.Text) = "" Then
             MsgBox("Enter the New financial year File Name", MsgBoxStyle.Critical, "Message")
@@ -74,7 +73,6 @@ Public Class frmfinancial_year_change
     End Sub
 
     Private Sub btnbrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnbrowse.Click
-        Dim B As Boolean = True
         Dim savedlg As New SaveFileDialog
         savedlg.CheckPathExists = True
         savedlg.CreatePrompt = True
@@ -89,7 +87,7 @@ Public Class frmfinancial_year_change
         Dim result As DialogResult = savedlg.ShowDialog()
         If result = DialogResult.OK Then
             txtfilename.Text = Trim(savedlg.FileName)
-            If System.IO.File.Exists(txtfilename.Text) = B Then
+            If System.IO.File.Exists(txtfilename.Text) Then
                 MsgBox("File Exist, Can't Create", MsgBoxStyle.Critical, "Message") : txtfilename.Text = ""
             End If
         End If

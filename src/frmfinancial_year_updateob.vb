@@ -50,7 +50,6 @@ Public Class frmfinancial_year_updateob
     End Sub
 
     Private Sub btnfinish_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnfinish.Click
-        Dim trp As Boolean = True
         ' DefaultButton2 makes No the default, so pressing Enter cancels.
         If MsgBox("Start Updating the Current year ob with Last year CB ", MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Question, "Confirm") = MsgBoxResult.No Then Exit Sub
         lblstatus.Visible = True
@@ -85,7 +84,7 @@ Public Class frmfinancial_year_updateob
         Dim stockcb As Decimal
         Dim capob As Decimal
 
-        If dr.Read() = trp Then
+        If dr.Read() Then
             capob = dr("capitalob") + dr("pandlamount")
             stockcb = dr("stock_cb")
         End If
@@ -134,7 +133,6 @@ Public Class frmfinancial_year_updateob
     End Sub
 
     Private Sub btnbrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnbrowse.Click
-        Dim trp As Boolean = True
         ' Next stays disabled unless every check below passes. Every path that switched
         ' capfile_location to the selected file restores it to orgfile.
         Me.step1next.Enabled = False
@@ -170,7 +168,7 @@ Public Class frmfinancial_year_updateob
         ' Read the current company name and period before capfile_location is switched to the
         ' selected file.
         dr = cls.selectsql("select * from Company")
-        If dr.Read() = trp Then
+        If dr.Read() Then
             cname = dr("name") & ""
             period = dr("period")
 

@@ -24,18 +24,16 @@ Partial Public Class frmmonthly_Details
 
     End Sub
     Private Sub chkmonthly_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkmonthly.CheckedChanged
-        Dim r As Boolean = True
         ' Unchecked shows months; the caption names the view a click switches to.
         If chkmonthly.Checked = False Then
             chkmonthly.Text = "Quarterly    F5"
             monthly()
-        ElseIf chkmonthly.Checked = r Then
+        ElseIf chkmonthly.Checked Then
             chkmonthly.Text = "Monthly      F5"
             monthly()
         End If
     End Sub
     Public Sub extract(ByVal name As String)
-        Dim q As Boolean = True
         ledger_name = name
         monthTable.Clear()
         Dim todate As Date
@@ -64,13 +62,13 @@ Partial Public Class frmmonthly_Details
             dr1 = acls.stpr_getledger(fyear.AddMonths(CInt(i)), todate, name, True)
             ' A month gets a row only when the reader returns one, so months without a result are
             ' left out of the table.
-            If dr1.Read = q Then
-                If IsDBNull(dr1.Item("debit")) = q Then
+            If dr1.Read Then
+                If IsDBNull(dr1.Item("debit")) Then
                     dr = 0
                 Else
                     dr = dr1.Item("debit")
                 End If
-                If IsDBNull(dr1.Item("credit")) = q Then
+                If IsDBNull(dr1.Item("credit")) Then
                     obj = 0
                 Else
                     obj = dr1.Item("credit")

@@ -82,13 +82,12 @@ Public Class frmstockmonthly_repo
     End Sub
 
     Private Sub chkmonthly_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkmonthly.CheckedChanged
-        Dim a As Boolean = True
 
         ' Unchecked means the monthly view. The button text names the view it switches to.
         If chkmonthly.Checked = False Then
             chkmonthly.Text = "Quarterly    F5"
             monthly()
-        ElseIf chkmonthly.Checked = a Then
+        ElseIf chkmonthly.Checked Then
             chkmonthly.Text = "Monthly      F5"
             monthly()
         Else

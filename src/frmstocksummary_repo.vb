@@ -72,7 +72,6 @@ Partial Public Class frmstocksummary_repo
         update_flexgrid()
     End Sub
     Sub print_repo()
-        Dim blnflag As Boolean
         Dim mstradd1, mstradd2 As String
         Dim mstrname, mstrphone As String
         mstrname = ""
@@ -89,14 +88,13 @@ Partial Public Class frmstocksummary_repo
         Dim mstrtin As String = ""
 
         Dim objcrep As frmpreview
-        blnflag = True
         mstradd2 = ""
         objclsacccountcls = New accountcls
 
 
         mobjreader = objclsacccountcls.selectsql("select * from company")
         ' Only the first company row is read.
-        If mobjreader.Read() = blnflag Then
+        If mobjreader.Read() Then
             If Not IsDBNull(mobjreader.Item("name")) Then
                 mstrname = mobjreader.Item("name")
             End If

@@ -25,13 +25,12 @@ Partial Public Class frmtrial_balance
     End Sub
 
     Private Sub btnextract_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnextract.Click
-        Dim ch As Boolean = True
         Dim sn As New frmStatus
         sn.Show("Please Wait Extracting Data")
 
         ' The group path runs only when the filter is checked and a group name is entered;
         ' otherwise all ledgers are extracted.
-        If Me.chkgroupwise.Checked = ch And cmbgpselect.Text.Length > 0 Then
+        If Me.chkgroupwise.Checked And cmbgpselect.Text.Length > 0 Then
             extract_group(Trim(cmbgpselect.Text))
         Else
             extract()
@@ -203,8 +202,7 @@ Partial Public Class frmtrial_balance
     End Sub
 
     Private Sub chkgroupwise_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkgroupwise.CheckedChanged
-        Dim tr As Boolean = True
-        If Me.chkgroupwise.Checked = tr Then Me.cmbgpselect.Enabled = True Else Me.cmbgpselect.Enabled = False
+        If Me.chkgroupwise.Checked Then Me.cmbgpselect.Enabled = True Else Me.cmbgpselect.Enabled = False
     End Sub
 
 

@@ -15,7 +15,6 @@ Public Class frmvat_repo
         Dim i As Integer
         Dim tqty, tot_disc, tsqty, tsqty1, tsamt, tsamt1, tsamt2, tsamt3, stval, trate As Decimal
         Dim tstax, stax, stax1 As Decimal
-        Dim flag As Boolean = True
         ' Rejects a range whose opening date is after its closing date. Equal dates are allowed
         ' and give a one-day report.
         If dtb.Value > dte.Value Then
@@ -24,7 +23,7 @@ Public Class frmvat_repo
         End If
         ' Both purchase options go to extract_purchase and both sales options go to extract_sales,
         ' which then picks the bill type from the checked option.
-        If (opgpurchaseledger.Checked = flag) Or (opgpurchase_ret.Checked = flag) Then
+        If opgpurchaseledger.Checked Or opgpurchase_ret.Checked Then
             extract_purchase()
         Else : extract_sales()
         End If
@@ -72,10 +71,9 @@ Public Class frmvat_repo
     Private Sub extract_purchase()
         Dim mrd, rd As OleDb.OleDbDataReader
         Dim acls As New accountcls
-        Dim flag As Boolean = True
         ' Setting the count to 1 clears the rows of the last run but keeps the header.
         flex.Rows.Count = 1
-        If opgpurchaseledger.Checked = flag Then
+        If opgpurchaseledger.Checked Then
             ' Dates go in as OLE Automation numbers, and BETWEEN includes both ends of the range.
             mrd = acls.selectsql("select * from purchase_details where type='P' and  bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate)
         Else
@@ -90,13 +88,13 @@ Public Class frmvat_repo
             ' apostrophe stays inside the literal. SUM over no matching lines gives NULL, which
             ' leaves that cell empty.
             rd = acls.selectsql("select sum(vat_amt) as vat_amt,sum(lc*qty) as amount from purchase_invoice where head = '" & Replace(mrd("head").ToString, "'", "''") & "' and bill_no= '" & Replace(mrd("bill_no").ToString, "'", "''") & "' and vat_per= 4")
-            If rd.Read = flag Then
+            If rd.Read Then
                 If Not IsDBNull(rd("amount")) Then flex.Item(flex.Rows.Count - 1, 2) = rd("amount")
                 If Not IsDBNull(rd("vat_amt")) Then flex.Item(flex.Rows.Count - 1, 3) = rd("vat_amt")
             End If
             rd.Close()
             rd = acls.selectsql("select sum(vat_amt) as vat_amt,sum(lc*qty) as amount from purchase_invoice where head ='" & Replace(mrd("head").ToString, "'", "''") & "' and bill_no='" & Replace(mrd("bill_no").ToString, "'", "''") & "' and vat_per=12.5")
-            If rd.Read = flag Then
+            If rd.Read Then
                 If Not IsDBNull(rd("amount")) Then flex.Item(flex.Rows.Count - 1, 5) = rd("amount")
                 If Not IsDBNull(rd("vat_amt")) Then flex.Item(flex.Rows.Count - 1, 6) = rd("vat_amt")
             End If
@@ -117,9 +115,8 @@ Public Class frmvat_repo
         Dim acls As New accountcls
         Dim type As String = ""
         Dim disc As Decimal = 0
-        Dim flag As Boolean = True
         flex.Rows.Count = 1
-        If opgsalesledger.Checked = flag Then
+        If opgsalesledger.Checked Then
             type = "S"
             mrd = acls.selectsql("select * from sales_details where type='S' and  bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate)
         Else
@@ -133,7 +130,7 @@ Public Class frmvat_repo
             flex.Item(flex.Rows.Count - 1, 9) = mrd("name")
             ' Sales lines are matched on bill number and type only, not on the party name.
             rd = acls.selectsql("select sum(vat_amt) as vat_amt,sum(rate*qty) as amount ,sum(discount*qty) as disc from sales_invoice where  bill_no= '" & Replace(mrd("bill_no").ToString, "'", "''") & "' and vat_per= 4 and type ='" & type & "'")
-            If rd.Read = flag Then
+            If rd.Read Then
                 ' disc is reset to 0 when NULL, so the discount of an earlier bill or rate is not
                 ' carried over.
                 If Not IsDBNull(rd("disc")) Then disc = rd("disc") Else disc = 0
@@ -145,7 +142,7 @@ Public Class frmvat_repo
             End If
             rd.Close()
             rd = acls.selectsql("select sum(vat_amt) as vat_amt,sum(rate*qty) as amount ,sum(discount*qty) as disc from sales_invoice where  bill_no= '" & Replace(mrd("bill_no").ToString, "'", "''") & "' and vat_per= 12.5 and type ='" & type & "'")
-            If rd.Read = flag Then
+            If rd.Read Then
                 If Not IsDBNull(rd("disc")) Then disc = rd("disc") Else disc = 0
                 ' Adds the 12.5% discount to the 4% discount already in column 4.
                 If Not IsDBNull(rd("disc")) Then flex.Item(flex.Rows.Count - 1, 4) = rd("disc") + flex.Item(flex.Rows.Count - 1, 4)
@@ -184,23 +181,22 @@ Public Class frmvat_repo
         btnextract_Click("", System.EventArgs.Empty)
     End Sub
     Private Sub accept()
-        Dim flag As Boolean = True
         ' Row 0 is the header.
         If flex.Row <= 0 Then Exit Sub
-        If opgsalesledger.Checked = flag Then
+        If opgsalesledger.Checked Then
             procedure.openform(procedure.frm_main.frm_sales)
             procedure.frm_main.frm_sales.txtinvno.Text = flex.Item(flex.Row, 1)
             ' Sales invoices are looked up by the numeric value of the bill number.
             procedure.frm_main.frm_sales.findsales(Val(flex.Item(flex.Row, 1)), "S")
             procedure.frm_main.frm_sales.txtname.Focus()
         End If
-        If opgsales_ret.Checked = flag Then
+        If opgsales_ret.Checked Then
             procedure.openform(procedure.frm_main.frm_sales)
             procedure.frm_main.frm_sales.txtinvno.Text = flex.Item(flex.Row, 1)
             procedure.frm_main.frm_sales.findsales(Val(flex.Item(flex.Row, 1)), "C")
             procedure.frm_main.frm_sales.txtname.Focus()
         End If
-        If opgpurchaseledger.Checked = flag Then
+        If opgpurchaseledger.Checked Then
             procedure.openform(procedure.frm_main.frm_purchase)
             procedure.frm_main.frm_purchase.txtinvno.Text = flex.Item(flex.Row, 1)
             procedure.frm_main.frm_purchase.cmbtype.Text = flex.Item(flex.Row, 9)
@@ -208,7 +204,7 @@ Public Class frmvat_repo
             procedure.frm_main.frm_purchase.findpurchase(flex.Item(flex.Row, 1), flex.Item(flex.Row, 9), "P")
             procedure.frm_main.frm_purchase.txtrefno.Focus()
         End If
-        If opgpurchase_ret.Checked = flag Then
+        If opgpurchase_ret.Checked Then
             procedure.openform(procedure.frm_main.frm_purchase)
             procedure.frm_main.frm_purchase.txtinvno.Text = flex.Item(flex.Row, 1)
             procedure.frm_main.frm_purchase.cmbtype.Text = flex.Item(flex.Row, 9)

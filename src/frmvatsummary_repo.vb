@@ -404,7 +404,6 @@ Public Class frmvatsummary_repo
     ''' </summary>
     Private Sub print_repo()
 
-        Dim lngfl As Boolean = True
         Dim ac As accountcls
         Dim co_name As String = ""
         Dim add1 As String = ""
@@ -415,7 +414,7 @@ Public Class frmvatsummary_repo
         ac = New accountcls
         rd = ac.selectsql("select * from company")
         ' Only the first company row is used. Null columns leave the matching header text empty.
-        If rd.Read = lngfl Then
+        If rd.Read Then
             If Not IsDBNull(rd("name")) Then co_name = rd("name")
             If Not IsDBNull(rd("address1")) Then add1 = rd("address1")
             ' The address parts are joined with a comma and a space.
