@@ -393,7 +393,7 @@ Public Class frmreport
     Private Sub flexgrid_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles flexgrid.KeyPress
         ' The designer sets KeyActionEnter to None, so Enter does not move the cursor and opens
         ' the selected report instead.
-        If e.KeyChar = ChrW(13) Then accept()
+        If e.KeyChar = ControlChars.Cr Then accept()
     End Sub
 
 

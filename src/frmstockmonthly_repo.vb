@@ -357,7 +357,7 @@ Public Class frmstockmonthly_repo
     End Sub
 
     Private Sub flex_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles flex.KeyPress
-        If e.KeyChar = ChrW(13) Then accept()
+        If e.KeyChar = ControlChars.Cr Then accept()
     End Sub
     Private Sub flex_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles flex.DoubleClick
         accept()

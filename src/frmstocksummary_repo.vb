@@ -264,8 +264,7 @@ Partial Public Class frmstocksummary_repo
     End Sub
 
     Private Sub flexgrid_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles flexgrid.KeyPress
-        ' Chr(13) is the Enter key.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Accept()
         End If
     End Sub

@@ -214,8 +214,7 @@ Public Class frmvat_repo
     End Sub
 
     Private Sub flex_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles flex.KeyPress
-        ' Chr(13) is Enter.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             accept()
         End If
     End Sub

@@ -490,8 +490,7 @@ Public Class frmvatsummary_repo
     End Sub
 
     Private Sub flex_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles flex.KeyPress
-        ' Chr(13) is the Enter key, so Enter does the same as a double-click.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Accept()
         End If
 
