@@ -28,7 +28,7 @@ Public Class frmBalance_sheet
         ' rows.
         dstask.Balance_sheet.Clear()
         ' One day is added to the picked date, so picking 31 Mar passes 1 Apr.
-        dstask = ac.Balance_sheet(CDate(dt.Value.AddDays(1)), dstask)
+        dstask = ac.Balance_sheet(dt.Value.AddDays(1), dstask)
         ac = Nothing
 
         lstviewupdatedb()
@@ -64,14 +64,13 @@ Public Class frmBalance_sheet
         Dim i As Integer
         For i = 0 To dstask.Balance_sheet.Count - 1
             Dim lstitem As New ListViewItem
-            Dim lstitem1 As New ListViewItem
-            lstitem1.Text = dstask.Balance_sheet(i).Income
+            lstitem.Text = dstask.Balance_sheet(i).Income
             If dstask.Balance_sheet(i).iamount > 0 Then
-                lstitem1.SubItems.Add(dstask.Balance_sheet(i).iamount)
+                lstitem.SubItems.Add(dstask.Balance_sheet(i).iamount)
             Else
-                lstitem1.SubItems.Add("")
+                lstitem.SubItems.Add("")
             End If
-            lstViewcr.Items.Add(lstitem1)
+            lstViewcr.Items.Add(lstitem)
         Next
 
         lstViewcr.EndUpdate()

@@ -92,8 +92,6 @@ Public Class frmcashbook_repo
         Dim phone As String = ""
         Dim title As String = ""
         Dim comp As String = ""
-        Dim head As String = ""
-        Dim temp As String = ""
 
         Dim cmdtask As OleDbDataReader
         Dim acc As New accountcls
@@ -141,7 +139,6 @@ Public Class frmcashbook_repo
         ' holds only the rows inserted below.
         db.executenonquery("delete * from cashbook")
         Dim sd As String = ""
-        head = ""
         For jj = 0 To dstask.cashbook.Count - 1
             ' An Opening Balance row has no ledger, so its date goes into the head column.
             If dstask.cashbook(jj).Particular <> "Opening Balance" Then

@@ -82,7 +82,6 @@ Public Class frmfinancial_year_change
         savedlg.Filter = "Cap files(*.cap)|*.cap|All files (*.*)|*.*"
         savedlg.InitialDirectory = Application.StartupPath
         savedlg.AddExtension = True
-        savedlg.RestoreDirectory = True
         savedlg.Title = "Enter Cap File Name to save"
         Dim result As DialogResult = savedlg.ShowDialog()
         If result = DialogResult.OK Then
@@ -96,7 +95,7 @@ Public Class frmfinancial_year_change
 
     Private Sub btnfinish_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnfinish.Click
         Application.DoEvents()
-        Dim ob As Decimal, opb As Decimal, opc As Decimal
+        Dim opb As Decimal, opc As Decimal
         Dim head As String, ehead As String
         If MsgBox("Create New Financial year File : " & txtfilename.Text, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Confirm") = MsgBoxResult.No Then Exit Sub
         lblstatus.Visible = True : Me.Refresh()
@@ -106,7 +105,6 @@ Public Class frmfinancial_year_change
         ' existence checks in step 2 must stay in front of this step.
         System.IO.File.Copy(capfile_location, txtfilename.Text)
         'update new file in view point
-        Dim t1 As String = capfile_location
         ' From here on capfile_location points at the new file, so every update, insert and delete
         ' below changes the copy and leaves the current year's file as it was.
         capfile_location = Trim(txtfilename.Text)
@@ -122,7 +120,6 @@ Public Class frmfinancial_year_change
         ' become the new year's opening balances.
         dstask = Ap.Balance_sheet(CDate(lblto.Text).AddDays(1), dstask)
         ProgressBar1.Value = 20
-        ob = 0
         ' All heads are reset to zero CR first, so any head missing from the balance sheet starts
         ' the new year at zero.
         Ap.executenonquery("update heads set ob= 0, obtype='CR'")

@@ -38,7 +38,7 @@ Partial Public Class frmmonthly_Details
         monthTable.Clear()
         Dim todate As Date
         Dim cr, dr, obj, crtotal As Object
-        Dim i As Object
+        Dim i As Integer
         Dim acls As New accountcls
         Dim r As DataRow
         Dim openbal As Decimal = 0
@@ -57,9 +57,9 @@ Partial Public Class frmmonthly_Details
         For i = 0 To 11
             ' Adding i + 1 months and going back one day gives the last day of month i. For
             ' example, if fyear is 1 April and i is 0, todate is 30 April.
-            todate = fyear.AddMonths(CInt(i + 1))
+            todate = fyear.AddMonths(i + 1)
             todate = todate.AddDays(-1)
-            dr1 = acls.stpr_getledger(fyear.AddMonths(CInt(i)), todate, name, True)
+            dr1 = acls.stpr_getledger(fyear.AddMonths(i), todate, name, True)
             ' A month gets a row only when the reader returns one, so months without a result are
             ' left out of the table.
             If dr1.Read Then
@@ -93,7 +93,7 @@ Partial Public Class frmmonthly_Details
     End Sub
     Private Sub monthly()
         dstask.Monthwise_repo.Clear()
-        Dim i As Object
+        Dim i As Integer
         Dim x As taskschema.Monthwise_repoRow
         x = dstask.Monthwise_repo.NewMonthwise_repoRow
         ' Row 0 of month_wise is always the opening balance, so extract must have filled the table
@@ -108,11 +108,11 @@ Partial Public Class frmmonthly_Details
         If chkmonthly.Checked = False Then
             For i = 1 To monthTable.Rows.Count - 1
                 x = dstask.Monthwise_repo.NewMonthwise_repoRow
-                x.month = CStr(dsmonth.Tables("month_wise").Rows(CInt(i))("month"))
-                x.debit = CDec(dsmonth.Tables("month_wise").Rows(CInt(i))("debit"))
-                x.credit = CDec(dsmonth.Tables("month_wise").Rows(CInt(i))("credit"))
-                x.closing_balance = CDec(dsmonth.Tables("month_wise").Rows(CInt(i))("balance"))
-                x.type = CStr(dsmonth.Tables("month_wise").Rows(CInt(i))("type"))
+                x.month = CStr(dsmonth.Tables("month_wise").Rows(i)("month"))
+                x.debit = CDec(dsmonth.Tables("month_wise").Rows(i)("debit"))
+                x.credit = CDec(dsmonth.Tables("month_wise").Rows(i)("credit"))
+                x.closing_balance = CDec(dsmonth.Tables("month_wise").Rows(i)("balance"))
+                x.type = CStr(dsmonth.Tables("month_wise").Rows(i)("type"))
                 dstask.Monthwise_repo.AddMonthwise_repoRow(x)
             Next
         Else
@@ -122,11 +122,11 @@ Partial Public Class frmmonthly_Details
             c = 0
             ' Reads rows 1 to 12, so the quarterly view needs all twelve month rows.
             For i = 1 To 12
-                v += dsmonth.Tables("month_wise").Rows(CInt(i))("debit")
-                c += dsmonth.Tables("month_wise").Rows(CInt(i))("credit")
+                v += dsmonth.Tables("month_wise").Rows(i)("debit")
+                c += dsmonth.Tables("month_wise").Rows(i)("credit")
                 ' Debit and credit are summed over three months. The balance and type come from
                 ' the quarter's last month, then the sums reset.
-                If CBool(i = 3 Or i = 6 Or i = 9 Or i = 12) Then
+                If i = 3 Or i = 6 Or i = 9 Or i = 12 Then
                     x = dstask.Monthwise_repo.NewMonthwise_repoRow
                     ' These labels assume the financial year starts in April.
                     If i = 3 Then x.month = "Apr-Jun"
@@ -135,8 +135,8 @@ Partial Public Class frmmonthly_Details
                     If i = 12 Then x.month = "Jan-Mar"
                     x.debit = CDec(v)
                     x.credit = CDec(c)
-                    x.closing_balance = CDec(dsmonth.Tables("month_wise").Rows(CInt(i))("balance"))
-                    x.type = CStr(dsmonth.Tables("month_wise").Rows(CInt(i))("type"))
+                    x.closing_balance = CDec(dsmonth.Tables("month_wise").Rows(i)("balance"))
+                    x.type = CStr(dsmonth.Tables("month_wise").Rows(i)("type"))
                     dstask.Monthwise_repo.AddMonthwise_repoRow(x)
 
                     v = 0
@@ -156,7 +156,7 @@ Partial Public Class frmmonthly_Details
         flexgrid.Rows.Count = 1
         For i = 0 To dstask.Monthwise_repo.Count - 1
             flexgrid.Rows.Add()
-            flexgrid(flexgrid.Rows.Count - 1, 0) = CStr(dstask.Monthwise_repo(i).month)
+            flexgrid(flexgrid.Rows.Count - 1, 0) = dstask.Monthwise_repo(i).month
             flexgrid(flexgrid.Rows.Count - 1, 1) = Format$(dstask.Monthwise_repo(i).debit, "n")
             flexgrid(flexgrid.Rows.Count - 1, 2) = Format$(dstask.Monthwise_repo(i).credit, "n")
             flexgrid(flexgrid.Rows.Count - 1, 3) = Format$(dstask.Monthwise_repo(i).closing_balance, "n")

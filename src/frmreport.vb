@@ -140,7 +140,6 @@ Public Class frmreport
         Dim i, j As Integer
         Dim address As String = ""
         Dim company As String = ""
-        Dim partyname As String = ""
         Dim dls As String
         Dim am As accountcls
         Dim dr As OleDbDataReader
@@ -166,7 +165,6 @@ Public Class frmreport
         Dim tdt As Date = f.dtto.Value
         f = Nothing
 
-        partyname = ""
         address = ""
         dls = ""
         Dim tin As String = ""

@@ -34,7 +34,6 @@ Public Class frmstockmonthly_repo
         Dim rows As Integer
         For rows = 0 To monthrepo_table.Rows.Count - 1
             flex.Rows.Add()
-            Dim lvwitem As New ListViewItem
             flex(flex.Rows.Count - 1, 0) = monthrepo_table.Rows(rows).Item("month")
             ' Zero or empty amounts are left as blank cells rather than shown as 0.00.
             If Val(monthrepo_table.Rows(rows).Item("iqty")) > 0 Then
@@ -90,7 +89,6 @@ Public Class frmstockmonthly_repo
         ElseIf chkmonthly.Checked Then
             chkmonthly.Text = "Monthly      F5"
             monthly()
-        Else
         End If
     End Sub
 
@@ -236,7 +234,7 @@ Public Class frmstockmonthly_repo
             ' Each pass covers one calendar month from fyear. For example, with fyear on 1 April,
             ' pass 0 covers 1 Apr to 30 Apr and pass 11 covers 1 Mar to 31 Mar.
             For counter = 0 To 11
-                fdt = fyear.AddMonths(counter + 0)
+                fdt = fyear.AddMonths(counter)
                 tdt = fyear.AddMonths(counter + 1)
                 tdt = tdt.AddDays(-1)
                 If dr("stock_type") = "None" Then

@@ -72,11 +72,10 @@ Partial Public Class frmstocksummary_repo
         update_flexgrid()
     End Sub
     Sub print_repo()
-        Dim mstradd1, mstradd2 As String
+        Dim mstradd1 As String
         Dim mstrname, mstrphone As String
         mstrname = ""
         mstradd1 = ""
-        mstradd2 = ""
 
         Dim mintcount As Integer
         mstrphone = ""
@@ -88,7 +87,6 @@ Partial Public Class frmstocksummary_repo
         Dim mstrtin As String = ""
 
         Dim objcrep As frmpreview
-        mstradd2 = ""
         objclsacccountcls = New accountcls
 
 

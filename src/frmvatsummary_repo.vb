@@ -429,7 +429,6 @@ Public Class frmvatsummary_repo
         rd.Close()
         rd = Nothing
         ac = Nothing
-        Dim criteria As String = ""
         title = "Vat Summary Between " & dtb.Value & " ,  " & dte.Value
 
         Dim frmpre As frmpreview
