@@ -194,19 +194,19 @@ Public Class frmBalance_sheet
             db.executenonquery("insert into balance_sheet (echild,expence,eamount,ichild,income,iamount,nos) values('" & Replace(dstask.Balance_sheet(i).echild, "'", "''") & "','" & Replace(dstask.Balance_sheet(i).expence, "'", "''") & "'," & dstask.Balance_sheet(i).eamount & ",'" & Replace(dstask.Balance_sheet(i).ichild, "'", "''") & "','" & Replace(dstask.Balance_sheet(i).Income, "'", "''") & "'," & dstask.Balance_sheet(i).iamount & ",1)")
         Next
         db = Nothing
-        Dim frmpreview As New frmpreview
+        Dim preview As New frmpreview
         ' The report reads the Balance_sheet table through the connection string, so the rows must
         ' be written before Render.
-        frmpreview.C1Report.Load("account.xml", "Balance_sheet")
-        frmpreview.C1Report.DataSource.ConnectionString = cinistring
-        frmpreview.C1Report.Render()
-        frmpreview.C1preview.Document = frmpreview.C1Report.Document
+        preview.C1Report.Load("account.xml", "Balance_sheet")
+        preview.C1Report.DataSource.ConnectionString = cinistring
+        preview.C1Report.Render()
+        preview.C1preview.Document = preview.C1Report.Document
 
-        frmpreview.C1preview.StartPage = 0
+        preview.C1preview.StartPage = 0
 
-        frmpreview.C1preview.Focus()
-        frmpreview.ShowDialog()
-        frmpreview.Dispose()
+        preview.C1preview.Focus()
+        preview.ShowDialog()
+        preview.Dispose()
 
     End Sub
 End Class

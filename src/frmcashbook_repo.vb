@@ -13,11 +13,11 @@ Public Class frmcashbook_repo
     End Sub
 
     Private Sub Menupreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menupreview.Click
-        Dim obj1 As New frmStatus
-        obj1.Show("Please Wait Opening Report")
+        Dim status As New frmStatus
+        status.Show("Please Wait Opening Report")
         print_repo()
-        obj1.Close()
-        obj1 = Nothing
+        status.Close()
+        status = Nothing
     End Sub
 
     Private Sub btnpreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnpreview.Click
@@ -26,17 +26,17 @@ Public Class frmcashbook_repo
             MsgBox("Please Check The Date ", MsgBoxStyle.OkOnly + MsgBoxStyle.Question, "Message")
         Else
 
-            Dim abc As New accountcls
+            Dim acc As New accountcls
             dstask.cashbook.Clear()
 
             ' The radio buttons share one panel, so only one of these calls runs.
             If opgcashbook.Checked Then
-                dstask = abc.getcashbook("C", dtb.Value, dte.Value, dstask)
+                dstask = acc.getcashbook("C", dtb.Value, dte.Value, dstask)
             End If
             If opgdaybook.Checked Then
-                dstask = abc.getcashbook("D", dtb.Value, dte.Value, dstask)
+                dstask = acc.getcashbook("D", dtb.Value, dte.Value, dstask)
             End If
-            abc = Nothing
+            acc = Nothing
             lstviewupdate()
         End If
     End Sub
@@ -93,36 +93,36 @@ Public Class frmcashbook_repo
         Dim title As String = ""
         Dim comp As String = ""
 
-        Dim cmdtask As OleDbDataReader
+        Dim dr As OleDbDataReader
         Dim acc As New accountcls
 
-        cmdtask = acc.selectsql("select * from company")
+        dr = acc.selectsql("select * from company")
         ' With no company row, name, address, phone and tin stay empty strings.
-        If cmdtask.Read Then
-            If Not IsDBNull(cmdtask("name")) Then
-                comp = cmdtask("name")
+        If dr.Read Then
+            If Not IsDBNull(dr("name")) Then
+                comp = dr("name")
             End If
-            If Not IsDBNull(cmdtask("address1")) Then
-                adds = cmdtask("address1")
-            End If
-
-            If Not IsDBNull(cmdtask("address2")) Then
-                adds = adds + ", " + cmdtask("address2")
-            End If
-            If Not IsDBNull(cmdtask("address3")) Then
-                adds = adds + ", " + cmdtask("address3")
+            If Not IsDBNull(dr("address1")) Then
+                adds = dr("address1")
             End If
 
-            If Not IsDBNull(cmdtask("phone")) Then
-                phone = cmdtask("phone")
+            If Not IsDBNull(dr("address2")) Then
+                adds = adds + ", " + dr("address2")
             End If
-            If Not IsDBNull(cmdtask("tin_no")) Then
-                tin = cmdtask("tin_no")
+            If Not IsDBNull(dr("address3")) Then
+                adds = adds + ", " + dr("address3")
+            End If
+
+            If Not IsDBNull(dr("phone")) Then
+                phone = dr("phone")
+            End If
+            If Not IsDBNull(dr("tin_no")) Then
+                tin = dr("tin_no")
             End If
 
         End If
-        cmdtask.Close()
-        cmdtask = Nothing
+        dr.Close()
+        dr = Nothing
         acc = Nothing
         title = ""
         ' The title follows the button that is checked when printing, not when extracting.

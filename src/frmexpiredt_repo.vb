@@ -91,7 +91,7 @@ Partial Public Class frmexpiredt_repo
         Dim ic As Inventorycls
         Dim i As Integer
         Dim ishown As Boolean
-        Dim grp As String
+        Dim batch As String
         Dim dtp As Date
 
         ic = New Inventorycls
@@ -124,14 +124,14 @@ Partial Public Class frmexpiredt_repo
                 If cmbgpselect.Text = item_stock.Rows(i).Item("name") Then
                     Me.flexgrid.Rows.Add()
                     If Trim(item_stock.Rows(i).Item("batch_no")) = "" Then
-                        grp = "Null"
+                        batch = "Null"
                     Else
-                        grp = item_stock.Rows(i).Item("batch_no")
+                        batch = item_stock.Rows(i).Item("batch_no")
                     End If
 
                     flexgrid(flexgrid.Rows.Count - 1, 0) = item_stock.Rows(i).Item("gpname")
                     flexgrid(flexgrid.Rows.Count - 1, 1) = item_stock.Rows(i).Item("name")
-                    flexgrid(flexgrid.Rows.Count - 1, 2) = grp
+                    flexgrid(flexgrid.Rows.Count - 1, 2) = batch
                     flexgrid(flexgrid.Rows.Count - 1, 3) = dtp
                     flexgrid(flexgrid.Rows.Count - 1, 4) = item_stock.Rows(i).Item("qty")
                 End If
@@ -139,18 +139,18 @@ Partial Public Class frmexpiredt_repo
             If Not chkgroupwise.Checked And ishown = True Then
 
                 If Trim(item_stock.Rows(i).Item("batch_no")) = "" Then
-                    grp = "Null"
+                    batch = "Null"
                 Else
-                    grp = item_stock.Rows(i).Item("batch_no")
+                    batch = item_stock.Rows(i).Item("batch_no")
                 End If
                 Me.flexgrid.Rows.Add()
                 flexgrid(flexgrid.Rows.Count - 1, 0) = item_stock.Rows(i).Item("gpname")
                 flexgrid(flexgrid.Rows.Count - 1, 1) = item_stock.Rows(i).Item("name")
-                flexgrid(flexgrid.Rows.Count - 1, 2) = grp
+                flexgrid(flexgrid.Rows.Count - 1, 2) = batch
                 flexgrid(flexgrid.Rows.Count - 1, 3) = dtp
                 flexgrid(flexgrid.Rows.Count - 1, 4) = item_stock.Rows(i).Item("qty")
             End If
-            grp = Nothing
+            batch = Nothing
         Next
 
         ic = Nothing

@@ -37,23 +37,21 @@ Partial Public Class frmmonthly_Details
         ledger_name = name
         monthTable.Clear()
         Dim todate As Date
-        Dim cr, dr, obj, crtotal As Object
+        Dim debit, credit As Object
         Dim i As Integer
         Dim acls As New accountcls
         Dim r As DataRow
         Dim openbal As Decimal = 0
-        Dim tbldr As String = "CR"
+        Dim obtype As String = "CR"
         Dim dr1 As OleDb.OleDbDataReader
-        acls.getheadob(name, fyear, openbal, tbldr)
+        acls.getheadob(name, fyear, openbal, obtype)
         r = monthTable.NewRow
         r.Item("month") = "Opening Balance"
         r.Item("debit") = 0
         r.Item("credit") = 0
         r.Item("balance") = openbal
-        r.Item("type") = tbldr
+        r.Item("type") = obtype
         monthTable.Rows.Add(r)
-        crtotal = 0
-        cr = 0
         For i = 0 To 11
             ' Adding i + 1 months and going back one day gives the last day of month i. For
             ' example, if fyear is 1 April and i is 0, todate is 30 April.
@@ -64,26 +62,24 @@ Partial Public Class frmmonthly_Details
             ' left out of the table.
             If dr1.Read Then
                 If IsDBNull(dr1.Item("debit")) Then
-                    dr = 0
+                    debit = 0
                 Else
-                    dr = dr1.Item("debit")
+                    debit = dr1.Item("debit")
                 End If
                 If IsDBNull(dr1.Item("credit")) Then
-                    obj = 0
+                    credit = 0
                 Else
-                    obj = dr1.Item("credit")
+                    credit = dr1.Item("credit")
                 End If
-                acls.cr_dr_calculate(CDec(obj), CDec(dr), openbal, tbldr)
+                acls.cr_dr_calculate(CDec(credit), CDec(debit), openbal, obtype)
                 r = monthTable.NewRow
                 r.Item("month") = Format(todate, "MMMM")
-                cr += dr
-                r.Item("debit") = dr
-                crtotal += obj
-                r.Item("credit") = obj
-                ' openbal and tbldr are stored after cr_dr_calculate, so each row holds the values
+                r.Item("debit") = debit
+                r.Item("credit") = credit
+                ' openbal and obtype are stored after cr_dr_calculate, so each row holds the values
                 ' as that call left them.
                 r.Item("balance") = openbal
-                r.Item("type") = tbldr
+                r.Item("type") = obtype
                 monthTable.Rows.Add(r)
             End If
             dr1.Close()
@@ -94,53 +90,53 @@ Partial Public Class frmmonthly_Details
     Private Sub monthly()
         dstask.Monthwise_repo.Clear()
         Dim i As Integer
-        Dim x As taskschema.Monthwise_repoRow
-        x = dstask.Monthwise_repo.NewMonthwise_repoRow
+        Dim row As taskschema.Monthwise_repoRow
+        row = dstask.Monthwise_repo.NewMonthwise_repoRow
         ' Row 0 of month_wise is always the opening balance, so extract must have filled the table
         ' before this runs.
-        x.month = CStr(dsmonth.Tables("month_wise").Rows(0)("month"))
-        x.debit = 0
-        x.credit = 0
-        x.closing_balance = CDec(dsmonth.Tables("month_wise").Rows(0)("balance"))
-        x.type = CStr(dsmonth.Tables("month_wise").Rows(0)("type"))
-        dstask.Monthwise_repo.AddMonthwise_repoRow(x)
+        row.month = CStr(dsmonth.Tables("month_wise").Rows(0)("month"))
+        row.debit = 0
+        row.credit = 0
+        row.closing_balance = CDec(dsmonth.Tables("month_wise").Rows(0)("balance"))
+        row.type = CStr(dsmonth.Tables("month_wise").Rows(0)("type"))
+        dstask.Monthwise_repo.AddMonthwise_repoRow(row)
 
         If chkmonthly.Checked = False Then
             For i = 1 To monthTable.Rows.Count - 1
-                x = dstask.Monthwise_repo.NewMonthwise_repoRow
-                x.month = CStr(dsmonth.Tables("month_wise").Rows(i)("month"))
-                x.debit = CDec(dsmonth.Tables("month_wise").Rows(i)("debit"))
-                x.credit = CDec(dsmonth.Tables("month_wise").Rows(i)("credit"))
-                x.closing_balance = CDec(dsmonth.Tables("month_wise").Rows(i)("balance"))
-                x.type = CStr(dsmonth.Tables("month_wise").Rows(i)("type"))
-                dstask.Monthwise_repo.AddMonthwise_repoRow(x)
+                row = dstask.Monthwise_repo.NewMonthwise_repoRow
+                row.month = CStr(dsmonth.Tables("month_wise").Rows(i)("month"))
+                row.debit = CDec(dsmonth.Tables("month_wise").Rows(i)("debit"))
+                row.credit = CDec(dsmonth.Tables("month_wise").Rows(i)("credit"))
+                row.closing_balance = CDec(dsmonth.Tables("month_wise").Rows(i)("balance"))
+                row.type = CStr(dsmonth.Tables("month_wise").Rows(i)("type"))
+                dstask.Monthwise_repo.AddMonthwise_repoRow(row)
             Next
         Else
-            Dim v As Object
-            Dim c As Object
-            v = 0
-            c = 0
+            Dim debit_sum As Object
+            Dim credit_sum As Object
+            debit_sum = 0
+            credit_sum = 0
             ' Reads rows 1 to 12, so the quarterly view needs all twelve month rows.
             For i = 1 To 12
-                v += dsmonth.Tables("month_wise").Rows(i)("debit")
-                c += dsmonth.Tables("month_wise").Rows(i)("credit")
+                debit_sum += dsmonth.Tables("month_wise").Rows(i)("debit")
+                credit_sum += dsmonth.Tables("month_wise").Rows(i)("credit")
                 ' Debit and credit are summed over three months. The balance and type come from
                 ' the quarter's last month, then the sums reset.
                 If i = 3 Or i = 6 Or i = 9 Or i = 12 Then
-                    x = dstask.Monthwise_repo.NewMonthwise_repoRow
+                    row = dstask.Monthwise_repo.NewMonthwise_repoRow
                     ' These labels assume the financial year starts in April.
-                    If i = 3 Then x.month = "Apr-Jun"
-                    If i = 6 Then x.month = "Jul-Sep"
-                    If i = 9 Then x.month = "Oct-Dec"
-                    If i = 12 Then x.month = "Jan-Mar"
-                    x.debit = CDec(v)
-                    x.credit = CDec(c)
-                    x.closing_balance = CDec(dsmonth.Tables("month_wise").Rows(i)("balance"))
-                    x.type = CStr(dsmonth.Tables("month_wise").Rows(i)("type"))
-                    dstask.Monthwise_repo.AddMonthwise_repoRow(x)
+                    If i = 3 Then row.month = "Apr-Jun"
+                    If i = 6 Then row.month = "Jul-Sep"
+                    If i = 9 Then row.month = "Oct-Dec"
+                    If i = 12 Then row.month = "Jan-Mar"
+                    row.debit = CDec(debit_sum)
+                    row.credit = CDec(credit_sum)
+                    row.closing_balance = CDec(dsmonth.Tables("month_wise").Rows(i)("balance"))
+                    row.type = CStr(dsmonth.Tables("month_wise").Rows(i)("type"))
+                    dstask.Monthwise_repo.AddMonthwise_repoRow(row)
 
-                    v = 0
-                    c = 0
+                    debit_sum = 0
+                    credit_sum = 0
                 End If
             Next
         End If

@@ -144,19 +144,19 @@ Public Class frmreport
         Dim am As accountcls
         Dim dr As OleDbDataReader
 
-        Dim sale_disc, discount As Decimal
-        Dim purchasevat_amt, purchasevat_diff As Decimal
-        Dim purchase_amount As Decimal = 0.0
+        Dim interstate_sales_amt, discount As Decimal
+        Dim purchasevat_0, purchase_amt_0 As Decimal
+        Dim interstate_purchase_amt As Decimal = 0.0
         Dim purchasevat_4 As Decimal = 0.0
         Dim purchasevat_12_5 As Decimal = 0.0
-        Dim purchasevat_4_diff As Decimal = 0.0
-        Dim purchasevat_12_5_diff As Decimal = 0.0
+        Dim purchase_amt_4 As Decimal = 0.0
+        Dim purchase_amt_12_5 As Decimal = 0.0
 
-        Dim salesvat_amt, salesvat_4 As Decimal
-        Dim salesvat_diff, salesvat_12_5 As Decimal
-        Dim salesvat_amt2 As Decimal
-        Dim sa_4 As Decimal = 0.0
-        Dim sa_12_5 As Decimal = 0.0
+        Dim interstate_salesvat, salesvat_4 As Decimal
+        Dim salesvat_0, salesvat_12_5 As Decimal
+        Dim sales_amt_0 As Decimal
+        Dim sales_amt_4 As Decimal = 0.0
+        Dim sales_amt_12_5 As Decimal = 0.0
 
         Dim f As New frmdtrange
         ' The picked range is read whether or not the dialog was confirmed.
@@ -191,7 +191,7 @@ Public Class frmreport
         dr = ac.selectsql("SELECT sum(purchase_invoice.vat_amt) AS vat_amt, sum(purchase_invoice.qty*purchase_invoice.rate) AS amount FROM (purchase_invoice INNER JOIN purchase_details ON (purchase_invoice.type=purchase_details.type) AND (purchase_invoice.head=purchase_details.head) AND (purchase_invoice.bill_no=purchase_details.bill_no)) INNER JOIN heads ON purchase_invoice.head=heads.head WHERE heads.interstate_party=true and purchase_invoice.type='P' and (purchase_invoice.bill_dt between " & fdt.ToOADate & " and " & tdt.ToOADate & ")")
         If dr.Read Then
             If Not IsDBNull(dr("amount")) Then
-                purchase_amount = dr("amount")
+                interstate_purchase_amt = dr("amount")
             End If
         End If
         dr.Close()
@@ -205,15 +205,15 @@ Public Class frmreport
                 ' reaches the form, and a group with a NULL amount is skipped entirely.
                 If dr("vat_per") = 4 Then
                     purchasevat_4 = dr("vat_amt")
-                    purchasevat_4_diff = dr("amount")
+                    purchase_amt_4 = dr("amount")
                 End If
                 If dr("vat_per") = 12.5 Then
                     purchasevat_12_5 = dr("vat_amt")
-                    purchasevat_12_5_diff = dr("amount")
+                    purchase_amt_12_5 = dr("amount")
                 End If
                 If dr("vat_per") = 0 Then
-                    purchasevat_amt = purchasevat_amt + dr("vat_amt")
-                    purchasevat_diff = purchasevat_diff + dr("amount")
+                    purchasevat_0 = purchasevat_0 + dr("vat_amt")
+                    purchase_amt_0 = purchase_amt_0 + dr("amount")
                 End If
             End If
         Loop
@@ -226,8 +226,8 @@ Public Class frmreport
             If Not IsDBNull(dr("amount")) Then
                 ' Formatting with "n" rounds to two decimals before the value returns to a
                 ' Decimal, for example amount 1234.567 minus discount 34.5 gives 1200.07.
-                sale_disc = Format(dr("amount") - discount, "n")
-                salesvat_amt = Format(dr("vat_amt"), "n")
+                interstate_sales_amt = Format(dr("amount") - discount, "n")
+                interstate_salesvat = Format(dr("vat_amt"), "n")
             End If
         End If
         dr.Close()
@@ -237,15 +237,15 @@ Public Class frmreport
             If Not IsDBNull(dr("amount")) Then
                 If dr("vat_per") = 4 Then
                     salesvat_4 = dr("vat_amt")
-                    sa_4 = dr("amount")
+                    sales_amt_4 = dr("amount")
                 End If
                 If dr("vat_per") = 12.5 Then
                     salesvat_12_5 = dr("vat_amt")
-                    sa_12_5 = dr("amount")
+                    sales_amt_12_5 = dr("amount")
                 End If
                 If dr("vat_per") = 0 Then
-                    salesvat_diff = salesvat_diff + dr("vat_amt")
-                    salesvat_amt2 = salesvat_amt2 + dr("amount")
+                    salesvat_0 = salesvat_0 + dr("vat_amt")
+                    sales_amt_0 = sales_amt_0 + dr("amount")
                 End If
 
             End If
@@ -279,25 +279,25 @@ Public Class frmreport
                     cel.Value = ""
                 End If
                 If cel.Value = "[10]" Then
-                    cel.Value = CStr(purchasevat_4_diff)
+                    cel.Value = CStr(purchase_amt_4)
                 End If
                 If cel.Value = "[24]" Then
                     cel.Value = CStr(purchasevat_4)
                 End If
                 If cel.Value = "[11]" Then
-                    cel.Value = CStr(purchasevat_12_5_diff)
+                    cel.Value = CStr(purchase_amt_12_5)
                 End If
                 If cel.Value = "[25]" Then
                     cel.Value = CStr(purchasevat_12_5)
                 End If
                 If cel.Value = "[12]" Then
-                    cel.Value = CStr(purchasevat_diff)
+                    cel.Value = CStr(purchase_amt_0)
                 End If
                 If cel.Value = "[26]" Then
-                    cel.Value = CStr(purchasevat_amt)
+                    cel.Value = CStr(purchasevat_0)
                 End If
                 If cel.Value = "[13]" Then
-                    cel.Value = CStr(purchase_amount)
+                    cel.Value = CStr(interstate_purchase_amt)
                 End If
                 If cel.Value = "[14]" Then
                     cel.Value = "0.00"
@@ -308,18 +308,18 @@ Public Class frmreport
                 If cel.Value = "[16]" Then
                     ' Total purchases add the three intrastate rates and the interstate amount,
                     ' for example 1000 + 2000 + 500 + 300 = 3800.
-                    cel.Value = CStr(purchasevat_4_diff + purchasevat_12_5_diff + purchasevat_diff + purchase_amount)
+                    cel.Value = CStr(purchase_amt_4 + purchase_amt_12_5 + purchase_amt_0 + interstate_purchase_amt)
                 End If
                 If cel.Value = "[17]" Then
                     cel.Value = "0.00"
                 End If
 
                 If cel.Value = "[27]" Then
-                    cel.Value = CStr(purchasevat_4 + purchasevat_12_5 + purchasevat_amt)
+                    cel.Value = CStr(purchasevat_4 + purchasevat_12_5 + purchasevat_0)
                 End If
 
                 If cel.Value = "[1]" Then
-                    cel.Value = CStr(sa_4)
+                    cel.Value = CStr(sales_amt_4)
 
                 End If
                 If cel.Value = "[18]" Then
@@ -327,7 +327,7 @@ Public Class frmreport
 
                 End If
                 If cel.Value = "[2]" Then
-                    cel.Value = CStr(sa_12_5)
+                    cel.Value = CStr(sales_amt_12_5)
 
                 End If
                 If cel.Value = "[19]" Then
@@ -335,29 +335,29 @@ Public Class frmreport
 
                 End If
                 If cel.Value = "[3]" Then
-                    cel.Value = CStr(salesvat_amt2)
+                    cel.Value = CStr(sales_amt_0)
 
                 End If
                 If cel.Value = "[20]" Then
-                    cel.Value = CStr(salesvat_diff)
+                    cel.Value = CStr(salesvat_0)
                 End If
                 If cel.Value = "[4]" Then
-                    cel.Value = CStr(sale_disc)
+                    cel.Value = CStr(interstate_sales_amt)
                 End If
                 If cel.Value = "[21]" Then
-                    cel.Value = CStr(salesvat_amt)
+                    cel.Value = CStr(interstate_salesvat)
                 End If
                 If cel.Value = "[5]" Or cel.Value = "[6]" Or cel.Value = "[7]" Or cel.Value = "[23]" Or cel.Value = "[28]" Or cel.Value = "[29]" Or cel.Value = "[30]" Or cel.Value = "[31]" Or cel.Value = "[32]" Or cel.Value = "[33]" Or cel.Value = "[34]" Then
                     cel.Value = "0.00"
                 End If
                 If cel.Value = "[22]" Then
                     ' Total output tax adds the 4, 12.5 and 0 rate VAT and the interstate VAT.
-                    cel.Value = CStr(salesvat_4 + salesvat_12_5 + salesvat_diff + salesvat_amt)
+                    cel.Value = CStr(salesvat_4 + salesvat_12_5 + salesvat_0 + interstate_salesvat)
                 End If
                 If cel.Value = "[8]" Then
                     ' Total sales use the interstate amount net of discount, while the intrastate
                     ' amounts are taken before discount.
-                    cel.Value = CStr(sa_4 + sa_12_5 + salesvat_amt2 + sale_disc)
+                    cel.Value = CStr(sales_amt_4 + sales_amt_12_5 + sales_amt_0 + interstate_sales_amt)
                 End If
                 ' Cells (18,4) and (26,4) are read here after this loop has already replaced their
                 ' placeholders, so the template must put [35] after row 26 in row-major order.

@@ -106,13 +106,13 @@ Public Class frmstockmonthly_repo
         dst.Tables.Clear()
         dst.Tables.Add(monthrepo_table)
 
-        Dim y As Decimal = 0
-        Dim z As Decimal
+        Dim sum_ivalue As Decimal = 0
+        Dim sum_ovalue As Decimal
         Dim sum_iqty, sum_oqty As Decimal
         sum_iqty = 0
         sum_oqty = 0
-        y = 0
-        z = 0
+        sum_ivalue = 0
+        sum_ovalue = 0
 
 
         ' Before any extract, or after one for an item the lookup does not find, there is no
@@ -147,8 +147,8 @@ Public Class frmstockmonthly_repo
         Else
             ' Needs all 12 month rows, 1 to 12. Totals reset after every third month.
             For count = 1 To 12
-                y += monthtable.Rows(count).Item("ivalue")
-                z += monthtable.Rows(count).Item("ovalue")
+                sum_ivalue += monthtable.Rows(count).Item("ivalue")
+                sum_ovalue += monthtable.Rows(count).Item("ovalue")
                 sum_iqty += monthtable.Rows(count).Item("iqty")
                 sum_oqty += monthtable.Rows(count).Item("oqty")
                 If count = 3 Or count = 6 Or count = 9 Or count = 12 Then
@@ -160,16 +160,16 @@ Public Class frmstockmonthly_repo
                     If count = 12 Then dr("month") = "Jan-Mar"
                     dr("iqty") = sum_iqty
                     dr("oqty") = sum_oqty
-                    dr("ivalue") = y
-                    dr("ovalue") = z
+                    dr("ivalue") = sum_ivalue
+                    dr("ovalue") = sum_ovalue
                     dr("bqty") = monthtable.Rows(count).Item("bqty")
                     dr("brate") = monthtable.Rows(count).Item("brate")
                     dr("amount") = monthtable.Rows(count).Item("amount")
                     monthrepo_table.Rows.Add(dr)
                     sum_iqty = 0
                     sum_oqty = 0
-                    y = 0
-                    z = 0
+                    sum_ivalue = 0
+                    sum_ovalue = 0
                 End If
             Next
         End If
@@ -179,20 +179,20 @@ Public Class frmstockmonthly_repo
     ''' Fills monthtable for one item and then calls monthly. Items with stock_type "None" are
     ''' tracked by value only; others by quantity, valued at the item's mrp.
     ''' </summary>
-    Sub extract(ByVal items As String)
+    Sub extract(ByVal itemname As String)
         monthtable.Clear()
         Dim fdt As Date
         Dim tdt As Date
         Dim counter As Integer
         Dim outval, inval, invalue, amount, bqty, stockvalue As Decimal
-        Dim item As New accountcls
+        Dim acc As New accountcls
         Dim stock As New Inventorycls
         Dim dr As OleDb.OleDbDataReader
         Dim dr1 As OleDb.OleDbDataReader
         Dim strsql As String = ""
         ' Doubles single quotes so the name can sit inside the SQL string literals below.
-        Dim sqlitem As String = Replace(items, "'", "''")
-        dr = stock.stpr_item_find_name(items)
+        Dim sqlitem As String = Replace(itemname, "'", "''")
+        dr = stock.stpr_item_find_name(itemname)
         If dr.Read = True Then
             ' The opening balance comes from purchase rows of type 'O' for this item.
             strsql = "SELECT  sum(purchase_Invoice.qty) AS qty,sum(purchase_Invoice.qty*purchase_Invoice.lc) AS amount FROM purchase_Invoice WHERE (type = 'O' and item='" & sqlitem & "') GROUP BY item,type"
@@ -200,7 +200,7 @@ Public Class frmstockmonthly_repo
             drfirstrow("bqty") = 0
             drfirstrow("brate") = 0
             drfirstrow("amount") = 0
-            dr1 = item.selectsql(strsql)
+            dr1 = acc.selectsql(strsql)
             If dr1.Read = True Then
                 drfirstrow("bqty") = 0
                 If IsDBNull(dr1("qty")) = False Then
@@ -244,7 +244,7 @@ Public Class frmstockmonthly_repo
                 Else
                     strsql = "SELECT DISTINCT type, sum(purchase_Invoice.qty) AS qty FROM(purchase_Invoice) WHERE(item ='" & Trim(sqlitem) & "' and bill_dt between " & fdt.ToOADate & " and  " & tdt.ToOADate & "  ) GROUP BY type UNION SELECT DISTINCT type, sum(sales_Invoice.qty) AS qty FROM(sales_Invoice) WHERE(item ='" & Trim(sqlitem) & "' and bill_dt between " & fdt.ToOADate & " and  " & tdt.ToOADate & ") GROUP BY type"
                 End If
-                dr1 = item.selectsql(strsql)
+                dr1 = acc.selectsql(strsql)
                 ' bqty and stockvalue carry over from month to month; these four are per month
                 ' only.
                 inval = 0
@@ -316,7 +316,7 @@ Public Class frmstockmonthly_repo
                 monthtable.Rows.Add(drfirstrow)
 
             Next
-            item = Nothing
+            acc = Nothing
             stock = Nothing
             dr1.Close()
             dr1 = Nothing

@@ -22,10 +22,10 @@ Partial Public Class frmstocksummary_repo
     Private Sub Menupreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menupreview.Click
         ' print_repo returns after the preview dialog closes, so the status window stays up until
         ' then.
-        Dim k As New frmStatus
-        k.Show("Please Wait Opening Report")
+        Dim status As New frmStatus
+        status.Show("Please Wait Opening Report")
         print_repo()
-        k.Dispose()
+        status.Dispose()
     End Sub
 
     Private Sub frmstocksummary_repo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -80,17 +80,17 @@ Partial Public Class frmstocksummary_repo
         Dim mintcount As Integer
         mstrphone = ""
         Dim mobjreader As OleDbDataReader
-        Dim objclsacccountcls As accountcls
+        Dim objclsaccountcls As accountcls
 
         Dim objdbhandle As DBhandle
 
         Dim mstrtin As String = ""
 
         Dim objcrep As frmpreview
-        objclsacccountcls = New accountcls
+        objclsaccountcls = New accountcls
 
 
-        mobjreader = objclsacccountcls.selectsql("select * from company")
+        mobjreader = objclsaccountcls.selectsql("select * from company")
         ' Only the first company row is read.
         If mobjreader.Read() Then
             If Not IsDBNull(mobjreader.Item("name")) Then
@@ -118,7 +118,7 @@ Partial Public Class frmstocksummary_repo
         mobjreader.Close()
         mobjreader = Nothing
 
-        objclsacccountcls = Nothing
+        objclsaccountcls = Nothing
         objdbhandle = New DBhandle(cinistring)
         ' The report reads the company and stock_book tables through cinistring. They are emptied
         ' and refilled on every print, so it sees one company row and only the current stock.

@@ -95,34 +95,34 @@ Partial Public Class frmtrial_balance
         Me.lbltoday.Text = Format(Now, "Long Date")
         setdtperiod(dt)
     End Sub
-    Sub extract_group(ByVal groups As String)
-        Dim objec() As Object
-        Dim obj As Object
+    Sub extract_group(ByVal group_name As String)
+        Dim heads() As Object
+        Dim i As Integer
         Dim obja As New accountcls
-        objec = obja.group_items(groups)
-        Dim tmp As Object = 0
-        Dim cd As Object = "CR"
+        heads = obja.group_items(group_name)
+        Dim ob As Object = 0
+        Dim obtype As Object = "CR"
         ' Clears the shared table first, so it holds only this group's ledgers; print_repo prints
         ' whatever is left here.
         dstask.trial_balance.Clear()
 
-        For obj = 0 To objec.Length - 1
+        For i = 0 To heads.Length - 1
             ' Reset on every pass; if getheadob leaves them unchanged, the ledger shows as a zero
             ' credit.
-            tmp = 0
-            cd = "CR"
+            ob = 0
+            obtype = "CR"
             Dim dr As taskschema.trial_balanceRow
             dr = dstask.trial_balance.Newtrial_balanceRow
-            obja.getheadob(objec(obj), dt.Value.AddDays(1), tmp, cd)
-            dr.head = objec(obj)
-            If cd = "CR" Then
-                dr.credit = tmp
+            obja.getheadob(heads(i), dt.Value.AddDays(1), ob, obtype)
+            dr.head = heads(i)
+            If obtype = "CR" Then
+                dr.credit = ob
                 dr.debit = 0
             Else
                 dr.credit = 0
-                dr.debit = tmp
+                dr.debit = ob
             End If
-            dr.group = groups
+            dr.group = group_name
 
             dstask.trial_balance.Addtrial_balanceRow(dr)
 

@@ -13,8 +13,8 @@ Public Class frmvat_repo
 #End Region
     Private Sub btnextract_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnextract.Click
         Dim i As Integer
-        Dim tqty, tot_disc, tsqty, tsqty1, tsamt, tsamt1, tsamt2, tsamt3, stval, trate As Decimal
-        Dim tstax, stax, stax1 As Decimal
+        Dim tot_disc, vat_4, vat_12_5, amt_4, amt_12_5, total_amt As Decimal
+        Dim total_vat As Decimal
         ' Rejects a range whose opening date is after its closing date. Equal dates are allowed
         ' and give a one-day report.
         If dtb.Value > dte.Value Then
@@ -27,30 +27,29 @@ Public Class frmvat_repo
             extract_purchase()
         Else : extract_sales()
         End If
-        tqty = 0 : tsqty = 0 : tsqty1 = 0 : tsamt = 0 : tsamt1 = 0 : tsamt2 = 0 : tsamt3 = 0 : tstax = 0 : stax = 0 : stax1 = 0 : tot_disc = 0 : trate = 0
-        ' Row 0 is the header, so the sum starts at row 1. Columns 3 and 6 hold tax amounts,
-        ' whatever the variable names say.
+        vat_4 = 0 : vat_12_5 = 0 : amt_4 = 0 : amt_12_5 = 0 : total_vat = 0 : tot_disc = 0
+        ' Row 0 is the header, so the sum starts at row 1.
         For i = 1 To flex.Rows.Count - 1
-            tsamt = tsamt + flex.Item(i, 2)
-            tsqty = tsqty + flex.Item(i, 3)
+            amt_4 = amt_4 + flex.Item(i, 2)
+            vat_4 = vat_4 + flex.Item(i, 3)
             tot_disc = tot_disc + flex.Item(i, 4)
-            tsamt1 = tsamt1 + flex.Item(i, 5)
-            tsqty1 = tsqty1 + flex.Item(i, 6)
-            stval = stval + flex.Item(i, 7)
-            stax = stax + flex.Item(i, 8)
+            amt_12_5 = amt_12_5 + flex.Item(i, 5)
+            vat_12_5 = vat_12_5 + flex.Item(i, 6)
+            total_amt = total_amt + flex.Item(i, 7)
+            total_vat = total_vat + flex.Item(i, 8)
         Next
         ' The first new row stays blank as a spacer, and the second becomes the totals row at
         ' Rows.Count - 1.
         flex.Rows.Add()
         flex.Rows.Add()
         flex.Item(flex.Rows.Count - 1, 1) = "Total"
-        flex.Item(flex.Rows.Count - 1, 2) = tsamt
-        flex.Item(flex.Rows.Count - 1, 3) = tsqty
+        flex.Item(flex.Rows.Count - 1, 2) = amt_4
+        flex.Item(flex.Rows.Count - 1, 3) = vat_4
         flex.Item(flex.Rows.Count - 1, 4) = tot_disc
-        flex.Item(flex.Rows.Count - 1, 5) = tsamt1
-        flex.Item(flex.Rows.Count - 1, 6) = tsqty1
-        flex.Item(flex.Rows.Count - 1, 7) = stval
-        flex.Item(flex.Rows.Count - 1, 8) = stax
+        flex.Item(flex.Rows.Count - 1, 5) = amt_12_5
+        flex.Item(flex.Rows.Count - 1, 6) = vat_12_5
+        flex.Item(flex.Rows.Count - 1, 7) = total_amt
+        flex.Item(flex.Rows.Count - 1, 8) = total_vat
         ' StyleNew gives this row its own style, so the grey back colour and bold font apply to
         ' the totals row only.
         flex.Rows(flex.Rows.Count - 1).StyleNew.BackColor = Color.LightGray
