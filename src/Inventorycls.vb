@@ -74,7 +74,7 @@ Public Class Inventorycls
             .CommandType = CommandType.StoredProcedure
             .Parameters.Add("[item_name]", OleDb.OleDbType.Char, 90).Value = item_name
             .Parameters.Add("[batchnos]", OleDb.OleDbType.Char, 30).Value = batch_no
-            .Parameters.Add("[mrp_rate]", OleDb.OleDbType.Decimal, 10, CStr(2)).Value = mrp
+            .Parameters.Add("[mrp_rate]", OleDb.OleDbType.Decimal, 10, "2").Value = mrp
         End With
         objconn.Open()
         Dim result As OleDb.OleDbDataReader
@@ -90,7 +90,7 @@ Public Class Inventorycls
             .CommandType = CommandType.StoredProcedure
             .Parameters.Add("[item_name]", OleDb.OleDbType.Char, 90).Value = item_name
             .Parameters.Add("[batchnos]", OleDb.OleDbType.Char, 30).Value = batch_no
-            .Parameters.Add("[mrp_rate]", OleDb.OleDbType.Decimal, 10, CStr(2)).Value = mrp
+            .Parameters.Add("[mrp_rate]", OleDb.OleDbType.Decimal, 10, "2").Value = mrp
         End With
         objconn.Open()
         Dim result As OleDb.OleDbDataReader
@@ -215,10 +215,9 @@ Public Class Inventorycls
             .Parameters.Add("[types]", OleDb.OleDbType.Char, 90).Value = type
         End With
         objconn.Open()
-        Dim result As OleDb.OleDbDataReader
         ' The delete runs when the command executes. Closing the connection afterwards ends the
         ' call.
-        result = objcmd.ExecuteReader(CommandBehavior.CloseConnection)
+        objcmd.ExecuteReader(CommandBehavior.CloseConnection)
         objconn.Close()
     End Sub
 
@@ -235,8 +234,7 @@ Public Class Inventorycls
             .Parameters.Add("[types]", OleDb.OleDbType.Char, 90).Value = type
         End With
         objconn.Open()
-        Dim result As OleDb.OleDbDataReader
-        result = objcmd.ExecuteReader(CommandBehavior.CloseConnection)
+        objcmd.ExecuteReader(CommandBehavior.CloseConnection)
         objconn.Close()
     End Sub
 
@@ -271,8 +269,7 @@ Public Class Inventorycls
             .Parameters.Add("[types]", OleDb.OleDbType.Char, 1).Value = type
         End With
         objconn.Open()
-        Dim result As OleDb.OleDbDataReader
-        result = objcmd.ExecuteReader(CommandBehavior.CloseConnection)
+        objcmd.ExecuteReader(CommandBehavior.CloseConnection)
         objconn.Close()
     End Sub
 
@@ -306,8 +303,7 @@ Public Class Inventorycls
             .Parameters.Add("[types]", OleDb.OleDbType.Char, 1).Value = type
         End With
         objconn.Open()
-        Dim result As OleDb.OleDbDataReader
-        result = objcmd.ExecuteReader(CommandBehavior.CloseConnection)
+        objcmd.ExecuteReader(CommandBehavior.CloseConnection)
         objconn.Close()
     End Sub
 
@@ -328,8 +324,7 @@ Public Class Inventorycls
             .Parameters.Add("[types]", OleDb.OleDbType.Char, 2).Value = types
         End With
         objconn.Open()
-        Dim result As OleDb.OleDbDataReader
-        result = objcmd.ExecuteReader(CommandBehavior.CloseConnection)
+        objcmd.ExecuteReader(CommandBehavior.CloseConnection)
         objconn.Close()
     End Sub
 
@@ -468,13 +463,13 @@ Public Class Inventorycls
                 ' Dates are written as OLE Automation day numbers, so no date literal format is
                 ' involved. Numbers are concatenated unquoted, while text goes through sql_text
                 ' inside quotes.
-                costing.executenonquery("insert into purchase_invoice (bill_no,bill_dt,head,item,mrp,lc,qty,rate,batch_no,batch_dt,vat_per,vat_amt,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(frm.cmbtype.Text) & "','" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).lc & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(batch_no) & "'," & CStr(dstask.item_stock(j).batch_date.ToOADate) & "," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & ",'P' )")
+                costing.executenonquery("insert into purchase_invoice (bill_no,bill_dt,head,item,mrp,lc,qty,rate,batch_no,batch_dt,vat_per,vat_amt,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).lc & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(batch_no) & "'," & dstask.item_stock(j).batch_date.ToOADate & "," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & ",'P' )")
             Next
 
 
             ' Val gives 0 for blank text and reads only the leading number. For example,
             ' Val("12.5abc") = 12.5 and Val("") = 0.
-            costing.executenonquery("insert into purchase_details (ref_no,bill_no,bill_dt,head,particular,net_amount,cash,tran_id,type,add_other,less_other) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtparticular.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcashamt.Text) & ",'" & sql_text(tran_id) & "','P', " & Val(frm.txtaddother.Text) & ", " & Val(frm.txtlessother.Text) & "  )")
+            costing.executenonquery("insert into purchase_details (ref_no,bill_no,bill_dt,head,particular,net_amount,cash,tran_id,type,add_other,less_other) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtparticular.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcashamt.Text) & ",'" & sql_text(tran_id) & "','P', " & Val(frm.txtaddother.Text) & ", " & Val(frm.txtlessother.Text) & "  )")
             batch_no = Nothing
 
             ' Cashbook rows are removed by the old transaction date, so entries still go away when
@@ -483,16 +478,16 @@ Public Class Inventorycls
             narration = "Invoice No. " & Trim(frm.txtinvno.Text) & ", " & frm.cmbtype.Text
             ' Double entry for a purchase: the purchase head is debited and the party head in
             ' cmbtype is credited with the net amount, both with type V.
-            Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_id, tran_type,type) VALUES ( " & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(account(0)) & "','" & sql_text(narration) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(tran_id) & "','P','V') "
+            Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_id, tran_type,type) VALUES ( " & frm.dt.Value.ToOADate & ",'" & sql_text(account(0)) & "','" & sql_text(narration) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(tran_id) & "','P','V') "
             costing.executenonquery(sqlstring)
-            sqlstring = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_id, tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(frm.cmbtype.Text) & "','" & sql_text(narration) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(tran_id) & "','P','V') "
+            sqlstring = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_id, tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','" & sql_text(narration) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(tran_id) & "','P','V') "
 
             costing.executenonquery(sqlstring)
             ' A cash payment debits the party with type C. For example, net 1000 with cash 400
             ' leaves the party credited 1000 and debited 400, so 600 is still owed.
             If Val(frm.txtcashamt.Text) > 0 Then
 
-                sqlstring = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_id, tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(frm.cmbtype.Text) & "','Purchase Inv. No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcashamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(tran_id) & "','P','C') "
+                sqlstring = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_id, tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Purchase Inv. No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcashamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(tran_id) & "','P','C') "
                 costing.executenonquery(sqlstring)
 
             End If
@@ -508,9 +503,9 @@ Public Class Inventorycls
                 Else
                     batch_no = dstask.item_stock(j).batch_no
                 End If
-                costing.executenonquery("insert into purchase_invoice (bill_no,bill_dt,head,item,mrp,lc,qty,rate,batch_no,batch_dt,vat_per,vat_amt,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(frm.cmbtype.Text) & "','" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).lc & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(batch_no) & "'," & CStr(dstask.item_stock(j).batch_date.ToOADate) & "," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & ",'R' )")
+                costing.executenonquery("insert into purchase_invoice (bill_no,bill_dt,head,item,mrp,lc,qty,rate,batch_no,batch_dt,vat_per,vat_amt,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).lc & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(batch_no) & "'," & dstask.item_stock(j).batch_date.ToOADate & "," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & ",'R' )")
             Next
-            costing.executenonquery("insert into purchase_details (ref_no,bill_no,bill_dt,head,particular,net_amount,cash,tran_id,type,add_other,less_other) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtparticular.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcashamt.Text) & ",'" & sql_text(tran_id) & "','R', " & Val(frm.txtaddother.Text) & ", " & Val(frm.txtlessother.Text) & "  )")
+            costing.executenonquery("insert into purchase_details (ref_no,bill_no,bill_dt,head,particular,net_amount,cash,tran_id,type,add_other,less_other) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtparticular.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcashamt.Text) & ",'" & sql_text(tran_id) & "','R', " & Val(frm.txtaddother.Text) & ", " & Val(frm.txtlessother.Text) & "  )")
 
             batch_no = Nothing
 
@@ -518,14 +513,14 @@ Public Class Inventorycls
             narration = "Purchase Ret No. " & Trim(frm.txtinvno.Text) & ", " & frm.cmbtype.Text
             ' A purchase return reverses the purchase posting: the return head is credited and the
             ' party is debited with the net amount.
-            Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, CREDIT, i_b_no,i_b_date,tran_id, tran_type,type) VALUES ( " & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(accountret(0)) & "','" & sql_text(narration) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(tran_id) & "','PR','V') "
+            Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, CREDIT, i_b_no,i_b_date,tran_id, tran_type,type) VALUES ( " & frm.dt.Value.ToOADate & ",'" & sql_text(accountret(0)) & "','" & sql_text(narration) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(tran_id) & "','PR','V') "
             costing.executenonquery(sqlstring)
-            sqlstring = "INSERT INTO cashbook (date_time, head, particular, DEBIT, i_b_no,i_b_date,tran_id, tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(frm.cmbtype.Text) & "','" & sql_text(narration) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(tran_id) & "','PR','V') "
+            sqlstring = "INSERT INTO cashbook (date_time, head, particular, DEBIT, i_b_no,i_b_date,tran_id, tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','" & sql_text(narration) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(tran_id) & "','PR','V') "
 
             costing.executenonquery(sqlstring)
             ' Cash received on a return credits the party, mirroring the purchase payment entry.
             If Val(frm.txtcashamt.Text) > 0 Then
-                sqlstring = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_id, tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(frm.cmbtype.Text) & "','Purchase Ret Inv. No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcashamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(tran_id) & "','PR','C') "
+                sqlstring = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_id, tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Purchase Ret Inv. No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcashamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(tran_id) & "','PR','C') "
                 costing.executenonquery(sqlstring)
             End If
         End If
@@ -667,7 +662,7 @@ Public Class Inventorycls
                 End If
             End If
 
-            costing.executenonquery("insert into sales_details (ref_no,bill_no,bill_dt,head,name,address1,address2,address3,net_amount,bank,bank_other_amt,cash,rounded,type) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtname.Text)) & "','" & sql_text(Trim(frm.txtadd1.Text)) & "','" & sql_text(Trim(frm.txtadd2.Text)) & "','" & sql_text(Trim(frm.txtadd3.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcreditamt.Text) & "," & Val(frm.txtbankcharge.Text) & "," & Val(frm.txtcashamt.Text) & "," & Val(frm.txtrounded.Text) & ",'S' )")
+            costing.executenonquery("insert into sales_details (ref_no,bill_no,bill_dt,head,name,address1,address2,address3,net_amount,bank,bank_other_amt,cash,rounded,type) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtname.Text)) & "','" & sql_text(Trim(frm.txtadd1.Text)) & "','" & sql_text(Trim(frm.txtadd2.Text)) & "','" & sql_text(Trim(frm.txtadd3.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcreditamt.Text) & "," & Val(frm.txtbankcharge.Text) & "," & Val(frm.txtcashamt.Text) & "," & Val(frm.txtrounded.Text) & ",'S' )")
 
             Dim bat As String
             For j = 0 To dstask.item_stock.Count - 1
@@ -678,7 +673,7 @@ Public Class Inventorycls
                 Else
                     bat = dstask.item_stock(j).batch_no
                 End If
-                costing.executenonquery("insert into sales_invoice (bill_no,bill_dt,item,mrp,qty,rate,batch_no,vat_per,vat_amt,discount,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(bat) & "'," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & "," & dstask.item_stock(j).discount & ",'S')")
+                costing.executenonquery("insert into sales_invoice (bill_no,bill_dt,item,mrp,qty,rate,batch_no,vat_per,vat_amt,discount,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(bat) & "'," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & "," & dstask.item_stock(j).discount & ",'S')")
             Next
             bat = Nothing
 
@@ -695,7 +690,7 @@ Public Class Inventorycls
                     End If
                 Next
                 If total_seller_amt > 0 Then
-                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date, tran_type,type) VALUES ( " & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(account(j)) & "','" & sql_text(narration) & "'," & Val(total_seller_amt) & ",'" & sql_text(frm.txtinvno.Text) & "',"
+                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date, tran_type,type) VALUES ( " & frm.dt.Value.ToOADate & ",'" & sql_text(account(j)) & "','" & sql_text(narration) & "'," & Val(total_seller_amt) & ",'" & sql_text(frm.txtinvno.Text) & "',"
                     sqlstring = sqlstring & frm.dt.Value.ToOADate & ",'S','" & sql_text(frm.cashtype) & "') "
                     costing.executenonquery(sqlstring)
                 End If
@@ -714,7 +709,7 @@ Public Class Inventorycls
                         End If
                     Next
                     If total_seller_amt > 0 Then
-                        Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date, tran_type,type) VALUES ( " & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(vat_accounts(j)) & "','" & sql_text(narration) & "'," & Val(total_seller_amt) & ",'" & sql_text(frm.txtinvno.Text) & "',"
+                        Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date, tran_type,type) VALUES ( " & frm.dt.Value.ToOADate & ",'" & sql_text(vat_accounts(j)) & "','" & sql_text(narration) & "'," & Val(total_seller_amt) & ",'" & sql_text(frm.txtinvno.Text) & "',"
                         sqlstring = sqlstring & frm.dt.Value.ToOADate & ",'S','" & sql_text(frm.cashtype) & "') "
                         costing.executenonquery(sqlstring)
                     End If
@@ -725,11 +720,11 @@ Public Class Inventorycls
             ' cash paid is credited back with type C. For a type C sale no party entries are
             ' written.
             If frm.cashtype <> "C" Then
-                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, Debit, i_b_no,i_b_date,tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(frm.cmbtype.Text) & "','Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'S','" & sql_text(frm.cashtype) & "') "
+                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, Debit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','" & sql_text(frm.cashtype) & "') "
                 costing.executenonquery(sqlstring)
 
                 If Val(frm.txtcashamt.Text) > 0 Then
-                    sqlstring = "INSERT INTO cashbook (date_time, head, particular, Credit, i_b_no,i_b_date,tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(frm.cmbtype.Text) & "','Sales Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcashamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'S','C') "
+                    sqlstring = "INSERT INTO cashbook (date_time, head, particular, Credit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Sales Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcashamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','C') "
                     costing.executenonquery(sqlstring)
                 End If
             End If
@@ -738,16 +733,16 @@ Public Class Inventorycls
             ' with type T.
             If Val(frm.txtcreditamt.Text) > 0 Then
 
-                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date, tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(bankhead) & "','" & sql_text(narration) & "'," & Val(frm.txtcreditamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'S','T') "
+                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date, tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(bankhead) & "','" & sql_text(narration) & "'," & Val(frm.txtcreditamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','T') "
                 costing.executenonquery(sqlstring)
-                sqlstring = "INSERT INTO cashbook (date_time, head, particular, Credit, i_b_no,i_b_date,tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(frm.cmbtype.Text) & "','Sales Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcreditamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'S','T') "
+                sqlstring = "INSERT INTO cashbook (date_time, head, particular, Credit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Sales Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcreditamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','T') "
                 costing.executenonquery(sqlstring)
 
             End If
             ' The bank or other charge is credited to the head held in bankamount, which was read
             ' from addother_head.
             If Val(frm.txtbankcharge.Text) > 0 Then
-                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(bankamount) & "','" & sql_text(narration) & "'," & Val(frm.txtbankcharge.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'S','" & sql_text(frm.cashtype) & "') "
+                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(bankamount) & "','" & sql_text(narration) & "'," & Val(frm.txtbankcharge.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','" & sql_text(frm.cashtype) & "') "
                 costing.executenonquery(sqlstring)
             End If
 
@@ -757,11 +752,11 @@ Public Class Inventorycls
             If Val(frm.txtrounded.Text) <> 0 Then
                 'cash stmt
                 If Val(frm.txtrounded.Text) > 0 Then
-                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, Credit, i_b_no,i_b_date,tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(vatamount) & "','" & sql_text(narration) & "'," & Val(frm.txtrounded.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'S','" & sql_text(frm.cashtype) & "') "
+                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, Credit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(vatamount) & "','" & sql_text(narration) & "'," & Val(frm.txtrounded.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','" & sql_text(frm.cashtype) & "') "
                     costing.executenonquery(sqlstring)
                 End If
                 If Val(frm.txtrounded.Text) < 0 Then
-                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(vatamount) & "','" & sql_text(narration) & "'," & Math.Abs(Val(frm.txtrounded.Text)) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'S','" & sql_text(frm.cashtype) & "') "
+                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(vatamount) & "','" & sql_text(narration) & "'," & Math.Abs(Val(frm.txtrounded.Text)) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','" & sql_text(frm.cashtype) & "') "
                     costing.executenonquery(sqlstring)
                 End If
 
@@ -802,7 +797,7 @@ Public Class Inventorycls
                 End If
             End If
             Dim bat As String = ""
-            costing.executenonquery("insert into sales_details (ref_no,bill_no,bill_dt,head,name,address1,address2,address3,net_amount,bank,bank_other_amt,cash,rounded,type) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtname.Text)) & "','" & sql_text(Trim(frm.txtadd1.Text)) & "','" & sql_text(Trim(frm.txtadd2.Text)) & "','" & sql_text(Trim(frm.txtadd3.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcreditamt.Text) & "," & Val(frm.txtbankcharge.Text) & "," & Val(frm.txtcashamt.Text) & "," & Val(frm.txtrounded.Text) & ",'C' )")
+            costing.executenonquery("insert into sales_details (ref_no,bill_no,bill_dt,head,name,address1,address2,address3,net_amount,bank,bank_other_amt,cash,rounded,type) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtname.Text)) & "','" & sql_text(Trim(frm.txtadd1.Text)) & "','" & sql_text(Trim(frm.txtadd2.Text)) & "','" & sql_text(Trim(frm.txtadd3.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcreditamt.Text) & "," & Val(frm.txtbankcharge.Text) & "," & Val(frm.txtcashamt.Text) & "," & Val(frm.txtrounded.Text) & ",'C' )")
 
 
             For j = 0 To dstask.item_stock.Count - 1
@@ -812,7 +807,7 @@ Public Class Inventorycls
                 Else
                     bat = dstask.item_stock(j).batch_no
                 End If
-                costing.executenonquery("insert into sales_invoice (bill_no,bill_dt,item,mrp,qty,rate,batch_no,vat_per,vat_amt,discount,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(bat) & "'," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & "," & dstask.item_stock(j).discount & ",'C')")
+                costing.executenonquery("insert into sales_invoice (bill_no,bill_dt,item,mrp,qty,rate,batch_no,vat_per,vat_amt,discount,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(bat) & "'," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & "," & dstask.item_stock(j).discount & ",'C')")
             Next
             bat = Nothing
 
@@ -827,7 +822,7 @@ Public Class Inventorycls
                     End If
                 Next
                 If total_seller_amt > 0 Then
-                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date, tran_type,type) VALUES ( " & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(accountret(j)) & "','" & sql_text(narration) & "'," & Val(total_seller_amt) & ",'" & sql_text(frm.txtinvno.Text) & "',"
+                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date, tran_type,type) VALUES ( " & frm.dt.Value.ToOADate & ",'" & sql_text(accountret(j)) & "','" & sql_text(narration) & "'," & Val(total_seller_amt) & ",'" & sql_text(frm.txtinvno.Text) & "',"
                     sqlstring = sqlstring & frm.dt.Value.ToOADate & ",'SR','" & sql_text(frm.cashtype) & "') "
                     costing.executenonquery(sqlstring)
 
@@ -846,7 +841,7 @@ Public Class Inventorycls
                         End If
                     Next
                     If total_seller_amt > 0 Then
-                        Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date, tran_type,type) VALUES ( " & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(vat_accounts(j)) & "','" & sql_text(narration) & "'," & Val(total_seller_amt) & ",'" & sql_text(frm.txtinvno.Text) & "',"
+                        Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date, tran_type,type) VALUES ( " & frm.dt.Value.ToOADate & ",'" & sql_text(vat_accounts(j)) & "','" & sql_text(narration) & "'," & Val(total_seller_amt) & ",'" & sql_text(frm.txtinvno.Text) & "',"
                         sqlstring = sqlstring & frm.dt.Value.ToOADate & ",'SR','" & sql_text(frm.cashtype) & "') "
                         costing.executenonquery(sqlstring)
 
@@ -857,24 +852,24 @@ Public Class Inventorycls
             ' For a return the party is credited with the net amount using the fixed type T, and
             ' cash refunded is debited with type C.
             If frm.cashtype <> "C" Then
-                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(frm.cmbtype.Text) & "','Credit Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'SR','T') "
+                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Credit Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','T') "
                 costing.executenonquery(sqlstring)
 
                 If Val(frm.txtcashamt.Text) > 0 Then
-                    sqlstring = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(frm.cmbtype.Text) & "','Credit Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcashamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'SR','C') "
+                    sqlstring = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Credit Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcashamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','C') "
                     costing.executenonquery(sqlstring)
                 End If
             End If
             ' Bank amounts on a return post the other way round from a sale: the bank head is
             ' credited and the party debited.
             If Val(frm.txtcreditamt.Text) > 0 Then
-                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date, tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(bankhead) & "','" & sql_text(narration) & "'," & Val(frm.txtcreditamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'SR','T') "
+                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date, tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(bankhead) & "','" & sql_text(narration) & "'," & Val(frm.txtcreditamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','T') "
                 costing.executenonquery(sqlstring)
-                sqlstring = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(frm.cmbtype.Text) & "','Credit Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcreditamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'SR','T') "
+                sqlstring = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Credit Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcreditamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','T') "
                 costing.executenonquery(sqlstring)
             End If
             If Val(frm.txtbankcharge.Text) > 0 Then
-                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(bankamount) & "','" & sql_text(narration) & "'," & Val(frm.txtbankcharge.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'SR','" & sql_text(frm.cashtype) & "') "
+                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(bankamount) & "','" & sql_text(narration) & "'," & Val(frm.txtbankcharge.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','" & sql_text(frm.cashtype) & "') "
                 costing.executenonquery(sqlstring)
             End If
 
@@ -884,11 +879,11 @@ Public Class Inventorycls
             If Val(frm.txtrounded.Text) <> 0 Then
                 'cash stmt
                 If Val(frm.txtrounded.Text) > 0 Then
-                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(vatamount) & "','" & sql_text(narration) & "'," & Val(frm.txtrounded.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'SR','" & sql_text(frm.cashtype) & "') "
+                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(vatamount) & "','" & sql_text(narration) & "'," & Val(frm.txtrounded.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','" & sql_text(frm.cashtype) & "') "
                     costing.executenonquery(sqlstring)
                 End If
                 If Val(frm.txtrounded.Text) < 0 Then
-                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_type,type) VALUES (" & CStr(frm.dt.Value.ToOADate) & ",'" & sql_text(vatamount) & "','" & sql_text(narration) & "'," & Math.Abs(Val(frm.txtrounded.Text)) & ",'" & sql_text(frm.txtinvno.Text) & "'," & CStr(frm.dt.Value.ToOADate) & ",'SR','" & sql_text(frm.cashtype) & "') "
+                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(vatamount) & "','" & sql_text(narration) & "'," & Math.Abs(Val(frm.txtrounded.Text)) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','" & sql_text(frm.cashtype) & "') "
                     costing.executenonquery(sqlstring)
                 End If
                 'cashbook ends

@@ -191,11 +191,10 @@ ext:
     ''' typed so far. Names are compared after trimming.
     ''' </summary>
     Private Sub editname_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles editname.Leave
-        Dim t As Boolean = True
         Dim dacc As New accountcls
         Dim drr As OleDbDataReader
         drr = dacc.selectsql("select * from item_groups where group_name='" & Replace(Trim(editname.Text), "'", "''") & "'")
-        If drr.Read = t Then
+        If drr.Read Then
             lstview.ClearSelected()
             Dim i As Int16 = 0
             For i = 0 To lstview.Items.Count - 1

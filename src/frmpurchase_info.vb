@@ -17,8 +17,8 @@ Public Class frmpurchase_info
         ' The table added to dspl replaces the empty DataTable from the field declaration. Its two
         ' columns, item_name and groups, are what the F1 item finder receives.
         itemchoices = dspl.Tables.Add("item_details")
-        itemchoices.Columns.Add("item_name", Type.GetType("System.String"))
-        itemchoices.Columns.Add("groups", Type.GetType("System.String"))
+        itemchoices.Columns.Add("item_name", GetType(String))
+        itemchoices.Columns.Add("groups", GetType(String))
     End Sub
 #End Region
     ''' <summary>
@@ -49,9 +49,8 @@ Public Class frmpurchase_info
     End Sub
 #End Region
     Private Sub cmbtype_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbtype.KeyUp
-        Dim isTrue As Boolean = True
         procedure.AutoComplete(cmbtype, e, True)
-        If e.Control = isTrue And e.KeyCode = Keys.Enter Then
+        If e.Control And e.KeyCode = Keys.Enter Then
             Dim frm As New frmheads
             frm.clearfield()
             frm.Owner = Me
@@ -146,9 +145,8 @@ Public Class frmpurchase_info
         flexGrid.Cols(0).Editor = cmbname
     End Sub
     Private Sub btnsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsave.Click
-        Dim isTrue As Boolean = True
         'If End Date Validatiing file is read only or not
-        If file_is_readonly(capfile_location) = isTrue Then
+        If file_is_readonly(capfile_location) Then
             Exit Sub
         End If
         ' Val gives 0 for empty or non-numeric text, so the save is blocked in that case too.
@@ -222,7 +220,7 @@ Public Class frmpurchase_info
                     ' findpurchase.
                     txtinvno_Validated(sender, e)
                     inv = Nothing
-                    If btnpurchase.Checked = isTrue Then System.IO.File.Delete(work_place & "\purchase.xls") Else System.IO.File.Delete(work_place & "\purchase_ret.xls")
+                    If btnpurchase.Checked Then System.IO.File.Delete(work_place & "\purchase.xls") Else System.IO.File.Delete(work_place & "\purchase_ret.xls")
                     cmbtype.Focus()
                 End If
                 modify = False
@@ -235,7 +233,7 @@ Public Class frmpurchase_info
                 If Not inv.purchases_save(Me, oldtran_id, oldtran_date) Then
                     MsgBox("Purchase details Not Saved", MsgBoxStyle.Question, "Message")
                 Else
-                    If btnpurchase.Checked = isTrue Then System.IO.File.Delete(work_place & "\purchase.xls") Else System.IO.File.Delete(work_place & "\purchase_ret.xls")
+                    If btnpurchase.Checked Then System.IO.File.Delete(work_place & "\purchase.xls") Else System.IO.File.Delete(work_place & "\purchase_ret.xls")
                     txtinvno.Text = ""
                     txtinvno_Validated(sender, e)
                     inv = Nothing
@@ -252,7 +250,6 @@ Public Class frmpurchase_info
     ''' an invoice number is present.
     ''' </summary>
     Private Sub txtinvno_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtinvno.Validated
-        Dim isTrue As Boolean = True
         flexGrid.Rows.Count = 1
         txtparticular.Text = ""
         txtrefno.Text = ""
@@ -263,7 +260,7 @@ Public Class frmpurchase_info
         txttotal.Text = "0.00"
         txtnetamount.Text = "0.00"
         If txtinvno.Text.Length > 0 Then
-            If btnpurchase.Checked = isTrue Then
+            If btnpurchase.Checked Then
                 findpurchase(Trim(txtinvno.Text), cmbtype.Text, "P")
             Else
                 findpurchase(Trim(txtinvno.Text), cmbtype.Text, "R")
@@ -300,24 +297,22 @@ Public Class frmpurchase_info
     End Sub
 
     Private Sub btnpurchase_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnpurchase.CheckedChanged
-        Dim isTrue As Boolean = True
         ' The panel colour marks the mode: system control colour for purchase, light red for
         ' return.
         pnldetails.BackColor = Color.FromName("control")
-        If btnpurchase.Checked = isTrue Then
+        If btnpurchase.Checked Then
             txtinvno_Validated(sender, e)
             cmbtype.Focus()
         End If
     End Sub
 
     Private Sub btnpurchase_ret_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnpurchase_ret.CheckedChanged
-        Dim isTrue As Boolean = True
         pnldetails.BackColor = Color.FromArgb(255, 192, 192)
-        If btnpurchase_ret.Checked = isTrue Then
+        If btnpurchase_ret.Checked Then
             txtinvno_Validated(sender, e)
             cmbtype.Focus()
             ' "Load Old Data" is offered only when an autosaved return grid exists.
-            If System.IO.File.Exists(work_place & "\purchase_ret.xls") = isTrue Then
+            If System.IO.File.Exists(work_place & "\purchase_ret.xls") Then
                 Menuloadgrid.Enabled = True
             Else
                 Menuloadgrid.Enabled = False
@@ -330,7 +325,6 @@ Public Class frmpurchase_info
     ''' found, it leaves an empty grid in new-invoice state.
     ''' </summary>
     Sub findpurchase(ByVal nos As String, ByVal heads As String, ByVal type As String)
-        Dim isTrue As Boolean = True
         oldtran_id = ""
         If type = "P" Then
             ' Changing the radio button raises its CheckedChanged handler, which re-enters
@@ -351,7 +345,7 @@ Public Class frmpurchase_info
         flexGrid.Rows.Count = 1
         txtvat.Text = 0
         inv = New Inventorycls
-        If btnpurchase.Checked = isTrue Then
+        If btnpurchase.Checked Then
             dr = inv.stpr_purchasedetails_get(txtinvno.Text, heads, "P")
         Else
             dr = inv.stpr_purchasedetails_get(txtinvno.Text, heads, "R")
@@ -378,7 +372,7 @@ Public Class frmpurchase_info
             txtnetamount.Text = dr.Item("net_amount")
 
             Dim stockitem As OleDb.OleDbDataReader
-            If btnpurchase.Checked = isTrue Then
+            If btnpurchase.Checked Then
                 drinv = inv.stpr_purchaseinvoice_get(txtinvno.Text, heads, "P")
             Else
                 drinv = inv.stpr_purchaseinvoice_get(txtinvno.Text, heads, "R")
@@ -553,7 +547,6 @@ Public Class frmpurchase_info
     End Sub
 
     Private Sub cmbname_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbname.KeyUp
-        Dim isTrue As Boolean = True
         If e.KeyData = Keys.F1 Then
             Dim finditem As New frmfinditem
             finditem.ShowDialog(itemchoices, groups)
@@ -562,7 +555,7 @@ Public Class frmpurchase_info
             finditem = Nothing
         End If
         ' Ctrl+Enter opens the item master, then reloads all lists so a new item appears.
-        If e.Control = isTrue And e.KeyCode = Keys.Enter Then
+        If e.Control And e.KeyCode = Keys.Enter Then
             Dim frm As New frmItem_details
             frm.Owner = Me
             frm.ShowDialog()
@@ -573,10 +566,9 @@ Public Class frmpurchase_info
     End Sub
 
     Private Sub flexGrid_AfterEdit(ByVal sender As System.Object, ByVal e As C1.Win.C1FlexGrid.RowColEventArgs) Handles flexGrid.AfterEdit
-        Dim isTrue As Boolean = True
         ' In return mode only, a non-empty batch number prefills the row from the earlier purchase
         ' of that item and batch.
-        If e.Col = 1 And btnpurchase_ret.Checked = isTrue And Len(Trim(flexGrid(flexGrid.Row, 1))) > 0 Then
+        If e.Col = 1 And btnpurchase_ret.Checked And Len(Trim(flexGrid(flexGrid.Row, 1))) > 0 Then
             Dim blchno As String
             Dim i As Integer = 0
 
@@ -633,7 +625,7 @@ Public Class frmpurchase_info
         System.Windows.Forms.Application.DoEvents()
         ' The grid is autosaved after every edit to the current mode's file, which "Load Old Data"
         ' reads back.
-        If btnpurchase.Checked = isTrue Then
+        If btnpurchase.Checked Then
             flexGrid.SaveExcel(work_place & "\purchase.xls", "purchase")
         Else
             flexGrid.SaveExcel(work_place & "\purchase_ret.xls", "purchase_ret")
@@ -700,14 +692,13 @@ Public Class frmpurchase_info
         frm_main.StatusBar.Panels(0).Text = "Ready"
     End Sub
     Private Sub cmbtype_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbtype.Enter
-        Dim isTrue As Boolean = True
         frm_main.StatusBar.Panels(0).Text = "Press Ctrl+Enter to Add entry to Account Ledger Details"
         Menuloadgrid.Enabled = False
         ' The load menu is enabled only when an autosaved file exists for the current mode.
-        If btnpurchase.Checked = isTrue And System.IO.File.Exists(work_place & "\purchase.xls") = isTrue Then
+        If btnpurchase.Checked And System.IO.File.Exists(work_place & "\purchase.xls") Then
             Menuloadgrid.Enabled = True
         End If
-        If btnpurchase_ret.Checked = isTrue And System.IO.File.Exists(work_place & "\purchase_ret.xls") = isTrue Then
+        If btnpurchase_ret.Checked And System.IO.File.Exists(work_place & "\purchase_ret.xls") Then
             Menuloadgrid.Enabled = True
         End If
     End Sub
@@ -730,7 +721,6 @@ Public Class frmpurchase_info
     End Sub
 
     Private Sub Menuloadgrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menuloadgrid.Click
-        Dim isTrue As Boolean = True
         If txtinvno.Text.Length = 0 Then
             MsgBox("Before loading the Data Invoice No Required", MsgBoxStyle.Question, "Message")
             Exit Sub
@@ -738,7 +728,7 @@ Public Class frmpurchase_info
         ' Resetting to zero discards anything read by an earlier load.
         flex.Rows.Count = 0
         flex.Cols.Count = 0
-        If btnpurchase.Checked = isTrue Then
+        If btnpurchase.Checked Then
             flex.LoadExcel(work_place & "\purchase.xls", "purchase")
         Else
             flex.LoadExcel(work_place & "\purchase_ret.xls", "purchase_ret")
@@ -751,7 +741,7 @@ Public Class frmpurchase_info
             For j = 0 To flex.Cols.Count - 1
                 flexGrid(flexGrid.Rows.Count - 1, j) = flex(i, j)
             Next
-            flexGrid.Row() = flexGrid.Rows.Count - 1
+            flexGrid.Row = flexGrid.Rows.Count - 1
             ' Running the item lookup per row overwrites MRP, rates, VAT% and the hidden heads
             ' with current item-master values. Amount and VAT cells keep their loaded values.
             Me.cmbname.Text = flexGrid(flexGrid.Row, 0)
@@ -785,7 +775,7 @@ Public Class frmpurchase_info
             Me.flexGrid.StartEditing()
             ' For free-text columns the caret goes to the end instead of selecting the whole text.
             ' The item combo, date mask and computed columns are left as the editor opens them.
-            If Me.flexGrid.Col() <> 0 And Me.flexGrid.Col <> 2 And Me.flexGrid.Col <> 7 And Me.flexGrid.Col <> 8 And Me.flexGrid.Col <> 9 Then
+            If Me.flexGrid.Col <> 0 And Me.flexGrid.Col <> 2 And Me.flexGrid.Col <> 7 And Me.flexGrid.Col <> 8 And Me.flexGrid.Col <> 9 Then
                 Dim editBox As TextBox = CType(Me.flexGrid.Editor, TextBox)
                 If Not editBox Is Nothing Then editBox.Select(editBox.Text.Length, 0)
             End If

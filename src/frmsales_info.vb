@@ -12,8 +12,8 @@ Public Class frmsales_info
         InitializeComponent()
         ' The table added to dspl holds item_name and groups, what the F1 item finder receives.
         itemchoices = dspl.Tables.Add("item_details")
-        itemchoices.Columns.Add("item_name", Type.GetType("System.String"))
-        itemchoices.Columns.Add("groups", Type.GetType("System.String"))
+        itemchoices.Columns.Add("item_name", GetType(String))
+        itemchoices.Columns.Add("groups", GetType(String))
         ' Added here rather than at Load because callers may run update_cmb and findsales before
         ' the form is first shown.
         For Each head As String In New String() {"vat_head", "invoice_head", "invoiceret_head"}
