@@ -37,23 +37,23 @@ Public Class frmItem_details
 
     Private Sub btnsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsave.Click
         If Len(Trim(editname.Text)) = 0 Or Len(cmbgroup.Text) = 0 Or Len(cmbunit.Text) = 0 Then
-            MsgBox("Please Check the Values ", 32, "Values Can't be Empty")
+            MsgBox("Please Check the Values ", MsgBoxStyle.Question, "Values Can't be Empty")
             Exit Sub
         End If
         ' The name goes last so the same list serves the update's where clause and the insert.
         Dim values() As Object = {cmbgroup.Text, cmbunit.Text, Val(txtmrp.Text), Val(txtselling_rate.Text), Val(txtmrp_discount.Text), Val(txtdiscount.Text), Val(txtvat.Text), cmbvat_head.Text, Val(txtreorder.Text), Val(txtstock_value.Text), Trim(editname.Text)}
         If lstview.FindStringExact(Trim(editname.Text)) >= 0 Then
-            If MsgBox("Modify Existing Details " & editname.Text, 36 + 256, "Message") = vbNo Then Exit Sub
+            If MsgBox("Modify Existing Details " & editname.Text, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Message") = vbNo Then Exit Sub
             runsql("update items set gpname=?, unit=?, mrp=?, selling_rate=?, mrp_discount=?, discount=?, vat=?, vat_head=?, reorder_level=?, stock_value=? where name=?", values)
         Else
-            If MsgBox("Save New Details", 36, "Message") = vbNo Then Exit Sub
+            If MsgBox("Save New Details", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Message") = vbNo Then Exit Sub
             runsql("insert into items (gpname, unit, mrp, selling_rate, mrp_discount, discount, vat, vat_head, reorder_level, stock_value, name) values (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", values)
         End If
         updatelst()
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
-        If MsgBox("Do you want to delete the Item -" & editname.Text, 36 + 256, "Warning") = vbNo Then Exit Sub
+        If MsgBox("Do you want to delete the Item -" & editname.Text, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Warning") = vbNo Then Exit Sub
         runsql("delete * from items where name=?", New Object() {Trim(editname.Text)})
         updatelst()
         btnAdd_Click(sender, e)
@@ -90,7 +90,7 @@ Public Class frmItem_details
     End Sub
 
     Private Sub lstview_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles lstview.KeyPress
-        If e.KeyChar = Chr(Keys.Enter) Then lstview_DoubleClick(sender, e)
+        If e.KeyChar = ControlChars.Cr Then lstview_DoubleClick(sender, e)
     End Sub
 
     ''' <summary>
@@ -114,7 +114,7 @@ Public Class frmItem_details
 
     Private Sub number_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtmrp.KeyPress, txtselling_rate.KeyPress, txtmrp_discount.KeyPress, txtdiscount.KeyPress, txtvat.KeyPress, txtreorder.KeyPress, txtstock_value.KeyPress
         ' Only allow digits, the point and backspace.
-        If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> "." And Asc(e.KeyChar) <> 8 Then e.Handled = True
+        If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then e.Handled = True
     End Sub
 
     ''' <summary>
@@ -122,7 +122,7 @@ Public Class frmItem_details
     ''' </summary>
     Private Sub frmItem_details_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         If e.KeyChar = Chr(Keys.Escape) Then Me.Close()
-        If e.KeyChar = Chr(Keys.Enter) And Not TypeOf ActiveControl Is Button And Not TypeOf ActiveControl Is ListBox Then Me.SelectNextControl(ActiveControl, True, True, True, True)
+        If e.KeyChar = ControlChars.Cr And Not TypeOf ActiveControl Is Button And Not TypeOf ActiveControl Is ListBox Then Me.SelectNextControl(ActiveControl, True, True, True, True)
     End Sub
 
     Private Sub updatelst()

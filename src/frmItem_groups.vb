@@ -22,13 +22,13 @@ Public Class frmItem_groups
     Private Sub btnsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsave.Click
         ' Only the name is required; the other fields may be saved empty.
         If Len(editname.Text) = 0 Then
-            MsgBox("Please Check the Values ", 32, "Values Can't be Empty")
+            MsgBox("Please Check the Values ", MsgBoxStyle.Question, "Values Can't be Empty")
             Exit Sub
         End If
         ' This only stops a group from being its own direct parent. Longer loops through other
         ' groups are not checked.
         If editname.Text = cmbunder.Text Then
-            MsgBox("Group name and Under should be different", 32, "Message")
+            MsgBox("Group name and Under should be different", MsgBoxStyle.Question, "Message")
             Exit Sub
         End If
 
@@ -38,12 +38,10 @@ Public Class frmItem_groups
         ' a group cannot be renamed here; a changed name saves as a new group.
         drrr = dacc.selectsql("select * from item_groups where group_name='" & Replace(editname.Text, "'", "''") & "'")
         If drrr.Read Then
-            ' 36+256 is Yes/No with a question icon, and No as the default button, so pressing
-            ' Enter does not overwrite.
-            If MsgBox("Modify Exisging Details" & editname.Text, 36 + 256, "Message") = vbNo Then GoTo ext
+            If MsgBox("Modify Exisging Details" & editname.Text, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Message") = vbNo Then GoTo ext
             dacc.executenonquery("update item_groups set group_name=" & PrepareStr(editname.Text) & ", Classification=" & PrepareStr(txtclassification.Text) & ", under=" & PrepareStr(cmbunder.Text) & ", sales=" & PrepareStr(cmbsales.Text) & ", sales_ret=" & PrepareStr(cmbsales_ret.Text) & ", Purchase =" & PrepareStr(cmbpurchase.Text) & ", purchase_ret=" & PrepareStr(cmbpurchase_ret.Text) & ", stock_type= " & PrepareStr(cmbstock.Text) & ", show_expiredt= " & chkexpiredt.Checked & " where group_name='" & Replace(editname.Text, "'", "''") & "'")
         Else
-            If MsgBox("Save New Details", 36, "Message") = vbNo Then GoTo ext
+            If MsgBox("Save New Details", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Message") = vbNo Then GoTo ext
             ' Concatenating chkexpiredt.Checked writes the literal True or False into the SQL
             ' text.
             dacc.executenonquery("insert into item_groups (group_name,classification,under,sales,sales_ret,purchase,purchase_ret,stock_type,show_expiredt) values (" & PrepareStr(editname.Text) & "," & PrepareStr(txtclassification.Text) & "," & PrepareStr(cmbunder.Text) & "," & PrepareStr(cmbsales.Text) & "," & PrepareStr(cmbsales_ret.Text) & "," & PrepareStr(cmbpurchase.Text) & "," & PrepareStr(cmbpurchase_ret.Text) & "," & PrepareStr(cmbstock.Text) & "," & chkexpiredt.Checked & " )")
@@ -115,7 +113,7 @@ ext:
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         ' No is the default button for the delete prompt.
-        If MsgBox("Do you want to delete the Group -" & editname.Text, 36 + 256, "Warning") = vbNo Then Exit Sub
+        If MsgBox("Do you want to delete the Group -" & editname.Text, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Warning") = vbNo Then Exit Sub
         Dim dacc As New accountcls
         ' This deletes the group named in the text box, not the list selection.
         dacc.executenonquery("delete * from item_groups where group_name='" & Replace(editname.Text, "'", "''") & "'")
@@ -143,7 +141,7 @@ ext:
 
     Private Sub lstview_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles lstview.KeyPress
         ' Enter on the list loads the selected group, the same as a double-click.
-        If e.KeyChar = Chr(Keys.Enter) Then lstview_DoubleClick(sender, e)
+        If e.KeyChar = ControlChars.Cr Then lstview_DoubleClick(sender, e)
     End Sub
 
     Private Sub btnclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnclose.Click
@@ -218,35 +216,35 @@ ext:
     ''' return, stock, then Save. This is the same order as TabIndex.
     ''' </summary>
     Private Sub editname_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles editname.KeyPress
-        If e.KeyChar = Chr(Keys.Enter) Then txtclassification.Focus()
+        If e.KeyChar = ControlChars.Cr Then txtclassification.Focus()
     End Sub
 
     Private Sub txtclassification_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtclassification.KeyPress
-        If e.KeyChar = Chr(Keys.Enter) Then cmbunder.Focus()
+        If e.KeyChar = ControlChars.Cr Then cmbunder.Focus()
     End Sub
 
     Private Sub cmbunder_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbunder.KeyPress
-        If e.KeyChar = Chr(Keys.Enter) Then cmbsales.Focus()
+        If e.KeyChar = ControlChars.Cr Then cmbsales.Focus()
     End Sub
 
     Private Sub cmbsales_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbsales.KeyPress
-        If e.KeyChar = Chr(Keys.Enter) Then cmbsales_ret.Focus()
+        If e.KeyChar = ControlChars.Cr Then cmbsales_ret.Focus()
     End Sub
 
     Private Sub cmbsales_ret_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbsales_ret.KeyPress
-        If e.KeyChar = Chr(Keys.Enter) Then cmbpurchase.Focus()
+        If e.KeyChar = ControlChars.Cr Then cmbpurchase.Focus()
     End Sub
 
     Private Sub cmbpurchase_ret_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbpurchase_ret.KeyPress
-        If e.KeyChar = Chr(Keys.Enter) Then cmbstock.Focus()
+        If e.KeyChar = ControlChars.Cr Then cmbstock.Focus()
     End Sub
 
     Private Sub cmbpurchase_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbpurchase.KeyPress
-        If e.KeyChar = Chr(Keys.Enter) Then cmbpurchase_ret.Focus()
+        If e.KeyChar = ControlChars.Cr Then cmbpurchase_ret.Focus()
     End Sub
 
     Private Sub cmbstock_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbstock.KeyPress
-        If e.KeyChar = Chr(Keys.Enter) Then btnsave.Focus()
+        If e.KeyChar = ControlChars.Cr Then btnsave.Focus()
     End Sub
 
 End Class

@@ -82,16 +82,16 @@ Public Class frmItem_unit
 
     Private Sub lstview_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles lstview.KeyPress
         ' Enter loads the selected unit, the same as a double-click.
-        If e.KeyChar = ChrW(Keys.Enter) Then Call lstview_DoubleClick(sender, e)
+        If e.KeyChar = ControlChars.Cr Then Call lstview_DoubleClick(sender, e)
     End Sub
 
     Private Sub lstview_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstview.SelectedIndexChanged
     End Sub
 
     Private Sub editdecimal_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles editdecimal.KeyPress
-        ' Only digits and backspace (code 8) get through, so the decimal part stays a single digit
+        ' Only digits and backspace get through, so the decimal part stays a single digit
         ' from 0 to 9.
-        If (e.KeyChar < "0" Or e.KeyChar > "9") And Asc(e.KeyChar) <> 8 Then
+        If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> ControlChars.Back Then
             e.Handled = True
         End If
     End Sub

@@ -289,9 +289,9 @@ Public Class frmpurchase_info
         ' Only allow digits, the point and backspace.
         If (e.KeyChar < "0" Or e.KeyChar > "9") _
            And e.KeyChar <> "." _
-           And Asc(e.KeyChar) <> 8 Then e.Handled = True
+           And e.KeyChar <> ControlChars.Back Then e.Handled = True
         ' The filter above has already suppressed Enter, so it only moves the focus here.
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             btnsave.Focus()
         End If
     End Sub
@@ -453,8 +453,8 @@ Public Class frmpurchase_info
         ' Only allow digits, the point and backspace.
         If (e.KeyChar < "0" Or e.KeyChar > "9") _
            And e.KeyChar <> "." _
-           And Asc(e.KeyChar) <> 8 Then e.Handled = True
-        If e.KeyChar = ChrW(13) Then
+           And e.KeyChar <> ControlChars.Back Then e.Handled = True
+        If e.KeyChar = ControlChars.Cr Then
             txtlessother.Focus()
         End If
 
@@ -513,7 +513,7 @@ Public Class frmpurchase_info
         Call btnsave_Click(sender, e)
     End Sub
     Private Sub cmbtype_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbtype.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             ' Handled, or Mono's ComboBox drops the chosen party after the Enter.
             e.Handled = True
             ' Mono gives Ctrl+Enter as Enter too; the focus stays for the KeyUp that opens the ledger.
@@ -524,24 +524,24 @@ Public Class frmpurchase_info
 #Region " Enter of the foucus"
 
     Private Sub txtinvno_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtinvno.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             If txtinvno.Text.Length > 0 Then
                 Me.txtrefno.Focus()
             End If
         End If
     End Sub
     Private Sub txtrefno_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtrefno.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Me.dt.Focus()
         End If
     End Sub
     Private Sub dt_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles dt.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Me.txtparticular.Focus()
         End If
     End Sub
     Private Sub txtparticular_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtparticular.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             Me.btnadd.Focus()
         End If
     End Sub
@@ -601,7 +601,7 @@ Public Class frmpurchase_info
             blchno = Nothing
             If i = 0 Then
                 ' Defaults to No, which returns the selection to the item column.
-                If MsgBox("Batch No Not found in Purchase Ledger" & Chr(13) & "Do you want to Continue", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Message") = MsgBoxResult.No Then
+                If MsgBox("Batch No Not found in Purchase Ledger" & vbCr & "Do you want to Continue", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Message") = MsgBoxResult.No Then
                     flexGrid.Select(flexGrid.Row, 0)
                     e.Cancel = True
                 End If
@@ -660,8 +660,8 @@ Public Class frmpurchase_info
         ' Only allow digits, the point and backspace.
         If (e.KeyChar < "0" Or e.KeyChar > "9") _
            And e.KeyChar <> "." _
-           And Asc(e.KeyChar) <> 8 Then e.Handled = True
-        If e.KeyChar = ChrW(13) Then
+           And e.KeyChar <> ControlChars.Back Then e.Handled = True
+        If e.KeyChar = ControlChars.Cr Then
             txtaddother.Focus()
         End If
     End Sub
@@ -674,8 +674,8 @@ Public Class frmpurchase_info
         ' Only allow digits, the point and backspace.
         If (e.KeyChar < "0" Or e.KeyChar > "9") _
            And e.KeyChar <> "." _
-           And Asc(e.KeyChar) <> 8 Then e.Handled = True
-        If e.KeyChar = ChrW(13) Then
+           And e.KeyChar <> ControlChars.Back Then e.Handled = True
+        If e.KeyChar = ControlChars.Cr Then
             btnsave.Focus()
         End If
     End Sub

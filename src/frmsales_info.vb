@@ -498,7 +498,7 @@ Public Class frmsales_info
 
     Private Sub amount_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtcashamt.KeyPress, txtcreditamt.KeyPress, txtbankcharge.KeyPress, txtnetamount.KeyPress
         ' Only allow digits, the point and backspace.
-        If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> "." And Asc(e.KeyChar) <> 8 Then e.Handled = True
+        If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back Then e.Handled = True
     End Sub
 
     Private Sub txtbankcharge_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtbankcharge.Validating
@@ -509,7 +509,7 @@ Public Class frmsales_info
     ''' Enter moves on through party, bill number, ref. no., date, name and address to Add.
     ''' </summary>
     Private Sub header_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbtype.KeyPress, txtinvno.KeyPress, txtrefno.KeyPress, dt.KeyPress, txtname.KeyPress, txtadd1.KeyPress, txtadd2.KeyPress, txtadd3.KeyPress
-        If e.KeyChar = ChrW(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             ' Handled, or Mono's ComboBox drops the chosen party after the Enter.
             e.Handled = True
             ' Mono gives Ctrl+Enter as Enter too; the focus stays for the KeyUp that opens the ledger.
