@@ -399,10 +399,10 @@ Public Class Inventorycls
     End Function
 
     Public Function purchases_save(ByVal frm As frmpurchase_info, ByVal tran_id As String, ByVal oldtran_date As Date) As Boolean
-        Dim costing As New accountcls
+        Dim acc As New accountcls
         Dim j As Integer = 0
         Dim item_name As String = ""
-        costing.groups_ledger("Cash-in-hand", dstask)
+        acc.groups_ledger("Cash-in-hand", dstask)
         For j = 0 To dstask.group_ledger.Count - 1
             item_name = dstask.group_ledger(j)("name")
         Next
@@ -463,13 +463,13 @@ Public Class Inventorycls
                 ' Dates are written as OLE Automation day numbers, so no date literal format is
                 ' involved. Numbers are concatenated unquoted, while text goes through sql_text
                 ' inside quotes.
-                costing.executenonquery("insert into purchase_invoice (bill_no,bill_dt,head,item,mrp,lc,qty,rate,batch_no,batch_dt,vat_per,vat_amt,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).lc & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(batch_no) & "'," & dstask.item_stock(j).batch_date.ToOADate & "," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & ",'P' )")
+                acc.executenonquery("insert into purchase_invoice (bill_no,bill_dt,head,item,mrp,lc,qty,rate,batch_no,batch_dt,vat_per,vat_amt,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).lc & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(batch_no) & "'," & dstask.item_stock(j).batch_date.ToOADate & "," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & ",'P' )")
             Next
 
 
             ' Val gives 0 for blank text and reads only the leading number. For example,
             ' Val("12.5abc") = 12.5 and Val("") = 0.
-            costing.executenonquery("insert into purchase_details (ref_no,bill_no,bill_dt,head,particular,net_amount,cash,tran_id,type,add_other,less_other) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtparticular.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcashamt.Text) & ",'" & sql_text(tran_id) & "','P', " & Val(frm.txtaddother.Text) & ", " & Val(frm.txtlessother.Text) & "  )")
+            acc.executenonquery("insert into purchase_details (ref_no,bill_no,bill_dt,head,particular,net_amount,cash,tran_id,type,add_other,less_other) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtparticular.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcashamt.Text) & ",'" & sql_text(tran_id) & "','P', " & Val(frm.txtaddother.Text) & ", " & Val(frm.txtlessother.Text) & "  )")
             batch_no = Nothing
 
             ' Cashbook rows are removed by the old transaction date, so entries still go away when
@@ -479,16 +479,16 @@ Public Class Inventorycls
             ' Double entry for a purchase: the purchase head is debited and the party head in
             ' cmbtype is credited with the net amount, both with type V.
             Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_id, tran_type,type) VALUES ( " & frm.dt.Value.ToOADate & ",'" & sql_text(account(0)) & "','" & sql_text(narration) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(tran_id) & "','P','V') "
-            costing.executenonquery(sqlstring)
+            acc.executenonquery(sqlstring)
             sqlstring = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_id, tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','" & sql_text(narration) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(tran_id) & "','P','V') "
 
-            costing.executenonquery(sqlstring)
+            acc.executenonquery(sqlstring)
             ' A cash payment debits the party with type C. For example, net 1000 with cash 400
             ' leaves the party credited 1000 and debited 400, so 600 is still owed.
             If Val(frm.txtcashamt.Text) > 0 Then
 
                 sqlstring = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_id, tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Purchase Inv. No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcashamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(tran_id) & "','P','C') "
-                costing.executenonquery(sqlstring)
+                acc.executenonquery(sqlstring)
 
             End If
 
@@ -503,9 +503,9 @@ Public Class Inventorycls
                 Else
                     batch_no = dstask.item_stock(j).batch_no
                 End If
-                costing.executenonquery("insert into purchase_invoice (bill_no,bill_dt,head,item,mrp,lc,qty,rate,batch_no,batch_dt,vat_per,vat_amt,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).lc & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(batch_no) & "'," & dstask.item_stock(j).batch_date.ToOADate & "," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & ",'R' )")
+                acc.executenonquery("insert into purchase_invoice (bill_no,bill_dt,head,item,mrp,lc,qty,rate,batch_no,batch_dt,vat_per,vat_amt,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).lc & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(batch_no) & "'," & dstask.item_stock(j).batch_date.ToOADate & "," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & ",'R' )")
             Next
-            costing.executenonquery("insert into purchase_details (ref_no,bill_no,bill_dt,head,particular,net_amount,cash,tran_id,type,add_other,less_other) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtparticular.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcashamt.Text) & ",'" & sql_text(tran_id) & "','R', " & Val(frm.txtaddother.Text) & ", " & Val(frm.txtlessother.Text) & "  )")
+            acc.executenonquery("insert into purchase_details (ref_no,bill_no,bill_dt,head,particular,net_amount,cash,tran_id,type,add_other,less_other) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtparticular.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcashamt.Text) & ",'" & sql_text(tran_id) & "','R', " & Val(frm.txtaddother.Text) & ", " & Val(frm.txtlessother.Text) & "  )")
 
             batch_no = Nothing
 
@@ -514,33 +514,33 @@ Public Class Inventorycls
             ' A purchase return reverses the purchase posting: the return head is credited and the
             ' party is debited with the net amount.
             Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, CREDIT, i_b_no,i_b_date,tran_id, tran_type,type) VALUES ( " & frm.dt.Value.ToOADate & ",'" & sql_text(accountret(0)) & "','" & sql_text(narration) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(tran_id) & "','PR','V') "
-            costing.executenonquery(sqlstring)
+            acc.executenonquery(sqlstring)
             sqlstring = "INSERT INTO cashbook (date_time, head, particular, DEBIT, i_b_no,i_b_date,tran_id, tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','" & sql_text(narration) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(tran_id) & "','PR','V') "
 
-            costing.executenonquery(sqlstring)
+            acc.executenonquery(sqlstring)
             ' Cash received on a return credits the party, mirroring the purchase payment entry.
             If Val(frm.txtcashamt.Text) > 0 Then
                 sqlstring = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_id, tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Purchase Ret Inv. No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcashamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(tran_id) & "','PR','C') "
-                costing.executenonquery(sqlstring)
+                acc.executenonquery(sqlstring)
             End If
         End If
         ' The shared item list is emptied after a purchase save, so the next bill starts with no
         ' rows.
         dstask.item_stock.Clear()
-        costing = Nothing
+        acc = Nothing
         Return True
     End Function
 
     Public Function sales_save(ByVal frm As frmsales_info, ByVal oldtran_date As Date, ByVal modify As Boolean) As Boolean
-        Dim costing As New accountcls
-        Dim vatamount As String
+        Dim acc As New accountcls
+        Dim round_head As String
         Dim item_name As String = ""
-        Dim narration, bankamount, bankhead As String
+        Dim narration, addother_head, bankhead As String
         Dim j As Integer = 0
         Dim i As Integer = 0
         Dim total_seller_amt As Decimal
         total_seller_amt = 0
-        costing.groups_ledger("Cash-in-hand", dstask)
+        acc.groups_ledger("Cash-in-hand", dstask)
         For j = 0 To dstask.group_ledger.Count - 1
             item_name = dstask.group_ledger(j)("name")
         Next
@@ -549,11 +549,9 @@ Public Class Inventorycls
         Dim rs As OleDb.OleDbDataReader
         ' All three default heads must be set before anything is written. A missing one shows a
         ' message and returns False with the database untouched.
-        rs = costing.selectsql("select * from defaults")
+        rs = acc.selectsql("select * from defaults")
         If rs.Read() = True Then
             If IsDBNull(rs("bank_chrg_head")) = False Then
-                ' bankhead comes from bank_chrg_head, and bankamount (below) holds addother_head,
-                ' so each name does not match its contents.
                 bankhead = rs("bank_chrg_head")
             Else
                 MsgBox("Select the BANK/Other CHARGE HEAD in Defaults Setting's Details", MsgBoxStyle.OkOnly + MsgBoxStyle.Question, "Not Saved")
@@ -561,14 +559,14 @@ Public Class Inventorycls
                 Return False
             End If
             If IsDBNull(rs("addother_head")) = False Then
-                bankamount = rs("addother_head")
+                addother_head = rs("addother_head")
             Else
                 MsgBox("Select the Add other Amount HEAD in Setting's Details", MsgBoxStyle.OkOnly + MsgBoxStyle.Question, "Not Saved")
                 rs.Close()
                 Return False
             End If
             If IsDBNull(rs("roundamt_head")) = False Then
-                vatamount = rs("roundamt_head")
+                round_head = rs("roundamt_head")
             Else
                 MsgBox("Select the ROUNDED AMOUNT HEAD in Setting's Details", MsgBoxStyle.OkOnly + MsgBoxStyle.Question, "Not Saved")
                 rs.Close()
@@ -662,7 +660,7 @@ Public Class Inventorycls
                 End If
             End If
 
-            costing.executenonquery("insert into sales_details (ref_no,bill_no,bill_dt,head,name,address1,address2,address3,net_amount,bank,bank_other_amt,cash,rounded,type) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtname.Text)) & "','" & sql_text(Trim(frm.txtadd1.Text)) & "','" & sql_text(Trim(frm.txtadd2.Text)) & "','" & sql_text(Trim(frm.txtadd3.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcreditamt.Text) & "," & Val(frm.txtbankcharge.Text) & "," & Val(frm.txtcashamt.Text) & "," & Val(frm.txtrounded.Text) & ",'S' )")
+            acc.executenonquery("insert into sales_details (ref_no,bill_no,bill_dt,head,name,address1,address2,address3,net_amount,bank,bank_other_amt,cash,rounded,type) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtname.Text)) & "','" & sql_text(Trim(frm.txtadd1.Text)) & "','" & sql_text(Trim(frm.txtadd2.Text)) & "','" & sql_text(Trim(frm.txtadd3.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcreditamt.Text) & "," & Val(frm.txtbankcharge.Text) & "," & Val(frm.txtcashamt.Text) & "," & Val(frm.txtrounded.Text) & ",'S' )")
 
             Dim bat As String
             For j = 0 To dstask.item_stock.Count - 1
@@ -673,7 +671,7 @@ Public Class Inventorycls
                 Else
                     bat = dstask.item_stock(j).batch_no
                 End If
-                costing.executenonquery("insert into sales_invoice (bill_no,bill_dt,item,mrp,qty,rate,batch_no,vat_per,vat_amt,discount,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(bat) & "'," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & "," & dstask.item_stock(j).discount & ",'S')")
+                acc.executenonquery("insert into sales_invoice (bill_no,bill_dt,item,mrp,qty,rate,batch_no,vat_per,vat_amt,discount,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(bat) & "'," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & "," & dstask.item_stock(j).discount & ",'S')")
             Next
             bat = Nothing
 
@@ -692,7 +690,7 @@ Public Class Inventorycls
                 If total_seller_amt > 0 Then
                     Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date, tran_type,type) VALUES ( " & frm.dt.Value.ToOADate & ",'" & sql_text(account(j)) & "','" & sql_text(narration) & "'," & Val(total_seller_amt) & ",'" & sql_text(frm.txtinvno.Text) & "',"
                     sqlstring = sqlstring & frm.dt.Value.ToOADate & ",'S','" & sql_text(frm.cashtype) & "') "
-                    costing.executenonquery(sqlstring)
+                    acc.executenonquery(sqlstring)
                 End If
             Next
 
@@ -711,7 +709,7 @@ Public Class Inventorycls
                     If total_seller_amt > 0 Then
                         Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date, tran_type,type) VALUES ( " & frm.dt.Value.ToOADate & ",'" & sql_text(vat_accounts(j)) & "','" & sql_text(narration) & "'," & Val(total_seller_amt) & ",'" & sql_text(frm.txtinvno.Text) & "',"
                         sqlstring = sqlstring & frm.dt.Value.ToOADate & ",'S','" & sql_text(frm.cashtype) & "') "
-                        costing.executenonquery(sqlstring)
+                        acc.executenonquery(sqlstring)
                     End If
                 Next
             End If
@@ -721,11 +719,11 @@ Public Class Inventorycls
             ' written.
             If frm.cashtype <> "C" Then
                 Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, Debit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','" & sql_text(frm.cashtype) & "') "
-                costing.executenonquery(sqlstring)
+                acc.executenonquery(sqlstring)
 
                 If Val(frm.txtcashamt.Text) > 0 Then
                     sqlstring = "INSERT INTO cashbook (date_time, head, particular, Credit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Sales Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcashamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','C') "
-                    costing.executenonquery(sqlstring)
+                    acc.executenonquery(sqlstring)
                 End If
             End If
 
@@ -734,30 +732,28 @@ Public Class Inventorycls
             If Val(frm.txtcreditamt.Text) > 0 Then
 
                 Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date, tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(bankhead) & "','" & sql_text(narration) & "'," & Val(frm.txtcreditamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','T') "
-                costing.executenonquery(sqlstring)
+                acc.executenonquery(sqlstring)
                 sqlstring = "INSERT INTO cashbook (date_time, head, particular, Credit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Sales Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcreditamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','T') "
-                costing.executenonquery(sqlstring)
+                acc.executenonquery(sqlstring)
 
             End If
-            ' The bank or other charge is credited to the head held in bankamount, which was read
-            ' from addother_head.
             If Val(frm.txtbankcharge.Text) > 0 Then
-                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(bankamount) & "','" & sql_text(narration) & "'," & Val(frm.txtbankcharge.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','" & sql_text(frm.cashtype) & "') "
-                costing.executenonquery(sqlstring)
+                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(addother_head) & "','" & sql_text(narration) & "'," & Val(frm.txtbankcharge.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','" & sql_text(frm.cashtype) & "') "
+                acc.executenonquery(sqlstring)
             End If
 
-            ' Rounding is posted to the head held in vatamount, which was read from roundamt_head.
+            ' Rounding is posted to round_head, the head read from roundamt_head.
             ' A positive value is credited and a negative one is debited as its absolute value.
             ' For example, -0.40 posts a debit of 0.40.
             If Val(frm.txtrounded.Text) <> 0 Then
                 'cash stmt
                 If Val(frm.txtrounded.Text) > 0 Then
-                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, Credit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(vatamount) & "','" & sql_text(narration) & "'," & Val(frm.txtrounded.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','" & sql_text(frm.cashtype) & "') "
-                    costing.executenonquery(sqlstring)
+                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, Credit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(round_head) & "','" & sql_text(narration) & "'," & Val(frm.txtrounded.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','" & sql_text(frm.cashtype) & "') "
+                    acc.executenonquery(sqlstring)
                 End If
                 If Val(frm.txtrounded.Text) < 0 Then
-                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(vatamount) & "','" & sql_text(narration) & "'," & Math.Abs(Val(frm.txtrounded.Text)) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','" & sql_text(frm.cashtype) & "') "
-                    costing.executenonquery(sqlstring)
+                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(round_head) & "','" & sql_text(narration) & "'," & Math.Abs(Val(frm.txtrounded.Text)) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'S','" & sql_text(frm.cashtype) & "') "
+                    acc.executenonquery(sqlstring)
                 End If
 
                 'cashbook ends
@@ -797,7 +793,7 @@ Public Class Inventorycls
                 End If
             End If
             Dim bat As String = ""
-            costing.executenonquery("insert into sales_details (ref_no,bill_no,bill_dt,head,name,address1,address2,address3,net_amount,bank,bank_other_amt,cash,rounded,type) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtname.Text)) & "','" & sql_text(Trim(frm.txtadd1.Text)) & "','" & sql_text(Trim(frm.txtadd2.Text)) & "','" & sql_text(Trim(frm.txtadd3.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcreditamt.Text) & "," & Val(frm.txtbankcharge.Text) & "," & Val(frm.txtcashamt.Text) & "," & Val(frm.txtrounded.Text) & ",'C' )")
+            acc.executenonquery("insert into sales_details (ref_no,bill_no,bill_dt,head,name,address1,address2,address3,net_amount,bank,bank_other_amt,cash,rounded,type) values( '" & sql_text(frm.txtrefno.Text) & "','" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(Trim(frm.cmbtype.Text)) & "','" & sql_text(Trim(frm.txtname.Text)) & "','" & sql_text(Trim(frm.txtadd1.Text)) & "','" & sql_text(Trim(frm.txtadd2.Text)) & "','" & sql_text(Trim(frm.txtadd3.Text)) & "'," & Val(frm.txtnetamount.Text) & "," & Val(frm.txtcreditamt.Text) & "," & Val(frm.txtbankcharge.Text) & "," & Val(frm.txtcashamt.Text) & "," & Val(frm.txtrounded.Text) & ",'C' )")
 
 
             For j = 0 To dstask.item_stock.Count - 1
@@ -807,7 +803,7 @@ Public Class Inventorycls
                 Else
                     bat = dstask.item_stock(j).batch_no
                 End If
-                costing.executenonquery("insert into sales_invoice (bill_no,bill_dt,item,mrp,qty,rate,batch_no,vat_per,vat_amt,discount,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(bat) & "'," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & "," & dstask.item_stock(j).discount & ",'C')")
+                acc.executenonquery("insert into sales_invoice (bill_no,bill_dt,item,mrp,qty,rate,batch_no,vat_per,vat_amt,discount,type) values( '" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'" & sql_text(dstask.item_stock(j).item_name) & "'," & dstask.item_stock(j).mrp & "," & dstask.item_stock(j).qty & "," & dstask.item_stock(j).rate & ",'" & sql_text(bat) & "'," & dstask.item_stock(j).vat_per & "," & dstask.item_stock(j).vat & "," & dstask.item_stock(j).discount & ",'C')")
             Next
             bat = Nothing
 
@@ -824,7 +820,7 @@ Public Class Inventorycls
                 If total_seller_amt > 0 Then
                     Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date, tran_type,type) VALUES ( " & frm.dt.Value.ToOADate & ",'" & sql_text(accountret(j)) & "','" & sql_text(narration) & "'," & Val(total_seller_amt) & ",'" & sql_text(frm.txtinvno.Text) & "',"
                     sqlstring = sqlstring & frm.dt.Value.ToOADate & ",'SR','" & sql_text(frm.cashtype) & "') "
-                    costing.executenonquery(sqlstring)
+                    acc.executenonquery(sqlstring)
 
                 End If
             Next
@@ -843,7 +839,7 @@ Public Class Inventorycls
                     If total_seller_amt > 0 Then
                         Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date, tran_type,type) VALUES ( " & frm.dt.Value.ToOADate & ",'" & sql_text(vat_accounts(j)) & "','" & sql_text(narration) & "'," & Val(total_seller_amt) & ",'" & sql_text(frm.txtinvno.Text) & "',"
                         sqlstring = sqlstring & frm.dt.Value.ToOADate & ",'SR','" & sql_text(frm.cashtype) & "') "
-                        costing.executenonquery(sqlstring)
+                        acc.executenonquery(sqlstring)
 
                     End If
                 Next
@@ -853,24 +849,24 @@ Public Class Inventorycls
             ' cash refunded is debited with type C.
             If frm.cashtype <> "C" Then
                 Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Credit Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtnetamount.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','T') "
-                costing.executenonquery(sqlstring)
+                acc.executenonquery(sqlstring)
 
                 If Val(frm.txtcashamt.Text) > 0 Then
                     sqlstring = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Credit Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcashamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','C') "
-                    costing.executenonquery(sqlstring)
+                    acc.executenonquery(sqlstring)
                 End If
             End If
             ' Bank amounts on a return post the other way round from a sale: the bank head is
             ' credited and the party debited.
             If Val(frm.txtcreditamt.Text) > 0 Then
                 Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date, tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(bankhead) & "','" & sql_text(narration) & "'," & Val(frm.txtcreditamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','T') "
-                costing.executenonquery(sqlstring)
+                acc.executenonquery(sqlstring)
                 sqlstring = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(frm.cmbtype.Text) & "','Credit Bill No. " & sql_text(Trim(frm.txtinvno.Text)) & "'," & Val(frm.txtcreditamt.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','T') "
-                costing.executenonquery(sqlstring)
+                acc.executenonquery(sqlstring)
             End If
             If Val(frm.txtbankcharge.Text) > 0 Then
-                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(bankamount) & "','" & sql_text(narration) & "'," & Val(frm.txtbankcharge.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','" & sql_text(frm.cashtype) & "') "
-                costing.executenonquery(sqlstring)
+                Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(addother_head) & "','" & sql_text(narration) & "'," & Val(frm.txtbankcharge.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','" & sql_text(frm.cashtype) & "') "
+                acc.executenonquery(sqlstring)
             End If
 
 
@@ -879,12 +875,12 @@ Public Class Inventorycls
             If Val(frm.txtrounded.Text) <> 0 Then
                 'cash stmt
                 If Val(frm.txtrounded.Text) > 0 Then
-                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(vatamount) & "','" & sql_text(narration) & "'," & Val(frm.txtrounded.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','" & sql_text(frm.cashtype) & "') "
-                    costing.executenonquery(sqlstring)
+                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, debit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(round_head) & "','" & sql_text(narration) & "'," & Val(frm.txtrounded.Text) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','" & sql_text(frm.cashtype) & "') "
+                    acc.executenonquery(sqlstring)
                 End If
                 If Val(frm.txtrounded.Text) < 0 Then
-                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(vatamount) & "','" & sql_text(narration) & "'," & Math.Abs(Val(frm.txtrounded.Text)) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','" & sql_text(frm.cashtype) & "') "
-                    costing.executenonquery(sqlstring)
+                    Dim sqlstring As String = "INSERT INTO cashbook (date_time, head, particular, credit, i_b_no,i_b_date,tran_type,type) VALUES (" & frm.dt.Value.ToOADate & ",'" & sql_text(round_head) & "','" & sql_text(narration) & "'," & Math.Abs(Val(frm.txtrounded.Text)) & ",'" & sql_text(frm.txtinvno.Text) & "'," & frm.dt.Value.ToOADate & ",'SR','" & sql_text(frm.cashtype) & "') "
+                    acc.executenonquery(sqlstring)
                 End If
                 'cashbook ends
 
@@ -895,7 +891,7 @@ Public Class Inventorycls
             db = Nothing
         End If
 
-        costing = Nothing
+        acc = Nothing
         Return True
     End Function
 
@@ -1093,28 +1089,28 @@ Public Class Inventorycls
                         batch_no = ""
                     End If
 
-                    Dim reaRDA As OleDb.OleDbDataReader = stpr_Batchno_Purchasee_sales(Trim(item_name), Trim(batch_no), rsbatch("mrp"))
-                    While reaRDA.Read()
-                        If IsDBNull(reaRDA("qty")) = False And IsDBNull(reaRDA("type")) = False Then
+                    Dim batch_reader As OleDb.OleDbDataReader = stpr_Batchno_Purchasee_sales(Trim(item_name), Trim(batch_no), rsbatch("mrp"))
+                    While batch_reader.Read()
+                        If IsDBNull(batch_reader("qty")) = False And IsDBNull(batch_reader("type")) = False Then
                             ' Landed cost and price come from the opening or purchase row. When
                             ' both exist, the row read last wins.
-                            If reaRDA("type") = "O" Then
-                                ob = reaRDA("qty")
-                                lc = reaRDA("lc")
-                                tp = reaRDA("tprice")
+                            If batch_reader("type") = "O" Then
+                                ob = batch_reader("qty")
+                                lc = batch_reader("lc")
+                                tp = batch_reader("tprice")
                             End If
-                            If reaRDA("type") = "P" Then
-                                p_Qty = reaRDA("qty")
-                                lc = reaRDA("lc")
-                                tp = reaRDA("tprice")
+                            If batch_reader("type") = "P" Then
+                                p_Qty = batch_reader("qty")
+                                lc = batch_reader("lc")
+                                tp = batch_reader("tprice")
                             End If
-                            If reaRDA("type") = "R" Then pr_Qty = reaRDA("qty")
-                            If reaRDA("type") = "S" Then s_Qty = reaRDA("qty")
-                            If reaRDA("type") = "C" Then sr_Qty = reaRDA("qty")
+                            If batch_reader("type") = "R" Then pr_Qty = batch_reader("qty")
+                            If batch_reader("type") = "S" Then s_Qty = batch_reader("qty")
+                            If batch_reader("type") = "C" Then sr_Qty = batch_reader("qty")
                         End If
                     End While
-                    reaRDA.Close()
-                    reaRDA = Nothing
+                    batch_reader.Close()
+                    batch_reader = Nothing
 
                     Dim dr As DataRow
                     dr = stock.NewRow()

@@ -43,12 +43,12 @@ Partial Friend Class MultiColumnDropDown
         For r = 0 To choices.Length - 1
             Dim item As String = choices(r)
 
-            Dim ss() As String = (item.Split("|"c))
+            Dim parts() As String = item.Split("|"c)
             ' The column count follows each entry's field count, so entries should share one
             ' count. Accept reads three fields, so each needs at least three.
-            _flex.Cols.Count = ss.Length
-            For c = 0 To ss.Length - 1
-                _flex.SetData(r, c, ss(c))
+            _flex.Cols.Count = parts.Length
+            For c = 0 To parts.Length - 1
+                _flex.SetData(r, c, parts(c))
             Next
         Next
 

@@ -33,11 +33,11 @@ Public Class frmItem_groups
         End If
 
         Dim dacc As New accountcls
-        Dim drrr As OleDbDataReader
+        Dim dr As OleDbDataReader
         ' The name is the only key. A matching row is updated, otherwise a new row is inserted, so
         ' a group cannot be renamed here; a changed name saves as a new group.
-        drrr = dacc.selectsql("select * from item_groups where group_name='" & Replace(editname.Text, "'", "''") & "'")
-        If drrr.Read Then
+        dr = dacc.selectsql("select * from item_groups where group_name='" & Replace(editname.Text, "'", "''") & "'")
+        If dr.Read Then
             If MsgBox("Modify Exisging Details" & editname.Text, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Message") = vbNo Then GoTo ext
             dacc.executenonquery("update item_groups set group_name=" & PrepareStr(editname.Text) & ", Classification=" & PrepareStr(txtclassification.Text) & ", under=" & PrepareStr(cmbunder.Text) & ", sales=" & PrepareStr(cmbsales.Text) & ", sales_ret=" & PrepareStr(cmbsales_ret.Text) & ", Purchase =" & PrepareStr(cmbpurchase.Text) & ", purchase_ret=" & PrepareStr(cmbpurchase_ret.Text) & ", stock_type= " & PrepareStr(cmbstock.Text) & ", show_expiredt= " & chkexpiredt.Checked & " where group_name='" & Replace(editname.Text, "'", "''") & "'")
         Else
@@ -49,8 +49,8 @@ Public Class frmItem_groups
         updatelst()
 ' Both No answers jump here, so the reader is still closed and the list is not reloaded.
 ext:
-        drrr.Close()
-        drrr = Nothing
+        dr.Close()
+        dr = Nothing
         dacc = Nothing
     End Sub
 

@@ -15,18 +15,18 @@ Public Class frmItem_unit
             Exit Sub
         End If
 
-        Dim trans As New accountcls
+        Dim acc As New accountcls
         ' The unit name is the lookup key: a matching row is updated, and any other name adds a
         ' new row while the old one stays.
-        Dim mydr As OleDbDataReader = trans.selectsql("select * from unit_type where type='" & sqltext(editType.Text) & "'")
+        Dim mydr As OleDbDataReader = acc.selectsql("select * from unit_type where type='" & sqltext(editType.Text) & "'")
         If mydr.Read() Then
-            trans.executenonquery("update unit_type set type='" & sqltext(editType.Text) & "',decimal_part=" & Val(editdecimal.Text) & " where type='" & sqltext(editType.Text) & "'")
+            acc.executenonquery("update unit_type set type='" & sqltext(editType.Text) & "',decimal_part=" & Val(editdecimal.Text) & " where type='" & sqltext(editType.Text) & "'")
         Else
-            trans.executenonquery("insert into unit_type (type,decimal_part) values ('" & sqltext(editType.Text) & "'," & Val(editdecimal.Text) & " )")
+            acc.executenonquery("insert into unit_type (type,decimal_part) values ('" & sqltext(editType.Text) & "'," & Val(editdecimal.Text) & " )")
         End If
         mydr.Close()
 
-        trans = Nothing
+        acc = Nothing
         updatelst()
     End Sub
 
@@ -46,37 +46,37 @@ Public Class frmItem_unit
     End Sub
 
     Private Sub lstview_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstview.DoubleClick
-        Dim trans As New accountcls
-        Dim mydr As OleDbDataReader = trans.selectsql("select * from unit_type where type='" & sqltext(CStr(lstview.SelectedItem)) & "'")
+        Dim acc As New accountcls
+        Dim mydr As OleDbDataReader = acc.selectsql("select * from unit_type where type='" & sqltext(CStr(lstview.SelectedItem)) & "'")
         If mydr.Read() Then
             editType.Text = mydr("type")
             editdecimal.Text = mydr("decimal_part")
         End If
         mydr.Close()
-        trans = Nothing
+        acc = Nothing
     End Sub
 
     Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.Click
         If MsgBox("Do you want to delete the Unit -" & editType.Text, MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Warning") = MsgBoxResult.No Then
             Exit Sub
         End If
-        Dim trans As New accountcls
-        trans.executenonquery("delete * from unit_type where type='" & sqltext(editType.Text) & "'")
-        trans = Nothing
+        Dim acc As New accountcls
+        acc.executenonquery("delete * from unit_type where type='" & sqltext(editType.Text) & "'")
+        acc = Nothing
         updatelst()
         ' Clears the fields after the delete so the deleted name is not left ready to be saved
         ' again.
         btnAdd_Click(sender, e)
     End Sub
     Private Sub updatelst()
-        Dim trans As New accountcls
-        Dim mydr As OleDbDataReader = trans.selectsql("select * from unit_type ")
+        Dim acc As New accountcls
+        Dim mydr As OleDbDataReader = acc.selectsql("select * from unit_type ")
         lstview.Items.Clear()
         Do While mydr.Read()
             lstview.Items.Add(mydr("type"))
         Loop
         mydr.Close()
-        trans = Nothing
+        acc = Nothing
         lstview.Refresh()
     End Sub
 

@@ -33,18 +33,18 @@ Public Class frmfinditem
         Application.DoEvents()
         flex_grd.Focus()
 
-        Dim i As Integer, total As Integer, tempWidth As Integer
+        Dim i As Integer, formWidth As Integer, formHeight As Integer
 
         flex_grd.AutoSizeCols(4)
-        Dim maxHeight As Integer = 25
+        Dim maxRows As Integer = 25
         i = flex_grd.Cols.Count
-        total = flex_grd.Cols(i - 1).Right + 3
+        formWidth = flex_grd.Cols(i - 1).Right + 3
         ' Sizes for 25 rows: with a default row height of 18, 25 * 18 + 30 = 480.
-        tempWidth = maxHeight * flex_grd.Rows.DefaultSize + 30
+        formHeight = maxRows * flex_grd.Rows.DefaultSize + 30
 
         ' Widens by a scroll bar when rows exceed 25, so it does not cover the last column.
-        If maxHeight < flex_grd.Rows.Count Then total += SystemInformation.VerticalScrollBarWidth
-        Me.ClientSize = New System.Drawing.Size(total, tempWidth)
+        If maxRows < flex_grd.Rows.Count Then formWidth += SystemInformation.VerticalScrollBarWidth
+        Me.ClientSize = New System.Drawing.Size(formWidth, formHeight)
         Me.StartPosition = FormStartPosition.CenterScreen
         MyBase.ShowDialog()
 

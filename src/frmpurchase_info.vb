@@ -569,16 +569,16 @@ Public Class frmpurchase_info
         ' In return mode only, a non-empty batch number prefills the row from the earlier purchase
         ' of that item and batch.
         If e.Col = 1 And btnpurchase_ret.Checked And Len(Trim(flexGrid(flexGrid.Row, 1))) > 0 Then
-            Dim blchno As String
+            Dim batch_no As String
             Dim i As Integer = 0
 
             Dim inv2 As New Inventorycls
             If Trim(flexGrid(flexGrid.Row, 1)) = "" Then
-                blchno = "Null"
+                batch_no = "Null"
             Else
-                blchno = Trim(flexGrid(flexGrid.Row, 1))
+                batch_no = Trim(flexGrid(flexGrid.Row, 1))
             End If
-            Dim dr As OleDb.OleDbDataReader = inv2.stpr_find_batchin_purchaseinvoice(blchno, Trim(flexGrid(flexGrid.Row, 0)))
+            Dim dr As OleDb.OleDbDataReader = inv2.stpr_find_batchin_purchaseinvoice(batch_no, Trim(flexGrid(flexGrid.Row, 0)))
             If dr.Read = True Then
                 If Not IsDBNull(dr.Item("batch_dt")) Then
                     If Format(dr.Item("batch_dt"), "dd-MM-yyyy") <> "30-12-1899" Then
@@ -598,7 +598,7 @@ Public Class frmpurchase_info
                 flexGrid(flexGrid.Row, 8) = flexGrid(flexGrid.Row, 9) * flexGrid(flexGrid.Row, 7) / 100
                 i = 1
             End If
-            blchno = Nothing
+            batch_no = Nothing
             If i = 0 Then
                 ' Defaults to No, which returns the selection to the item column.
                 If MsgBox("Batch No Not found in Purchase Ledger" & vbCr & "Do you want to Continue", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Message") = MsgBoxResult.No Then
