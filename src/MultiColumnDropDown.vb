@@ -8,7 +8,6 @@ Partial Friend Class MultiColumnDropDown
         InitializeComponent()
     End Sub
 
-#Region "new code"
     Private WithEvents _flex As C1.Win.C1FlexGrid.C1FlexGrid
     Private _row, _col As Integer
     Private _ctl As C1.Win.C1FlexGrid.C1FlexGrid
@@ -18,7 +17,7 @@ Partial Friend Class MultiColumnDropDown
         _col = col
         _flex = New C1.Win.C1FlexGrid.C1FlexGrid()
         BeginInit()
-        '// dock flex to drop-down
+        ' dock flex to drop-down
         _flex.Dock = DockStyle.Fill
         _flex.BorderStyle = C1.Win.C1FlexGrid.Util.BaseControls.BorderStyleEnum.FixedSingle
         _flex.SelectionMode = C1.Win.C1FlexGrid.SelectionModeEnum.Row
@@ -57,7 +56,7 @@ Partial Friend Class MultiColumnDropDown
 
         Dim current As String = grid.GetDataDisplay(row, col)
         Dim i As Integer
-        For i = 1 To _flex.Rows.Count - 1 And _flex.Row < 0
+        For i = 1 To _flex.Rows.Count - 1
             If (_flex.GetDataDisplay(i, 0)) = current Then
                 _flex.Row = i
             End If
@@ -100,15 +99,14 @@ Partial Friend Class MultiColumnDropDown
         _flex.EndInit()
     End Sub
 
-    '// whenever we deactivate, we close the drop-down
+    ' whenever we deactivate, we close the drop-down
     Private Sub _flex_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate, _flex.Click
         ' Deactivate is routed here too, so clicking away from the drop-down commits the
         ' highlighted entry rather than cancelling.
         Accept()
     End Sub
 
-    Private sel_row As Integer = 0
-    '// trap certain keys that close the drop-down
+    ' trap certain keys that close the drop-down
     Private Sub _flex_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles _flex.KeyDown
         Select Case e.KeyCode
             Case Keys.Down
@@ -138,7 +136,7 @@ Partial Friend Class MultiColumnDropDown
     End Sub
     Private Sub Accept()
         If _flex.Row > -1 Then
-            ' Field 0 is the name, field 1 the unit price, field 2 the quantity.
+            ' Field 0 is the batch number, field 1 the rate, field 2 the stock quantity.
             _ctl.SetData(_row, _col, _flex.GetData(_flex.Row, 0))
             _ctl.SetData(_row, "tprice", _flex.GetData(_flex.Row, 1))
             _ctl.SetData(_row, "qty", _flex.GetData(_flex.Row, 2))
@@ -148,5 +146,4 @@ Partial Friend Class MultiColumnDropDown
         End If
         Close()
     End Sub
-#End Region
 End Class

@@ -62,7 +62,7 @@ Friend Class MultiColumnDropDownlist
 		' highlight current cell contents
 		_flex.Row = -1
 		Dim current As String = grid.GetDataDisplay(row, col)
-		For r = 1 To _flex.Rows.Count - 1 And _flex.Row < 0
+		For r = 1 To _flex.Rows.Count - 1
 			If _flex.GetDataDisplay(r, 0) = current Then
 				_flex.Row = r
 			End If

@@ -2,7 +2,6 @@ Option Explicit On
 Public Class frmfinditem
     
     Protected dvitems As DataView
-    Dim _row As Integer, _col As Integer, _ctl As C1.Win.C1FlexGrid.C1FlexGrid
 
     Public Sub New()
         MyBase.New()
