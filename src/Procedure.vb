@@ -8,7 +8,7 @@ Module procedure
 #Region "Checkprocessalreadyrunning"
     Declare Function CreateMutexA Lib "Kernel32.dll" Alias "CreateMutexA" (ByVal lpsecurityattributes As Integer, ByVal binitialowner As Boolean, ByVal lpname As String) As Integer
     Declare Function GetLastError Lib "Kernel32.dll" Alias "GetLastError" () As Integer
-    Public Const error_allready_exists = 183
+    Public Const ERROR_ALREADY_EXISTS = 183
 
 #End Region
 
@@ -40,13 +40,13 @@ Module procedure
         Dim ainrtypeal As Integer = 0
         Dim a As Boolean = True
         CreateMutexA(ainrtypeal, a, "accounting.exe")
-        Return (GetLastError = error_allready_exists)
+        Return (GetLastError = ERROR_ALREADY_EXISTS)
     End Function
     Sub openform(ByVal open_form As Form)
-        Dim forum As Object() = frm_main.MdiChildren
-        If forum.Length > 0 Then
-            For i As Integer = 0 To forum.Length - 1
-                If forum(i).GetType.Name = DirectCast(open_form, Control).Name Then
+        Dim children As Form() = frm_main.MdiChildren
+        If children.Length > 0 Then
+            For i As Integer = 0 To children.Length - 1
+                If children(i).GetType.Name = DirectCast(open_form, Control).Name Then
                     forms(i).Activate()
                     CType(forms(i), Control).BringToFront()
                     Exit Sub
@@ -240,23 +240,23 @@ Module procedure
 
     End Function
     Function open_company_file() As Boolean
-        Dim a As New OpenFileDialog
+        Dim dlg As New OpenFileDialog
 
-        a.CheckFileExists = True
-        a.DefaultExt = "Cap"
-        a.Filter = "Cap files(*.cap)|*.cap|All files (*.*)|*.*"
-        a.InitialDirectory = Application.ExecutablePath
-        a.Multiselect = False
-        a.AddExtension = True
+        dlg.CheckFileExists = True
+        dlg.DefaultExt = "Cap"
+        dlg.Filter = "Cap files(*.cap)|*.cap|All files (*.*)|*.*"
+        dlg.InitialDirectory = Application.ExecutablePath
+        dlg.Multiselect = False
+        dlg.AddExtension = True
 
 
-        a.CheckPathExists = True
-        a.RestoreDirectory = True
-        a.ShowReadOnly = False
-        a.Title = "Select CAP file to Open"
+        dlg.CheckPathExists = True
+        dlg.RestoreDirectory = True
+        dlg.ShowReadOnly = False
+        dlg.Title = "Select CAP file to Open"
 
-        If a.ShowDialog() = DialogResult.OK Then
-            Return open_company(Trim(a.FileName))
+        If dlg.ShowDialog() = DialogResult.OK Then
+            Return open_company(Trim(dlg.FileName))
         Else
             Return False
         End If
@@ -573,26 +573,26 @@ Module procedure
         oldpath = capfile_location
         'get drive, path 
         '& file name for temporary database
-        Dim NewDbPath = Left(dbPath, InStrRev(dbPath, "\"))
+        Dim db_folder = Left(dbPath, InStrRev(dbPath, "\"))
         'if file is not currently open then compact
         If System.IO.File.Exists(dbPath) Then
             On Error GoTo CDB_Err
             'delete old temp file if it exists
-            System.IO.File.Delete(NewDbPath & "temp.mdb")
+            System.IO.File.Delete(db_folder & "temp.mdb")
             ' compact dB to new file - jro belongs to Jet 4.0
             Dim jro = CreateObject("JRO.JetEngine")
             jro.CompactDatabase( _
                     "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" _
                         & dbPath, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" _
-                        & NewDbPath & "temp.mdb")
-            capfile_location = NewDbPath & "temp.mdb"
+                        & db_folder & "temp.mdb")
+            capfile_location = db_folder & "temp.mdb"
             Dim tempact As New accountcls
             tempact.executenonquery("update Propertyes set lst_compac_date=" & Now.ToOADate)
             tempact = Nothing
             'overwrite original gl db with compacted gl db
-            System.IO.File.Copy(NewDbPath & "temp.mdb", dbPath, True)
+            System.IO.File.Copy(db_folder & "temp.mdb", dbPath, True)
             'delete temp gl db 
-            System.IO.File.Delete(NewDbPath & "temp.mdb")
+            System.IO.File.Delete(db_folder & "temp.mdb")
 
             capfile_location = oldpath
             jro = Nothing

@@ -67,8 +67,8 @@ End Sub
 ''' from 0 CR.
 ''' </summary>
 Public Sub getheadob(ByVal name As String, ByVal cbdate As Date, ByRef ob As Decimal, ByRef obtype As String)
-    Dim i_db_amount As Decimal
-    Dim i_cr_amount As Decimal
+    Dim credit_amt As Decimal
+    Dim debit_amt As Decimal
     Dim gname As String = ""
     Dim dtr As OleDbDataReader
     dtr = stpr_head_find_name(name)
@@ -83,31 +83,30 @@ Public Sub getheadob(ByVal name As String, ByVal cbdate As Date, ByRef ob As Dec
     End If
     dtr.Close()
     dtr = Nothing
-    i_db_amount = 0
-    i_cr_amount = 0
+    credit_amt = 0
+    debit_amt = 0
     ' When cbdate is on or before fyear no postings are added, and the stored opening balance is
     ' returned as it is.
     If (cbdate.AddDays(-1) >= fyear) Then
         dtr = stpr_getledger(fyear, cbdate.AddDays(-1), name, True)
         While dtr.Read()
-            ' The debit column goes into i_cr_amount and the credit column into i_db_amount.
             If IsDBNull(dtr.Item("debit")) = True Then
-                i_cr_amount = 0
+                debit_amt = 0
             Else
-                i_cr_amount = dtr.Item("debit")
+                debit_amt = dtr.Item("debit")
             End If
             If IsDBNull(dtr.Item("credit")) = True Then
-                i_db_amount = 0
+                credit_amt = 0
             Else
-                i_db_amount = dtr.Item("credit")
+                credit_amt = dtr.Item("credit")
             End If
             ' For non-cash heads the credit column is applied as credit. For Cash-in-hand heads
             ' the columns are applied the other way round. getledger's row loop uses the same
             ' orientation, so the opening row and the running rows agree.
             If gname = "Cash-in-hand" Then
-                Call cr_dr_calculate(i_cr_amount, i_db_amount, ob, obtype)
+                Call cr_dr_calculate(debit_amt, credit_amt, ob, obtype)
             Else
-                Call cr_dr_calculate(i_db_amount, i_cr_amount, ob, obtype)
+                Call cr_dr_calculate(credit_amt, debit_amt, ob, obtype)
             End If
         End While
         dtr.Close()
@@ -438,7 +437,7 @@ End Function
 ''' day and opens the next one with that balance.
 ''' </summary>
 Public Function getcashbook(ByVal type As String, ByVal dtb As Date, ByVal dte As Date, ByVal dst As taskschema) As taskschema
-    Dim i As Integer = 0
+    Dim day_open As Integer = 0
     Dim dtr As OleDbDataReader
     Dim ob As Decimal = 0
     Dim obtyp As String = "DB"
@@ -447,7 +446,7 @@ Public Function getcashbook(ByVal type As String, ByVal dtb As Date, ByVal dte A
     ' Whatever side getheadob returned, the running balance continues from the CR side.
     obtyp = "CR"
     Dim drdst As Data.DataRow
-    ' Starting one day before dtb makes the first listed row always open a new day. i is 0 until
+    ' Starting one day before dtb makes the first listed row always open a new day. day_open is 0 until
     ' the first opening row and 1 while a day is open.
     Dim dt1 As Date = dtb.AddDays(-1)
 
@@ -458,7 +457,7 @@ Public Function getcashbook(ByVal type As String, ByVal dtb As Date, ByVal dte A
             If dtr.Item("date_time") <> dt1 Then
                 ' A day is still open, so it is closed under the previous date before the new one
                 ' opens.
-                If i = 1 Then
+                If day_open = 1 Then
                     drdst = dst.cashbook.NewcashbookRow
                     CType(drdst, taskschema.cashbookRow).Head = ""
                     CType(drdst, taskschema.cashbookRow).Particular = "Closing Balance"
@@ -467,9 +466,9 @@ Public Function getcashbook(ByVal type As String, ByVal dtb As Date, ByVal dte A
                     CType(drdst, taskschema.cashbookRow).Credit = 0
                     CType(drdst, taskschema.cashbookRow).ob = True
                     dst.cashbook.AddcashbookRow(drdst)
-                    i = 0
+                    day_open = 0
                 End If
-                If i = 0 Then
+                If day_open = 0 Then
                     drdst = dst.cashbook.NewcashbookRow
                     CType(drdst, taskschema.cashbookRow)._Date = dtr.Item("date_time")
                     ' The opening row's Head carries the date as text.
@@ -479,7 +478,7 @@ Public Function getcashbook(ByVal type As String, ByVal dtb As Date, ByVal dte A
                     CType(drdst, taskschema.cashbookRow).Credit = ob
                     CType(drdst, taskschema.cashbookRow).ob = True
                     dst.cashbook.AddcashbookRow(drdst)
-                    i = 1
+                    day_open = 1
                 End If
                 dt1 = dtr.Item("date_time")
             End If
@@ -1137,7 +1136,7 @@ End Function
 Public Sub groups_ledger(ByVal gpname As String, ByRef dst As taskschema)
     Dim ItemList() As Object
     Dim i1 As Integer
-    Dim gStr As Object
+    Dim j As Integer
     Dim Gname() As Object
 
     ItemList = group_items(gpname)
@@ -1153,9 +1152,9 @@ Public Sub groups_ledger(ByVal gpname As String, ByRef dst As taskschema)
 
     '************** child node group ***********************
     Gname = group_child(gpname)
-    For gStr = 0 To Gname.Length - 1
-        If Len(Trim(Gname(gStr))) > 0 Then
-            groups_ledger(Gname(gStr), dst)
+    For j = 0 To Gname.Length - 1
+        If Len(Trim(Gname(j))) > 0 Then
+            groups_ledger(Gname(j), dst)
         End If
     Next
 End Sub

@@ -100,24 +100,24 @@ Public Class frmmain
         ' Buttons are told apart by caption, so renaming a toolbar button's Text stops its action
         ' here.
         If e.Button.Text = "Back" Or e.Button.Text = "Forward" Then
-            Dim morForm() As Form = Me.MdiChildren
+            Dim children() As Form = Me.MdiChildren
             ' Back and Forward only act when at least two child windows are open.
-            If (morForm.Length - 1) > 0 Then
+            If (children.Length - 1) > 0 Then
                 If e.Button.Text = "Forward" Then
                     ' Forward stops at the last child; pressing it there reopens that same window.
-                    If navigateform >= 0 And navigateform < (morForm.Length - 1) Then
+                    If navigateform >= 0 And navigateform < (children.Length - 1) Then
                         navigateform += 1
                     End If
-                    procedure.openform(morForm(navigateform))
+                    procedure.openform(children(navigateform))
                 End If
                 If e.Button.Text = "Back" Then
                     ' While toolbar button 1 is disabled, Back first opens the second-to-last
                     ' child before stepping.
-                    If ToolBar.Buttons(1).Enabled = False Then procedure.openform(morForm(morForm.Length - 2))
-                    If morForm.Length <> 0 And navigateform > 0 Then
+                    If ToolBar.Buttons(1).Enabled = False Then procedure.openform(children(children.Length - 2))
+                    If children.Length <> 0 And navigateform > 0 Then
                         navigateform -= 1
                     End If
-                    procedure.openform(morForm(navigateform))
+                    procedure.openform(children(navigateform))
                     ' Any Back step re-enables toolbar button 1.
                     ToolBar.Buttons(1).Enabled = True
 

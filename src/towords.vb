@@ -40,14 +40,12 @@ Public Class towords
         ThreeDigitToWord = LTrim(strNum1)
     End Function
 
-    Private Function TwoDigitToWord(ByVal intNum2 As Short) As String
+    Private Function TwoDigitToWord(ByVal intNum As Short) As String
 
-        Dim intNum As Short
         Dim strNum1 As String
         Dim intDivider, intNextDigit As Short
 
         strNum1 = ""
-        intNum = intNum2
         If intNum > 19 Then
             While intNum > 0
                 ' Power of ten matching the digit count, e.g. 45 gives 10, then 5 gives 1.
@@ -152,55 +150,55 @@ Public Class towords
     ''' Seventy Eight and Paise Fifty Only".
     ''' </summary>
     Public Shadows Function a(ByVal varNum) As String
-        Dim intNum1, intNum2 As Short
+        Dim digits, dot_pos As Short
         Dim strNum, strNum1, strNum2 As String
 
         ' Rounding first means at most two paise digits follow the decimal point.
         varNum = Math.Round(varNum, 2)
         strNum = Int(varNum)
-        intNum1 = Len(strNum)
+        digits = Len(strNum)
         strNum1 = ""
 
         ' Each pass consumes the leading crore, lakh or thousand group; Int strips zeros left
         ' behind, so "0500000" continues as a six-digit lakh amount.
-        While intNum1 > 0
-            intNum1 = Len(strNum)
-            Select Case intNum1
+        While digits > 0
+            digits = Len(strNum)
+            Select Case digits
                 Case 10
                     strNum2 = Mid(strNum, 1, 3)
                     strNum1 = strNum1 & " " & ThreeDigitToWord(strNum2)
                     strNum1 = strNum1 & " " & Word(10000000)
-                    strNum = Mid(strNum, 4, intNum1)
+                    strNum = Mid(strNum, 4, digits)
                 Case 9
                     strNum2 = Mid(strNum, 1, 2)
                     strNum1 = strNum1 & " " & TwoDigitToWord(strNum2)
                     strNum1 = strNum1 & " " & Word(10000000)
-                    strNum = Mid(strNum, 3, intNum1)
+                    strNum = Mid(strNum, 3, digits)
                 Case 8
                     strNum2 = Mid(strNum, 1, 1)
                     strNum1 = strNum1 & " " & Word(CInt(strNum2))
                     strNum1 = strNum1 & " " & Word(10000000)
-                    strNum = Mid(strNum, 2, intNum1)
+                    strNum = Mid(strNum, 2, digits)
                 Case 7
                     strNum2 = Mid(strNum, 1, 2)
                     strNum1 = strNum1 & " " & TwoDigitToWord(strNum2)
                     strNum1 = strNum1 & " " & Word(100000)
-                    strNum = Mid(strNum, 3, intNum1)
+                    strNum = Mid(strNum, 3, digits)
                 Case 6
                     strNum2 = Mid(strNum, 1, 1)
                     strNum1 = strNum1 & " " & Word(CInt(strNum2))
                     strNum1 = strNum1 & " " & Word(100000)
-                    strNum = Mid(strNum, 2, intNum1)
+                    strNum = Mid(strNum, 2, digits)
                 Case 5
                     strNum2 = Mid(strNum, 1, 2)
                     strNum1 = strNum1 & " " & TwoDigitToWord(strNum2)
                     strNum1 = strNum1 & " " & Word(1000)
-                    strNum = Mid(strNum, 3, intNum1)
+                    strNum = Mid(strNum, 3, digits)
                 Case 4
                     strNum2 = Mid(strNum, 1, 1)
                     strNum1 = strNum1 & " " & Word(CInt(strNum2))
                     strNum1 = strNum1 & " " & Word(1000)
-                    strNum = Mid(strNum, 2, intNum1)
+                    strNum = Mid(strNum, 2, digits)
                 Case 3
                     strNum1 = strNum1 & " " & ThreeDigitToWord(strNum)
                     strNum = "0"
@@ -216,16 +214,16 @@ Public Class towords
                     Exit Function
             End Select
             If Int(strNum) = 0 Then
-                intNum1 = 0
+                digits = 0
             End If
             strNum = Int(strNum)
         End While
 
         ' Only "." is searched for, so the amount's string form must use it as decimal separator.
         ' A whole amount written with zero decimals (a Decimal such as 250.00) has no paise.
-        intNum2 = InStr(1, varNum, ".", vbBinaryCompare)
-        If intNum2 > 0 And varNum <> Int(varNum) Then
-            strNum = Mid(varNum, intNum2 + 1, intNum2 + 2)
+        dot_pos = InStr(1, varNum, ".", vbBinaryCompare)
+        If dot_pos > 0 And varNum <> Int(varNum) Then
+            strNum = Mid(varNum, dot_pos + 1, dot_pos + 2)
             ' A single decimal digit means tenths: .5 is fifty paise.
             If Len(strNum) = 1 Then
                 strNum = strNum & "0"
