@@ -37,18 +37,16 @@ Module procedure
         frm_main.ShowDialog()
     End Sub
     Function isprocessalreadyrunning() As Boolean
-        Dim ainrtypeal As Integer = 0
-        Dim a As Boolean = True
-        CreateMutexA(ainrtypeal, a, "accounting.exe")
+        CreateMutexA(0, True, "accounting.exe")
         Return (GetLastError = ERROR_ALREADY_EXISTS)
     End Function
     Sub openform(ByVal open_form As Form)
         Dim children As Form() = frm_main.MdiChildren
         If children.Length > 0 Then
             For i As Integer = 0 To children.Length - 1
-                If children(i).GetType.Name = DirectCast(open_form, Control).Name Then
+                If children(i).GetType.Name = open_form.Name Then
                     forms(i).Activate()
-                    CType(forms(i), Control).BringToFront()
+                    forms(i).BringToFront()
                     Exit Sub
                 End If
             Next
@@ -56,13 +54,13 @@ Module procedure
         forms(forms.Length - 1) = open_form
         forms(forms.Length - 1).MaximizeBox = False
         forms(forms.Length - 1).MinimizeBox = False
-        CType(forms(forms.Length - 1), Control).Text = ""
+        forms(forms.Length - 1).Text = ""
         forms(forms.Length - 1).FormBorderStyle = Windows.Forms.FormBorderStyle.None
         forms(forms.Length - 1).ControlBox = False
         forms(forms.Length - 1).MdiParent = frm_main
         AddHandler forms(forms.Length - 1).FormClosing, AddressOf keep_child_open
         forms(forms.Length - 1).Size = getmainformsize()
-        CType(forms(forms.Length - 1), Control).Show()
+        forms(forms.Length - 1).Show()
         If forms.Length > 1 Then
             frm_main.ToolBar.Buttons.Item(0).Enabled = True
         End If
@@ -106,8 +104,6 @@ Module procedure
             MsgBox("Unrecognized File Format " & company, MsgBoxStyle.Critical, "Company Not Opened")
             dbreader.Close()
             capfile_location = temparypath
-            Dim act2 As New accountcls
-            act2 = Nothing
             Return False
         End If
         If Not IsDBNull(dbreader("name")) Then comp_name = Trim(dbreader("name"))
@@ -203,9 +199,9 @@ Module procedure
         set_statusbar_logingdate()
         If file_is_readonly(capfile_location) = True Then
             MsgBox("Company File Opened as Readonly", MsgBoxStyle.Critical, "Opened as Readonly")
-            CType(frm_main, Control).Text = "Value+ " & capfile_location & " Readonly"
+            frm_main.Text = "Value+ " & capfile_location & " Readonly"
         Else
-            CType(frm_main, Control).Text = "Value+ " & capfile_location
+            frm_main.Text = "Value+ " & capfile_location
         End If
         act = Nothing
         Application.DoEvents()
@@ -228,7 +224,7 @@ Module procedure
         Return True
     End Function
     Sub set_statusbar_logingdate()
-        frm_main.StatusBar.Panels.Item(1).Text = "Login Date " & Format(login_date, "short date").ToString
+        frm_main.StatusBar.Panels.Item(1).Text = "Login Date " & Format(login_date, "short date")
     End Sub
     Function setdtperiod(ByVal dtpick As DateTimePicker)
         Dim last_date_fy As DateTime
@@ -312,8 +308,7 @@ Module procedure
             e.Handled = True
         End If
         If e.KeyChar = ChrW(Keys.Enter) And focusnext = True Then
-            Dim con As New System.Windows.Forms.Control
-            con = frms.GetNextControl(cntrl, True)
+            Dim con As Control = frms.GetNextControl(cntrl, True)
             While con IsNot Nothing AndAlso con.GetType.ToString = "System.Windows.Forms.Label"
                 con = frms.GetNextControl(con, True)
             End While
@@ -378,10 +373,10 @@ Module procedure
             cur_text = UCase(txt.Text.Chars(0))
             For i = 1 To txt.Text.Length - 1
                 If nchar = True Then
-                    cur_text = cur_text & CType(UCase(txt.Text.Chars(i)), String)
+                    cur_text = cur_text & UCase(txt.Text.Chars(i))
                     nchar = False
                 Else
-                    cur_text = cur_text & CType(LCase(txt.Text.Chars(i)), String)
+                    cur_text = cur_text & LCase(txt.Text.Chars(i))
                 End If
                 If txt.Text.Chars(i) = " " Or txt.Text.Chars(i) = "." Then nchar = True
             Next

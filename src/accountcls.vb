@@ -445,7 +445,7 @@ Public Function getcashbook(ByVal type As String, ByVal dtb As Date, ByVal dte A
     getheadob("CASH", dtb, ob, obtyp)
     ' Whatever side getheadob returned, the running balance continues from the CR side.
     obtyp = "CR"
-    Dim drdst As Data.DataRow
+    Dim drdst As taskschema.cashbookRow
     ' Starting one day before dtb makes the first listed row always open a new day. day_open is 0 until
     ' the first opening row and 1 while a day is open.
     Dim dt1 As Date = dtb.AddDays(-1)
@@ -459,40 +459,40 @@ Public Function getcashbook(ByVal type As String, ByVal dtb As Date, ByVal dte A
                 ' opens.
                 If day_open = 1 Then
                     drdst = dst.cashbook.NewcashbookRow
-                    CType(drdst, taskschema.cashbookRow).Head = ""
-                    CType(drdst, taskschema.cashbookRow).Particular = "Closing Balance"
-                    CType(drdst, taskschema.cashbookRow)._Date = dt1
-                    CType(drdst, taskschema.cashbookRow).Debit = ob
-                    CType(drdst, taskschema.cashbookRow).Credit = 0
-                    CType(drdst, taskschema.cashbookRow).ob = True
+                    drdst.Head = ""
+                    drdst.Particular = "Closing Balance"
+                    drdst._Date = dt1
+                    drdst.Debit = ob
+                    drdst.Credit = 0
+                    drdst.ob = True
                     dst.cashbook.AddcashbookRow(drdst)
                     day_open = 0
                 End If
                 If day_open = 0 Then
                     drdst = dst.cashbook.NewcashbookRow
-                    CType(drdst, taskschema.cashbookRow)._Date = dtr.Item("date_time")
+                    drdst._Date = dtr.Item("date_time")
                     ' The opening row's Head carries the date as text.
-                    CType(drdst, taskschema.cashbookRow).Head = CStr(CDate(dtr.Item("date_time")))
-                    CType(drdst, taskschema.cashbookRow).Particular = "Opening Balance"
-                    CType(drdst, taskschema.cashbookRow).Debit = 0
-                    CType(drdst, taskschema.cashbookRow).Credit = ob
-                    CType(drdst, taskschema.cashbookRow).ob = True
+                    drdst.Head = CStr(CDate(dtr.Item("date_time")))
+                    drdst.Particular = "Opening Balance"
+                    drdst.Debit = 0
+                    drdst.Credit = ob
+                    drdst.ob = True
                     dst.cashbook.AddcashbookRow(drdst)
                     day_open = 1
                 End If
                 dt1 = dtr.Item("date_time")
             End If
             drdst = dst.cashbook.NewcashbookRow
-            CType(drdst, taskschema.cashbookRow)._Date = dtr.Item("date_time")
-            CType(drdst, taskschema.cashbookRow).Head = dtr.Item("head")
+            drdst._Date = dtr.Item("date_time")
+            drdst.Head = dtr.Item("head")
             If IsDBNull(dtr.Item("particular")) = False Then
-                CType(drdst, taskschema.cashbookRow).Particular = dtr.Item("particular")
+                drdst.Particular = dtr.Item("particular")
             Else
-                CType(drdst, taskschema.cashbookRow).Particular = ""
+                drdst.Particular = ""
             End If
-            CType(drdst, taskschema.cashbookRow).Credit = dtr.Item("credit")
-            CType(drdst, taskschema.cashbookRow).Debit = dtr.Item("debit")
-            CType(drdst, taskschema.cashbookRow).type = dtr.Item("type")
+            drdst.Credit = dtr.Item("credit")
+            drdst.Debit = dtr.Item("debit")
+            drdst.type = dtr.Item("type")
             dst.cashbook.AddcashbookRow(drdst)
             If dtr.Item("type") = "C" Then
                 cr_dr_calculate(dtr.Item("credit"), dtr.Item("debit"), ob, obtyp)
@@ -502,12 +502,12 @@ Public Function getcashbook(ByVal type As String, ByVal dtb As Date, ByVal dte A
     ' This row is always added, even when no rows were read. In that case it is dated dtb - 1 and
     ' holds the opening balance.
     drdst = dst.cashbook.NewcashbookRow
-    CType(drdst, taskschema.cashbookRow).Head = ""
-    CType(drdst, taskschema.cashbookRow).Particular = "Closing Balance"
-    CType(drdst, taskschema.cashbookRow)._Date = dt1
-    CType(drdst, taskschema.cashbookRow).Debit = ob
-    CType(drdst, taskschema.cashbookRow).Credit = 0
-    CType(drdst, taskschema.cashbookRow).ob = True
+    drdst.Head = ""
+    drdst.Particular = "Closing Balance"
+    drdst._Date = dt1
+    drdst.Debit = ob
+    drdst.Credit = 0
+    drdst.ob = True
     dst.cashbook.AddcashbookRow(drdst)
     dtr.Close()
     dtr = Nothing
@@ -925,12 +925,12 @@ Public Function profit_loss(ByVal dt As Date, ByVal dst As taskschema) As tasksc
     ' shorter side is padded with blanks until the longer one runs out.
     While dtt1.Rows.Count > i Or dtt2.Rows.Count > i
         drdst2 = dst.profit_loss.Newprofit_lossRow
-        CType(drdst2, taskschema.profit_lossRow).eamount = 0
-        CType(drdst2, taskschema.profit_lossRow).iamount = 0
-        CType(drdst2, taskschema.profit_lossRow).expence = ""
-        CType(drdst2, taskschema.profit_lossRow).Income = ""
-        CType(drdst2, taskschema.profit_lossRow).ichild = ""
-        CType(drdst2, taskschema.profit_lossRow).echild = ""
+        drdst2.eamount = 0
+        drdst2.iamount = 0
+        drdst2.expence = ""
+        drdst2.Income = ""
+        drdst2.ichild = ""
+        drdst2.echild = ""
         If dtt1.Rows.Count > i Then
             drdst2.expence = dtt1.Rows(i).Item("Head")
             drdst2.eamount = dtt1.Rows(i).Item("amount")
@@ -1233,12 +1233,12 @@ Public Function Balance_sheet(ByVal dt As Date, ByVal dst As taskschema) As task
     ' Uses the same side-by-side pairing as profit_loss.
     While dtt1.Rows.Count > i Or dtt2.Rows.Count > i
         drdst2 = dst.Balance_sheet.NewBalance_sheetRow
-        CType(drdst2, taskschema.Balance_sheetRow).eamount = 0
-        CType(drdst2, taskschema.Balance_sheetRow).iamount = 0
-        CType(drdst2, taskschema.Balance_sheetRow).expence = ""
-        CType(drdst2, taskschema.Balance_sheetRow).Income = ""
-        CType(drdst2, taskschema.Balance_sheetRow).ichild = ""
-        CType(drdst2, taskschema.Balance_sheetRow).echild = ""
+        drdst2.eamount = 0
+        drdst2.iamount = 0
+        drdst2.expence = ""
+        drdst2.Income = ""
+        drdst2.ichild = ""
+        drdst2.echild = ""
         If dtt1.Rows.Count > i Then
             drdst2.expence = dtt1.Rows(i).Item("Head")
             drdst2.eamount = dtt1.Rows(i).Item("amount")
@@ -1266,12 +1266,12 @@ Public Function Balance_sheet(ByVal dt As Date, ByVal dst As taskschema) As task
     End If
     d.Close()
     drdst2 = dst.Balance_sheet.NewBalance_sheetRow
-    CType(drdst2, taskschema.Balance_sheetRow).eamount = 0
-    CType(drdst2, taskschema.Balance_sheetRow).iamount = 0
-    CType(drdst2, taskschema.Balance_sheetRow).expence = ""
-    CType(drdst2, taskschema.Balance_sheetRow).Income = ""
-    CType(drdst2, taskschema.Balance_sheetRow).ichild = ""
-    CType(drdst2, taskschema.Balance_sheetRow).echild = ""
+    drdst2.eamount = 0
+    drdst2.iamount = 0
+    drdst2.expence = ""
+    drdst2.Income = ""
+    drdst2.ichild = ""
+    drdst2.echild = ""
     ' A profit, or zero, goes on the left. A loss goes on the right as its absolute value. This
     ' row is always added.
     If pandl >= 0 Then
@@ -1287,12 +1287,12 @@ Public Function Balance_sheet(ByVal dt As Date, ByVal dst As taskschema) As task
 
     If cap_ob <> 0 Then
         drdst2 = dst.Balance_sheet.NewBalance_sheetRow
-        CType(drdst2, taskschema.Balance_sheetRow).eamount = 0
-        CType(drdst2, taskschema.Balance_sheetRow).iamount = 0
-        CType(drdst2, taskschema.Balance_sheetRow).expence = ""
-        CType(drdst2, taskschema.Balance_sheetRow).Income = ""
-        CType(drdst2, taskschema.Balance_sheetRow).ichild = ""
-        CType(drdst2, taskschema.Balance_sheetRow).echild = ""
+        drdst2.eamount = 0
+        drdst2.iamount = 0
+        drdst2.expence = ""
+        drdst2.Income = ""
+        drdst2.ichild = ""
+        drdst2.echild = ""
         ' Positive capital sits on the left, and negative capital on the right as its absolute
         ' value.
         If cap_ob >= 0 Then
@@ -1309,12 +1309,12 @@ Public Function Balance_sheet(ByVal dt As Date, ByVal dst As taskschema) As task
 
     If stock_cb > 0 Then
         drdst2 = dst.Balance_sheet.NewBalance_sheetRow
-        CType(drdst2, taskschema.Balance_sheetRow).eamount = 0
-        CType(drdst2, taskschema.Balance_sheetRow).iamount = 0
-        CType(drdst2, taskschema.Balance_sheetRow).expence = ""
-        CType(drdst2, taskschema.Balance_sheetRow).Income = ""
-        CType(drdst2, taskschema.Balance_sheetRow).ichild = ""
-        CType(drdst2, taskschema.Balance_sheetRow).echild = ""
+        drdst2.eamount = 0
+        drdst2.iamount = 0
+        drdst2.expence = ""
+        drdst2.Income = ""
+        drdst2.ichild = ""
+        drdst2.echild = ""
         If stock_cb > 0 Then
             drdst2.Income = "Stock Value c/d"
             drdst2.iamount = Math.Abs(stock_cb)

@@ -39,8 +39,7 @@ Public Class DBhandle
             objda.Fill(ds, TABLE)
             mycon.Close()
             fillds = ds
-        Catch wbe As OleDbException
-            Dim ex As OleDbException = wbe
+        Catch ex As OleDbException
             ' Only an OleDbException is turned into a Nothing result; callers must test for
             ' Nothing, and any other exception reaches the caller.
             fillds = Nothing

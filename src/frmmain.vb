@@ -62,11 +62,10 @@ Public Class frmmain
 
 
     Private Sub frmmain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim retos As Boolean = True
         ' Cleared first so that only a path read from the settings table and still present on disk
         ' is reopened.
         procedure.capfile_location = ""
-        If System.IO.File.Exists(Application.StartupPath & "\" & "config.ini") = retos Then
+        If System.IO.File.Exists(Application.StartupPath & "\" & "config.ini") Then
             Dim db As New DBhandle(procedure.configstring)
 
             Dim rec As OleDb.OleDbDataReader = db.selectsql("select * from settings")
