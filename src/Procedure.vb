@@ -301,10 +301,10 @@ Module procedure
         End If
     End Function
     Sub control_handle(ByVal cntrl As System.Windows.Forms.Control, ByVal frms As Form, ByVal e As System.Windows.Forms.KeyPressEventArgs, Optional ByVal mask As String = "N", Optional ByVal focusnext As Boolean = True)
-        If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> "." And Asc(e.KeyChar) <> 8 And mask = "N" Then
+        If (e.KeyChar < "0" Or e.KeyChar > "9") And e.KeyChar <> "." And e.KeyChar <> ControlChars.Back And mask = "N" Then
             e.Handled = True
         End If
-        If (Asc(e.KeyChar) < Asc("A") Or Asc(e.KeyChar) > Asc("z") Or Asc(e.KeyChar) > Asc("Z") And Asc(e.KeyChar) < Asc("a")) And Asc(e.KeyChar) <> 8 And mask = "C" Then
+        If (Asc(e.KeyChar) < Asc("A") Or Asc(e.KeyChar) > Asc("z") Or Asc(e.KeyChar) > Asc("Z") And Asc(e.KeyChar) < Asc("a")) And e.KeyChar <> ControlChars.Back And mask = "C" Then
             e.Handled = True
         End If
         If e.KeyChar = ChrW(Keys.Enter) And focusnext = True Then
@@ -326,9 +326,9 @@ Module procedure
         End If
         If cbo.Text = "" Then Exit Sub
         Dim found, done As Boolean
-        If e.KeyCode = 8 Then cbo.Text = Mid(cbo.Text, 1, Len(cbo.Text) - 1)
-        ' The arrow and paging keys, and Shift, Ctrl and Alt (16-18), which would complete the text again.
-        If e.KeyCode = 37 Or e.KeyCode = 39 Or e.KeyCode = 38 Or e.KeyCode = 40 Or e.KeyCode = 33 Or e.KeyCode = 34 Or e.KeyCode = 36 Or e.KeyCode = 35 Or e.KeyCode = 16 Or e.KeyCode = 17 Or e.KeyCode = 18 Then Exit Sub
+        If e.KeyCode = Keys.Back Then cbo.Text = Mid(cbo.Text, 1, Len(cbo.Text) - 1)
+        ' The arrow and paging keys, and Shift, Ctrl and Alt, which would complete the text again.
+        If e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right Or e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.PageUp Or e.KeyCode = Keys.PageDown Or e.KeyCode = Keys.Home Or e.KeyCode = Keys.End Or e.KeyCode = Keys.ShiftKey Or e.KeyCode = Keys.ControlKey Or e.KeyCode = Keys.Menu Then Exit Sub
         found = False
         Dim m_strFind, strComplete As String
         Dim index As Integer
@@ -364,7 +364,7 @@ Module procedure
 
     Sub editmask(ByVal txt As TextBox, ByVal e As System.Windows.Forms.KeyEventArgs, Optional ByVal mask As String = "Propertext")
         If txt.Text = "" Then Exit Sub
-        If e.KeyCode = 37 Or e.KeyCode = 39 Or e.KeyCode = 38 Or e.KeyCode = 40 Or e.KeyCode = 33 Or e.KeyCode = 34 Or e.KeyCode = 36 Or e.KeyCode = 35 Then Exit Sub
+        If e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right Or e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.PageUp Or e.KeyCode = Keys.PageDown Or e.KeyCode = Keys.Home Or e.KeyCode = Keys.End Then Exit Sub
         If mask = "Propertext" Then
             Dim i, j As Integer
             Dim nchar As Boolean = False

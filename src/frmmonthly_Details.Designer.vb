@@ -76,7 +76,7 @@ Partial Class frmmonthly_Details
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right, System.Windows.Forms.AnchorStyles)
         Me.flexgrid.AutoGenerateColumns = False
-        Me.flexgrid.BorderStyle = CType(4, C1.Win.C1FlexGrid.Util.BaseControls.BorderStyleEnum)
+        Me.flexgrid.BorderStyle = C1.Win.C1FlexGrid.Util.BaseControls.BorderStyleEnum.XpThemes
         Me.flexgrid.ColumnInfo = "5,0,0,0,0,85,Columns:0{Width:200;Caption:""Month"";}" & Global.Microsoft.VisualBasic.ChrW(9) & "1{Width:115;Caption:""Debit"";DataType:System.Decimal;Format:" & _
             """#############.##"";TextAlign:RightCenter;TextAlignFixed:RightCenter;}" & Global.Microsoft.VisualBasic.ChrW(9) & "2{Width:115" & _
             ";Caption:""Credit"";DataType:System.Decimal;Format:""#############.##"";TextAlign:Rig" & _

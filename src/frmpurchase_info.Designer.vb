@@ -325,13 +325,13 @@ Partial Class frmpurchase_info
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.flexGrid.AutoGenerateColumns = False
-        Me.flexGrid.BorderStyle = CType(4, C1.Win.C1FlexGrid.Util.BaseControls.BorderStyleEnum)
+        Me.flexGrid.BorderStyle = C1.Win.C1FlexGrid.Util.BaseControls.BorderStyleEnum.XpThemes
         Me.flexGrid.ColumnInfo = "10,0,0,0,0,85,Columns:0{Width:182;Caption:""Item Name"";}" & vbTab & "1{Width:81;Caption:""Batch No"";DataType:System.String;TextAlign:LeftCenter;TextAlignFixed:RightCenter;}" & vbTab & "2{Width:63;Caption:""Expire Dt"";DataType:System.DateTime;Format:""d"";EditMask:""##-##-####"";TextAlign:LeftCenter;}" & vbTab & "3{Width:47;Caption:""MRP"";DataType:System.Decimal;Format:""##########.##"";TextAlign:RightCenter;}" & vbTab & "4{Width:48;Caption:""T Price"";DataType:System.Decimal;Format:""##########.##"";TextAlign:RightCenter;}" & vbTab & "5{Width:50;Caption:""Quantity"";DataType:System.Decimal;Format:""##########.##"";TextAlign:RightCenter;}" & vbTab & "6{Width:47;Caption:""LC"";DataType:System.Decimal;Format:""##########.##"";TextAlign:LeftCenter;}" & vbTab & "7{Width:34;Caption:""Vat%"";AllowEditing:False;DataType:System.Decimal;Format:""###.##"";TextAlign:RightCenter;}" & vbTab & "8{Width:37;Caption:""VAT"";AllowEditing:False;DataType:System.Decimal;Format:""##########.##"";TextAlign:RightCenter;}" & vbTab & "9{Width:61;Caption:""Amount"";AllowEditing:False;DataType:System.Decimal;Format:""##########.##"";TextAlign:RightCenter;}" & vbTab
         Me.flexGrid.ContextMenu = Me.ContextMenu1
         Me.flexGrid.ExtendLastCol = True
-        Me.flexGrid.FocusRect = CType(2, C1.Win.C1FlexGrid.FocusRectEnum)
-        Me.flexGrid.KeyActionEnter = CType(3, C1.Win.C1FlexGrid.KeyActionEnum)
-        Me.flexGrid.KeyActionTab = CType(3, C1.Win.C1FlexGrid.KeyActionEnum)
+        Me.flexGrid.FocusRect = C1.Win.C1FlexGrid.FocusRectEnum.Heavy
+        Me.flexGrid.KeyActionEnter = C1.Win.C1FlexGrid.KeyActionEnum.MoveAcrossOut
+        Me.flexGrid.KeyActionTab = C1.Win.C1FlexGrid.KeyActionEnum.MoveAcrossOut
         Me.flexGrid.Location = New System.Drawing.Point(0, 96)
         Me.flexGrid.Name = "flexGrid"
         Me.flexGrid.Rows.Count = 1

@@ -347,8 +347,8 @@ Partial Class frmsales_info
         Me.flexGrid.ColumnInfo = "9,0,0,0,0,85,Columns:0{Width:177;Caption:""Item Name"";}" & vbTab & "1{Width:81;Caption:""Batch No"";DataType:System.String;TextAlign:LeftCenter;TextAlignFixed:RightCenter;}" & vbTab & "2{Width:50;Caption:""MRP"";DataType:System.Decimal;Format:""##########.##"";TextAlign:RightCenter;}" & vbTab & "3{Width:55;Caption:""Rate"";Name:""tprice"";DataType:System.Decimal;Format:""##########.##"";TextAlign:RightCenter;}" & vbTab & "4{Width:55;Caption:""Quantity"";Name:""qty"";DataType:System.Decimal;Format:""##########.##"";TextAlign:RightCenter;}" & vbTab & "5{Width:55;Caption:""Discount"";DataType:System.Decimal;Format:""##########.##"";TextAlign:RightCenter;}" & vbTab & "6{Width:34;Caption:""Vat%"";AllowEditing:False;DataType:System.Decimal;Format:""###.##"";TextAlign:RightCenter;}" & vbTab & "7{Width:45;Caption:""VAT"";AllowEditing:False;DataType:System.Decimal;Format:""##########.##"";TextAlign:RightCenter;}" & vbTab & "8{Width:61;Caption:""Amount"";AllowEditing:False;DataType:System.Decimal;Format:""##########.##"";TextAlign:RightCenter;}" & vbTab
         Me.flexGrid.ContextMenu = Me.ContextMenu1
         Me.flexGrid.ExtendLastCol = True
-        Me.flexGrid.KeyActionEnter = CType(3, C1.Win.C1FlexGrid.KeyActionEnum)
-        Me.flexGrid.KeyActionTab = CType(3, C1.Win.C1FlexGrid.KeyActionEnum)
+        Me.flexGrid.KeyActionEnter = C1.Win.C1FlexGrid.KeyActionEnum.MoveAcrossOut
+        Me.flexGrid.KeyActionTab = C1.Win.C1FlexGrid.KeyActionEnum.MoveAcrossOut
         Me.flexGrid.Location = New System.Drawing.Point(0, 108)
         Me.flexGrid.Name = "flexGrid"
         Me.flexGrid.Rows.Count = 1

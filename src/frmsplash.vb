@@ -15,9 +15,9 @@ Public Class frmsplash
     End Sub
 
     Private Sub frmsplash_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
-        ' Chr(27) is Escape; the form only receives it when KeyPreview is True or no child control
+        ' Escape only reaches the form when KeyPreview is True or no child control
         ' has the focus.
-        If e.KeyChar = Chr(27) Then
+        If e.KeyChar = ChrW(Keys.Escape) Then
             Me.Close()
         End If
     End Sub

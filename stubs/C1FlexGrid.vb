@@ -776,7 +776,7 @@ Namespace Global.C1.Win.C1FlexGrid
             If _editor IsNot Nothing Then e.Handled = True : Return
             MyBase.OnKeyPress(e)
             If e.Handled Then Return
-            If e.KeyChar = ChrW(13) Then
+            If e.KeyChar = ControlChars.Cr Then
                 If Not _enterDone Then DoKeyAction(KeyActionEnter)
                 _enterDone = False
             ElseIf Not Char.IsControl(e.KeyChar) Then

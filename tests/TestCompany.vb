@@ -70,14 +70,14 @@ Public Module TestCompany
     ''' </summary>
     Public Sub Typed(ByVal target As Control, ByVal text As String)
         For Each ch As Char In text
-            If Char.IsUpper(ch) Then Key(target, &H100, 16)
+            If Char.IsUpper(ch) Then Key(target, &H100, Keys.ShiftKey)
             Key(target, &H100, AscW(Char.ToUpper(ch)))
             Key(target, &H102, AscW(ch))
             Key(target, &H101, AscW(Char.ToUpper(ch)))
-            If Char.IsUpper(ch) Then Key(target, &H101, 16)
+            If Char.IsUpper(ch) Then Key(target, &H101, Keys.ShiftKey)
         Next
-        Key(target, &H100, 13)
-        Key(target, &H102, 13)
+        Key(target, &H100, Keys.Enter)
+        Key(target, &H102, AscW(ControlChars.Cr))
     End Sub
 
     ''' <summary>One key message (WM_KEYDOWN, WM_CHAR, WM_KEYUP) through the control's WndProc.</summary>
