@@ -667,7 +667,6 @@ CDB_Err:
         SFD.Filter = "Cap files(*.cap)|*.cap|All files (*.*)|*.*"
         SFD.InitialDirectory = Application.ExecutablePath
         SFD.AddExtension = True
-        SFD.RestoreDirectory = True
         SFD.Title = "Enter Cap File Name to save"
 
         If SFD.ShowDialog = DialogResult.OK Then

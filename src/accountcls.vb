@@ -816,7 +816,6 @@ Public Function profit_loss(ByVal dt As Date, ByVal dst As taskschema) As tasksc
     dtt2.Columns.Add("amount", Type.GetType("System.Decimal"))
     dtt2.Columns.Add("Group", Type.GetType("System.String"))
 
-    'added purchase
     Dim pob As Decimal = 0
     Dim pobTP As String = "CR"
     ' Debit balances go to the expense side (dtt1) and credit balances to the income side (dtt2),
@@ -915,7 +914,6 @@ Public Function profit_loss(ByVal dt As Date, ByVal dst As taskschema) As tasksc
         End If
     Next
     dst.group_ledger.Clear()
-    'added purchase upto here
     Dim total1, total2 As Decimal
     total1 = 0
     total2 = 0

@@ -7,7 +7,6 @@ Imports System.Net.Mail
 Imports System.Security.Cryptography
 Imports System.Drawing.Imaging
 Imports System.Drawing.Drawing2D
-Imports stdole
 Imports System.Runtime.InteropServices
 
 ''' <summary>

@@ -1,7 +1,5 @@
 Public Class frmlogin_date
     Inherits System.Windows.Forms.Form
-    Dim mypsw As String
-    Dim tryed As Short = 0
 
     Public Sub New()
         MyBase.New()

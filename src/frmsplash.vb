@@ -1,5 +1,3 @@
-#Region "Imports"
-#End Region
 Public Class frmsplash
 
     Private Sub frmsplash_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
