@@ -13,11 +13,9 @@ Public Class frmstartup
     End Sub
 
     Private Sub btnopen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnopen.Click
-        Dim lvalues As Boolean = True
-
         ' The form closes only when a company was actually opened, so a cancelled or failed open
         ' leaves the list on screen.
-        If open_company_file() = lvalues Then
+        If open_company_file() Then
             Me.Close()
         End If
     End Sub
@@ -47,11 +45,9 @@ Public Class frmstartup
     End Sub
 
     Private Sub btnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNew.Click
-        Dim lvalues As Boolean = True
-
-        If Create_Company() = lvalues Then
+        If Create_Company() Then
             ' This opens whatever capfile_location holds once Create_Company returns.
-            If open_company(capfile_location) = lvalues Then
+            If open_company(capfile_location) Then
                 Me.Close()
             End If
         End If
@@ -62,11 +58,10 @@ Public Class frmstartup
     ''' so unchecking drops it. With no file, two blank lines are written.
     ''' </summary>
     Private Sub chkstartup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkstartup.Click
-        Dim lvalues As Boolean = True
         Dim objReader As StreamReader
         Dim objData(2) As Object
         ' Create the reader.
-        If File.Exists(Application.StartupPath & "\autoload.ini") = lvalues Then
+        If File.Exists(Application.StartupPath & "\autoload.ini") Then
             objReader = File.OpenText(Application.StartupPath & "\autoload.ini")
             ' Assign the data.
             objData(0) = objReader.ReadLine
@@ -82,7 +77,7 @@ Public Class frmstartup
         reader = File.CreateText(Application.StartupPath & "\autoload.ini")
         reader.WriteLine(objData(0))
         reader.WriteLine(objData(1))
-        If chkstartup.Checked = lvalues Then
+        If chkstartup.Checked Then
             reader.WriteLine("True")
         End If
 
@@ -98,13 +93,12 @@ Public Class frmstartup
         End If
     End Sub
     Sub load_company()
-        Dim lvalue As Boolean = True
         Dim strcompanyname As String = ""
         Dim strCapfileLoc As String = ""
         capfile_location = ""
         ' One row keeps only the header, so each reload replaces the list instead of adding to it.
         flexgrid.Rows.Count = 1
-        If File.Exists(Application.StartupPath & "\config.ini") = lvalue Then
+        If File.Exists(Application.StartupPath & "\config.ini") Then
             Dim dta As New DBhandle(configstring)
             Dim objdreader As OleDbDataReader = dta.selectsql("select * from company")
             Try
@@ -132,7 +126,7 @@ Public Class frmstartup
                     Else
                         ' The path is trimmed for the check but stored untrimmed, so the open trims
                         ' column 1 again.
-                        If File.Exists(Trim(strCapfileLoc)) = lvalue Then
+                        If File.Exists(Trim(strCapfileLoc)) Then
                             Dim fi As System.IO.FileInfo = New System.IO.FileInfo(Trim(strCapfileLoc))
                             flexgrid.Rows.Add()
                             flexgrid.Item(flexgrid.Rows.Count - 1, 0) = strcompanyname
@@ -162,13 +156,12 @@ Public Class frmstartup
     End Sub
 
     Private Sub flexgrid_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles flexgrid.DoubleClick
-        Dim lvalue As Boolean = True
         If flexgrid.Row = -1 Then
             Exit Sub
         End If
         capfile_location = Trim(flexgrid.Item(flexgrid.Row, 1))
-        If File.Exists(capfile_location) = lvalue Then
-            If open_company(capfile_location) = lvalue Then
+        If File.Exists(capfile_location) Then
+            If open_company(capfile_location) Then
                 Me.Close()
             Else
                 Exit Sub
@@ -184,12 +177,11 @@ Public Class frmstartup
     End Sub
 
     Private Sub Menudelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menudelete.Click
-        Dim lvalue As Boolean = True
         If flexgrid.Row = -1 Then
             Exit Sub
         End If
         ' A read-only config.ini makes Delete do nothing, with no message.
-        If file_is_readonly(Application.StartupPath & "\config.ini") = lvalue Then
+        If file_is_readonly(Application.StartupPath & "\config.ini") Then
             Exit Sub
         End If
 

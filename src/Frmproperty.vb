@@ -8,7 +8,6 @@ Public Class frmproperty
     End Sub
 
     Private Sub frmproperty_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim lngResult As Integer
         Dim lststr As String
         Dim count As Integer
         'Fill the label values
@@ -50,10 +49,9 @@ Public Class frmproperty
         Dim obj As New accountcls
         Dim dr As OleDb.OleDbDataReader
         dr = obj.selectsql("select * from Propertyes")
-        lngResult = dr.Read()
 
 
-        If lngResult = True Then
+        If dr.Read() Then
             'gen property
             lblbackupdt.Text = dr("lst_bkp_date")
             lbllstbackupdt.Text = dr("lst_bkp_date")
@@ -75,8 +73,7 @@ Public Class frmproperty
         'default Property
 
         dr = obj.selectsql("select * from defaults")
-        lngResult = dr.Read()
-        If lngResult = True Then
+        If dr.Read() Then
             txtreceiptno.Text = dr("receiptno")
             txtpaymentno.Text = dr("paymentno")
             txtjournal.Text = dr("adjno")
@@ -105,8 +102,7 @@ Public Class frmproperty
         dr.Close()
         'Company info
         dr = obj.selectsql("select * from Company")
-        lngResult = dr.Read()
-        If lngResult = True Then
+        If dr.Read() Then
             If Not IsDBNull(dr("name")) Then
                 txtcompanyname.Text = dr("name")
 
@@ -159,8 +155,7 @@ Public Class frmproperty
         'form level date range limit for minimum date based on trans
         dr.Close()
         dr = obj.stpr_getcashbook_all(dtfinancialyearstart.Value, dtfinancialyearend.Value)
-        lngResult = dr.Read()
-        If lngResult = True Then
+        If dr.Read() Then
             dtfinancialyearstart.MinDate = fyear.AddYears(-1)
         End If
         dr.Close()
@@ -206,14 +201,12 @@ Public Class frmproperty
     End Sub
 
     Private Sub txtoldpassword_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtoldpassword.Validating
-        Dim lngresult As Integer
         Dim dr As OleDb.OleDbDataReader
         Dim lststr As String
         Dim obj As New accountcls
         lststr = ""  'initializing with empty string
         dr = obj.selectsql("select * from company")
-        lngresult = dr.Read()
-        If lngresult = True Then
+        If dr.Read() Then
             If Not IsDBNull(dr("adminpassword")) Then
                 lststr = dr("adminpassword")
             End If
@@ -297,7 +290,6 @@ Public Class frmproperty
         Dim chres As FileAttribute
         Dim lstfile As String
         Dim dr As OleDb.OleDbDataReader
-        Dim lngresult As Integer
         Dim opencap As New DBhandle(configstring)
 
         ' Unchecked clears the startup company here; checked reads it below, before asking to replace it.
@@ -314,8 +306,7 @@ Public Class frmproperty
             obj.executenonquery("update company set hide_Company=" & chkshow_in_startup_page.Checked)
             obj = Nothing
             dr = opencap.selectsql("select * from settings")
-            lngresult = dr.Read()
-            If lngresult = True Then
+            If dr.Read() Then
                 If Not IsDBNull(dr("allwaysopen")) Then
                     lstfile = dr("allwaysopen")
                 End If
@@ -382,7 +373,6 @@ Public Class frmproperty
     Private Sub dtfinancialyearstart_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtfinancialyearstart.Leave
         Dim dr As OleDb.OleDbDataReader
         Dim obj As accountcls
-        Dim lngresult As Integer
 
         If dtfinancialyearstart.Value = fyear Then
             Exit Sub
@@ -390,8 +380,7 @@ Public Class frmproperty
         End If
         obj = New accountcls
         dr = obj.stpr_getcashbook_all(fyear, fyear.AddYears(1).AddDays(-1))
-        lngresult = dr.Read()
-        If lngresult = True Then
+        If dr.Read() Then
             If login_date = dtfinancialyearstart.Value Then
                 If dtfinancialyearstart.Value > fyear Then
                     MsgBox("Access Denied to Change the Period, Transaction Found." & vbCr & vbCr & "TIP - To create New financial year," & vbCr &

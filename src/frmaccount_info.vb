@@ -100,7 +100,6 @@ Public Class frmaccount_info
     End Sub
 
     Private Sub btndelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btndelete.Click
-        Dim success As Boolean = True
         If flexgrid.Row <= 0 Then
             MsgBox("Select Name to Delete", MsgBoxStyle.Question, "Message")
         Else
@@ -108,7 +107,7 @@ Public Class frmaccount_info
             Dim rcount As Integer = 0
             Dim par As accountcls = New accountcls
             Dim dr As OleDb.OleDbDataReader = par.stpr_head_find_name(CStr(name))
-            If dr.Read() = success Then
+            If dr.Read() Then
                 ' Only a group name exactly equal to "Cash-in-hand" blocks the delete here.
                 If dr("group_name") = "Cash-in-hand" Then
                     MsgBox("Cash Account can't be Deleted", MsgBoxStyle.Question, "Message")
@@ -119,7 +118,7 @@ Public Class frmaccount_info
             dr.Close()
             ' Quotes are doubled so a name containing an apostrophe stays one SQL literal.
             dr = par.selectsql("SELECT count(*) as cnt FROM CASHBOOK WHERE head= '" & Replace(CStr(name), "'", "''") & "'")
-            If dr.Read() = success Then
+            If dr.Read() Then
                 ' A null count leaves rcount at 0, which lets the delete go ahead.
                 If Not IsDBNull(dr("cnt")) Then rcount = dr("cnt")
             End If

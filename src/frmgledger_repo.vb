@@ -125,8 +125,6 @@ Public Class frmgledger_repo
     End Sub
 
     Private Sub extract()
-        Dim print As Boolean = True
-
         ' A start date after the end date stops here, before GLPRINT is cleared, so the last
         ' result stays on screen.
         If dtb.Value > dte.Value Then
@@ -143,7 +141,7 @@ Public Class frmgledger_repo
         DataGridrec.DataSource = Nothing
         dstask.GLPRINT.Clear()
 
-        If chkindledger.Checked = print Then
+        If chkindledger.Checked Then
             ' With the reconcile panel open, rows come from reconcile instead of getledger and the
             ' totals are recalculated. This path runs only in single-ledger mode.
             If pnlreconcile.Visible = False Then
@@ -154,16 +152,16 @@ Public Class frmgledger_repo
             End If
         End If
 
-        If chkledgerselect.Checked = print Then
+        If chkledgerselect.Checked Then
             For no = 0 To Me.frm.lstheads.Items.Count - 1
-                If frm.lstheads.GetItemChecked(no) = print Then
+                If frm.lstheads.GetItemChecked(no) Then
                     dstask = (ac_pr.getledger(CStr(frm.lstheads.Items(no)), dtb.Value, dte.Value, chkob, dstask))
                 End If
             Next
         End If
-        If chkgroupselect.Checked = print Then
+        If chkgroupselect.Checked Then
             For no = 0 To Me.frm.lstgroup.Items.Count - 1
-                If frm.lstgroup.GetItemChecked(no) = print Then
+                If frm.lstgroup.GetItemChecked(no) Then
                     Dim ss() As Object
                     ' Each ledger returned for a checked group is extracted in turn into the same
                     ' table.
@@ -230,8 +228,7 @@ Public Class frmgledger_repo
     ''' then only disable their own buttons.
     ''' </summary>
     Private Sub chkledgerselect_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkledgerselect.CheckedChanged
-        Dim status As Boolean = True
-        If chkledgerselect.Checked = status Then
+        If chkledgerselect.Checked Then
             lstView.Visible = True
             lstViewind.Visible = False
             btnledger.Enabled = True
@@ -245,8 +242,7 @@ Public Class frmgledger_repo
     End Sub
 
     Private Sub chkgroupselect_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkgroupselect.CheckedChanged
-        Dim status As Boolean = True
-        If chkgroupselect.Checked = status Then
+        If chkgroupselect.Checked Then
             lstView.Visible = True
             lstViewind.Visible = False
             btngroup.Enabled = True
@@ -283,8 +279,7 @@ Public Class frmgledger_repo
     ''' Single-ledger mode takes its ledger from cmbselect, so the combo is enabled and focused.
     ''' </summary>
     Private Sub chkindledger_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkindledger.CheckedChanged
-        Dim status As Boolean = True
-        If chkindledger.Checked = status Then
+        If chkindledger.Checked Then
             lstView.Visible = False
             lstViewind.Visible = True
             btnledger.Enabled = False
@@ -400,8 +395,6 @@ Public Class frmgledger_repo
         Return ts
     End Function
     Private Sub reconcile_calculate()
-        Dim print As Boolean = True
-
         Dim selectid As Integer
         Dim creditsum, debitsum As Decimal
 
@@ -425,7 +418,7 @@ Public Class frmgledger_repo
             ' Rows with no bank date, either DBNull or empty, count as not yet reflected in the
             ' bank. For example, a credit of 100 with no bank date and a debit of 50 with a bank
             ' date give creditsum 100 and debitsum 0.
-            If IsDBNull(selectedRowsds.Rows(selectid).Item("recdate")) = print Then
+            If IsDBNull(selectedRowsds.Rows(selectid).Item("recdate")) Then
                 creditsum = creditsum + selectedRowsds.Rows(selectid).Item("credit")
                 debitsum = debitsum + selectedRowsds.Rows(selectid).Item("debit")
             ElseIf Len(selectedRowsds.Rows(selectid).Item("recdate")) = 0 Then

@@ -98,9 +98,7 @@ Public Class frmheads
     Private Sub btnsave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsave.Click
         Dim answer As Object
         Try
-            ' Not binds more loosely than =, so this reads Not (read-only = False) and leaves
-            ' without saving when the file is read-only.
-            If (Not procedure.file_is_readonly(procedure.capfile_location) = False) Then Exit Sub
+            If procedure.file_is_readonly(procedure.capfile_location) Then Exit Sub
             If Not IsValidForm() Then
                 MsgBox("Please Enter All Fields", MsgBoxStyle.Critical + MsgBoxStyle.OKOnly, "Message")
                 txthead.Focus()
