@@ -9,7 +9,6 @@ Public Class frmproperty
 
     Private Sub frmproperty_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim lststr As String
-        Dim count As Integer
         'Fill the label values
         Dim file As New IO.FileInfo(capfile_location)
         lblfilename.Text = file.Name
@@ -43,7 +42,6 @@ Public Class frmproperty
         dstask.group_ledger.Clear()
         accobj = Nothing
 
-        count = 0
         lststr = ""  'initializing with empty string
 
         Dim obj As New accountcls
@@ -358,8 +356,6 @@ Public Class frmproperty
     Private Sub dtfinancialyearstart_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtfinancialyearstart.TextChanged
         If dtfinancialyearstart.Value.Month <> 4 Or dtfinancialyearstart.Value.Day <> 1 Then
             dtfinancialyearstart.Value = fyear
-        Else
-
         End If
     End Sub
 
@@ -448,7 +444,6 @@ Public Class frmproperty
             step1.Close()
             step1.Dispose()
             dtfinancialyearstart.Value = fyear
-        Else
         End If
     End Sub
 

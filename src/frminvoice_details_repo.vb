@@ -250,7 +250,6 @@ Public Class frminvoice_details_repo
 
         Dim newrw As DataRow
         Dim groupread As New accountcls
-        Dim inv As New Inventorycls
         Dim ldate As Date
         Dim vatdr As OleDb.OleDbDataReader
         If rbtnall.Checked = True Then
@@ -346,7 +345,6 @@ Public Class frminvoice_details_repo
             dr.Close()
         End If
         dr = Nothing
-        inv = Nothing
         groupread = Nothing
         temp = 0
         flex_invoice.Rows.Count = 1
@@ -370,7 +368,6 @@ Public Class frminvoice_details_repo
     Private Sub Menupreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menupreview.Click
         Dim x As New frmStatus
         x.Show("Please Wait Opening Report")
-        Dim prevfrm As New frmpreview
         print_repo()
         x.Dispose()
     End Sub
@@ -586,7 +583,6 @@ Public Class frminvoice_details_repo
 
         Dim newrw As DataRow
         Dim groupread As New accountcls
-        Dim inv As New Inventorycls
         If rbtnall.Checked = True Then
             temp = 1
             dr = groupread.selectsql("select * from Purchase_invoice where head='" & sqltext(cmbparty.Text) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " order by head,bill_dt ")
@@ -663,7 +659,6 @@ Public Class frminvoice_details_repo
             dr.Close()
         End If
         dr = Nothing
-        inv = Nothing
         groupread = Nothing
         temp = 0
         flex_party.Rows.Count = 1

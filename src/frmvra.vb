@@ -10,7 +10,6 @@ Public Class frmvra
     ''' loaded voucher's first row has type "C".
     ''' </summary>
     Dim cash_head As String = ""
-    Dim arrayhead() As Object
     ''' <summary>
     ''' Scratch grid used only to read a draft file back. Menuloadgrid_Click copies its rows into
     ''' the visible grid.
@@ -363,10 +362,6 @@ Public Class frmvra
             End If
             ac = Nothing
             chkjournal_Click(sender, e)
-        Else
-
-
-
         End If
 
     End Sub
