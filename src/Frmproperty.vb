@@ -134,7 +134,7 @@ Public Class frmproperty
 
             If Not IsDBNull(dr("period")) Then
                 dtfinancialyearstart.Value = dr("period")
-                dtfinancialyearend.Value = CDate(dtfinancialyearstart.Value.AddYears(1)).AddDays(-1)
+                dtfinancialyearend.Value = dtfinancialyearstart.Value.AddYears(1).AddDays(-1)
             End If
             If Not IsDBNull(dr("adminpassword")) Then
                 lststr = Trim(dr("adminpassword"))
@@ -391,7 +391,7 @@ Public Class frmproperty
 
             dtfinancialyearstart.Value = fyear
         Else
-            dtfinancialyearend.Value = CDate(dtfinancialyearstart.Value.AddYears(1)).AddDays(-1)
+            dtfinancialyearend.Value = dtfinancialyearstart.Value.AddYears(1).AddDays(-1)
             Exit Sub
         End If
         dr.Close()
@@ -423,8 +423,8 @@ Public Class frmproperty
         If login_date = dtfinancialyearend.Value Then
             form = New frmfinancial_year_change
             form.Owner = Me
-            form.lblfrom.Text = (CDate(login_date.AddDays(1)).ToShortDateString)
-            form.lblto.Text = (CDate(login_date.AddYears(1)).ToShortDateString)
+            form.lblfrom.Text = login_date.AddDays(1).ToShortDateString
+            form.lblto.Text = login_date.AddYears(1).ToShortDateString
             form.txtFileName.Text = Application.StartupPath & "\"
             For count = 0 To txtcompanyname.Text.Length - 1
                 If txtcompanyname.Text.Substring(count, 1) <> " " And txtcompanyname.Text.Substring(count, 1) <> "." And txtcompanyname.Text.Substring(count, 1) <> "\" Then

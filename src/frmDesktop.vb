@@ -16,7 +16,7 @@ Public Class frmDesktop
    Private Sub Menuproperty_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menuproperty.Click
       Dim FRMOBJ As New frmproperty
       With FRMOBJ
-         .Owner = CType(Me, System.Windows.Forms.Form)
+         .Owner = Me
          .ShowDialog()
          .Dispose()
       End With

@@ -53,7 +53,7 @@ Public Class frmgledger_repo
 
     
     Private Sub lstviewupdate()
-        Dim k As Object
+        Dim k As Integer
 
         Dim lstitem As ListViewItem
 
@@ -131,7 +131,7 @@ Public Class frmgledger_repo
             MsgBox("Please Check The Date ", MsgBoxStyle.OkOnly + MsgBoxStyle.Question, "Message")
             Exit Sub
         End If
-        Dim no As Object
+        Dim no As Integer
 
         Dim ac_pr As New accountcls
 
@@ -166,7 +166,7 @@ Public Class frmgledger_repo
                     ' Each ledger returned for a checked group is extracted in turn into the same
                     ' table.
                     ss = ac_pr.group_items(frm.lstgroup.Items(no))
-                    Dim count As Object
+                    Dim count As Integer
                     For count = 0 To ss.Length - 1
                         dstask = (ac_pr.getledger(ss(count), dtb.Value, dte.Value, chkob, dstask))
                     Next
@@ -377,7 +377,7 @@ Public Class frmgledger_repo
             .HeaderText = "Debit"
             .Width = 80
             ' Null amounts display as 0.
-            .NullText = 0.0
+            .NullText = "0"
             .ReadOnly = True
         End With
         ts.GridColumnStyles.Add(TxtdebitColumn)
@@ -387,7 +387,7 @@ Public Class frmgledger_repo
             .MappingName = "credit"
             .HeaderText = "Credit"
             .Width = 75
-            .NullText = 0.0
+            .NullText = "0"
             .ReadOnly = True
         End With
         ts.GridColumnStyles.Add(TxtcreditColumn)
@@ -439,8 +439,8 @@ Public Class frmgledger_repo
 
         Else
 
-            txtbnreflected_debit.Text = Format(CDbl(0.0), "n")
-            txtbnreflected_credit.Text = Format(CDbl(0.0), "n")
+            txtbnreflected_debit.Text = Format(0.0, "n")
+            txtbnreflected_credit.Text = Format(0.0, "n")
             txtbankbalance.Text = Format(ledgerbalcr, "n") + " " + drcr
         End If
 
@@ -570,13 +570,13 @@ Public Class frmgledger_repo
                     If dstask.GLPRINT.Item(sl_no).vrano > 0 Then
                         re = CStr(dstask.GLPRINT.Item(sl_no).vrano)
                     Else
-                        re = CStr(dstask.GLPRINT.Item(sl_no).bill_no)
+                        re = dstask.GLPRINT.Item(sl_no).bill_no
                     End If
                 Else
-                    re = CStr(dstask.GLPRINT.Item(sl_no).bill_no)
+                    re = dstask.GLPRINT.Item(sl_no).bill_no
                 End If
                 If Not IsDBNull(dstask.GLPRINT.Item(sl_no).vratype) Then
-                    vratype = CStr(dstask.GLPRINT.Item(sl_no).vratype)
+                    vratype = dstask.GLPRINT.Item(sl_no).vratype
                 Else
                     vratype = ""
                 End If

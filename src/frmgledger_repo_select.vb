@@ -30,7 +30,7 @@ Public Class frmgledger_repo_select
     End Sub
 
     Private Sub btnselectall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnselectall.Click
-        Dim i As Object
+        Dim i As Integer
 
         ' Only lstgroup's visibility is checked. When it is hidden, lstheads is filled even if it
         ' is hidden too.
@@ -47,7 +47,7 @@ Public Class frmgledger_repo_select
     End Sub
 
     Private Sub btnclearall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnclearall.Click
-        Dim i As Object
+        Dim i As Integer
 
         If lstgroup.Visible = False Then
             For i = 0 To lstheads.Items.Count - 1

@@ -237,7 +237,7 @@ Public Class frmvra
         ' dstask.vra is rebuilt from the grid on every save. print_voucher and print_journal read
         ' the same table, so it must hold this voucher until printing ends.
         dstask.vra.Clear()
-        Dim i As Object
+        Dim i As Integer
         Dim ve As taskschema.vraRow
         If chkreceipt.Checked = True Or chkvoucher.Checked = True Then
             For i = 1 To flexGrid_rp.Rows.Count - 1
@@ -616,7 +616,7 @@ Public Class frmvra
         caltamt()
     End Sub
     Public Sub update_cmb(Optional ByVal keep_date As Boolean = False)
-        Dim i As Object
+        Dim i As Integer
         Dim account As String = cmbby.Text
         ' A reload resets the date to login_date, except with keep_date (Ctrl+Enter while a voucher
         ' is on screen), which keeps its date and account.
