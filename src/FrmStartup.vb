@@ -88,7 +88,7 @@ Public Class frmstartup
 
     Private Sub flexgrid_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles flexgrid.KeyPress
         ' Enter opens the selected company, the same as a double-click.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             flexgrid_DoubleClick(sender, e)
         End If
     End Sub
@@ -167,7 +167,7 @@ Public Class frmstartup
                 Exit Sub
             End If
         Else
-            MsgBox("Company File Not Found " & Chr(13) & "File - " & capfile_location, MsgBoxStyle.Exclamation, "Unable to Open Company")
+            MsgBox("Company File Not Found " & vbCr & "File - " & capfile_location, MsgBoxStyle.Exclamation, "Unable to Open Company")
             Exit Sub
         End If
     End Sub

@@ -214,7 +214,7 @@ Public Class frmgledger_repo
 
     Private Sub lstViewind_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles lstViewind.KeyPress
         ' Enter in the list acts as a double-click.
-        If e.KeyChar = Chr(Keys.Enter) Then lstViewind_DoubleClick(sender, e)
+        If e.KeyChar = ControlChars.Cr Then lstViewind_DoubleClick(sender, e)
     End Sub
 
     Private Sub btnledger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnledger.Click
@@ -299,7 +299,7 @@ Public Class frmgledger_repo
     End Sub
 
     Private Sub cmbselect_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cmbselect.KeyPress
-        If e.KeyChar = Chr(Keys.Enter) Then btnpreview.Focus()
+        If e.KeyChar = ControlChars.Cr Then btnpreview.Focus()
     End Sub
 
     Private Sub btnbankreconcile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnbankreconcile.Click

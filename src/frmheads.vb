@@ -419,8 +419,8 @@ Public Class frmheads
     End Sub
 
     Private Sub txtcreditbal_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtcreditbal.KeyPress
-        ' Character 46 is the period, so the credit period accepts whole numbers only.
-        If Asc(e.KeyChar) = 46 Then e.Handled = True
+        ' The credit period accepts whole numbers only.
+        If e.KeyChar = "."c Then e.Handled = True
 
         procedure.control_handle(txtcreditbal, Me, e, "N", True)
 

@@ -738,8 +738,7 @@ Public Class frminvoice_details_repo
     End Sub
 
     Private Sub flex_invoice_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles flex_invoice.KeyPress
-        ' Chr(13) is the Enter key.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             If flex_invoice.Row > 0 Then accept()
         End If
     End Sub

@@ -311,8 +311,7 @@ Public Class frmvra
             MsgBox(word & " Number is Empty", MsgBoxStyle.Question, "Verify")
             Exit Sub
         End If
-        ' 6 is the value MsgBox returns for Yes.
-        Dim ans As Integer = 6
+        Dim ans As MsgBoxResult = MsgBoxResult.Yes
         If modify = False Then
 
             ans = MsgBox("Save " & word, MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Message")
@@ -325,7 +324,7 @@ Public Class frmvra
         ' The draft is deleted and the voucher printed before the mode click. That click replaces
         ' txtno and clears the grid, which printing still needs. The mode click runs even when the
         ' save fails.
-        If chkreceipt.Checked = True And ans = 6 Then
+        If chkreceipt.Checked = True And ans = MsgBoxResult.Yes Then
             Dim ac As New accountcls
 
             If ac.vra_receipt(modify, cmbby.Text, Val(txtno.Text), dt.Value, Trim(txtparticular.Text), dstask) = False Then
@@ -338,7 +337,7 @@ Public Class frmvra
             End If
             ac = Nothing
             chkreceipt_Click(sender, e)
-        ElseIf chkvoucher.Checked = True And ans = 6 Then
+        ElseIf chkvoucher.Checked = True And ans = MsgBoxResult.Yes Then
             Dim ac As New accountcls
             If ac.vra_payment(modify, cmbby.Text, Val(txtno.Text), dt.Value, Trim(txtparticular.Text), dstask) = False Then
                 MsgBox("Payment Not Executed Contact Sofware Vendor", MsgBoxStyle.Critical, "Warning, Not Saved")
@@ -350,7 +349,7 @@ Public Class frmvra
             End If
             ac = Nothing
             chkvoucher_Click(sender, e)
-        ElseIf chkjournal.Checked = True And ans = 6 Then
+        ElseIf chkjournal.Checked = True And ans = MsgBoxResult.Yes Then
             Dim ac As New accountcls
             If ac.vra_Journal(modify, Val(txtno.Text), dt.Value, dstask) = False Then
                 MsgBox("Journal Not Executed Contact Sofware Vendor", MsgBoxStyle.Critical, "Warning, Not Saved")
@@ -662,10 +661,10 @@ Public Class frmvra
     Private Sub txtno_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtno.KeyPress
         ' Only digits and backspace can be typed. Enter is suppressed too, but still moves focus
         ' to the date.
-        If (e.KeyChar < "0" Or e.KeyChar > "9") And Not e.KeyChar = ChrW(8) Then
+        If (e.KeyChar < "0" Or e.KeyChar > "9") And Not e.KeyChar = ControlChars.Back Then
             e.Handled = True
         End If
-        If e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Enter) Then
+        If e.KeyChar = ControlChars.Cr Then
             dt.Focus()
         End If
 
@@ -837,7 +836,7 @@ Public Class frmvra
 
     Private Sub txtparticular_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtparticular.KeyPress
         control_handle(txtparticular, Me, e, "A", True)
-        If e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Enter) Or e.KeyChar = Microsoft.VisualBasic.ChrW(Keys.Tab) Then
+        If e.KeyChar = ControlChars.Cr Or e.KeyChar = ControlChars.Tab Then
             btnadd.Focus()
         End If
     End Sub
