@@ -73,16 +73,16 @@ Public Class frmstartup
         ' Delete existing file.
         File.Delete(Application.StartupPath & "\autoload.ini")
         ' Build the file.
-        Dim reader As StreamWriter
-        reader = File.CreateText(Application.StartupPath & "\autoload.ini")
-        reader.WriteLine(objData(0))
-        reader.WriteLine(objData(1))
+        Dim writer As StreamWriter
+        writer = File.CreateText(Application.StartupPath & "\autoload.ini")
+        writer.WriteLine(objData(0))
+        writer.WriteLine(objData(1))
         If chkstartup.Checked Then
-            reader.WriteLine("True")
+            writer.WriteLine("True")
         End If
 
-        reader.Flush()
-        reader.Close()
+        writer.Flush()
+        writer.Close()
 
     End Sub
 

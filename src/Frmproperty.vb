@@ -8,7 +8,7 @@ Public Class frmproperty
     End Sub
 
     Private Sub frmproperty_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim lststr As String
+        Dim adminPassword As String
         'Fill the label values
         Dim file As New IO.FileInfo(capfile_location)
         lblfilename.Text = file.Name
@@ -42,7 +42,7 @@ Public Class frmproperty
         dstask.group_ledger.Clear()
         accobj = Nothing
 
-        lststr = ""  'initializing with empty string
+        adminPassword = ""  'initializing with empty string
 
         Dim obj As New accountcls
         Dim dr As OleDb.OleDbDataReader
@@ -137,7 +137,7 @@ Public Class frmproperty
                 dtfinancialyearend.Value = dtfinancialyearstart.Value.AddYears(1).AddDays(-1)
             End If
             If Not IsDBNull(dr("adminpassword")) Then
-                lststr = Trim(dr("adminpassword"))
+                adminPassword = Trim(dr("adminpassword"))
             End If
             btnyearsetting.Visible = False
             If login_date = dtfinancialyearend.Value Then
@@ -161,7 +161,7 @@ Public Class frmproperty
         obj = Nothing 'releasing memory of class accountcls
 
 
-        If Trim(lststr).Length > 0 Then
+        If Trim(adminPassword).Length > 0 Then
             txtnewpassword.Enabled = False
             txtconfirmpassword.Enabled = False
             txtoldpassword.Enabled = True
@@ -200,16 +200,16 @@ Public Class frmproperty
 
     Private Sub txtoldpassword_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtoldpassword.Validating
         Dim dr As OleDb.OleDbDataReader
-        Dim lststr As String
+        Dim adminPassword As String
         Dim obj As New accountcls
-        lststr = ""  'initializing with empty string
+        adminPassword = ""  'initializing with empty string
         dr = obj.selectsql("select * from company")
         If dr.Read() Then
             If Not IsDBNull(dr("adminpassword")) Then
-                lststr = dr("adminpassword")
+                adminPassword = dr("adminpassword")
             End If
         End If
-        If Trim(txtoldpassword.Text) = Trim(lststr) Then
+        If Trim(txtoldpassword.Text) = Trim(adminPassword) Then
             txtnewpassword.Enabled = True
             txtconfirmpassword.Enabled = True
             txtnewpassword.Focus()
@@ -253,17 +253,17 @@ Public Class frmproperty
     ''' Validating has already reported it.
     ''' </summary>
     Private Sub btnpasswordapply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim lststr As String = ""
+        Dim adminPassword As String = ""
         Dim newpassword As String = Trim(txtnewpassword.Text)
         Dim obj As New accountcls
         Dim dr As OleDb.OleDbDataReader = obj.selectsql("select * from company")
         If dr.Read() = True Then
-            If Not IsDBNull(dr("adminpassword")) Then lststr = Trim(dr("adminpassword"))
+            If Not IsDBNull(dr("adminpassword")) Then adminPassword = Trim(dr("adminpassword"))
         End If
         dr.Close()
         dr = Nothing
         obj = Nothing
-        If Trim(txtoldpassword.Text) <> lststr Then Exit Sub
+        If Trim(txtoldpassword.Text) <> adminPassword Then Exit Sub
         If txtnewpassword.Text <> txtconfirmpassword.Text Then
             MsgBox("New Password and Confirm Password do not match", MsgBoxStyle.Critical, "Message")
             Exit Sub
@@ -288,12 +288,12 @@ Public Class frmproperty
         Dim chres As FileAttribute
         Dim lstfile As String
         Dim dr As OleDb.OleDbDataReader
-        Dim opencap As New DBhandle(configstring)
+        Dim configDb As New DBhandle(configstring)
 
         ' Unchecked clears the startup company here; checked reads it below, before asking to replace it.
         chres = GetAttr(Application.StartupPath & "\config.ini")
         If (chres And FileAttribute.ReadOnly) <> FileAttribute.ReadOnly And chkstartup.Checked = False Then
-            opencap.executenonquery("update settings set allwaysopen= ''")
+            configDb.executenonquery("update settings set allwaysopen= ''")
         End If
         chres = Nothing
         lstfile = ""
@@ -303,7 +303,7 @@ Public Class frmproperty
             Dim obj As New accountcls
             obj.executenonquery("update company set hide_Company=" & chkshow_in_startup_page.Checked)
             obj = Nothing
-            dr = opencap.selectsql("select * from settings")
+            dr = configDb.selectsql("select * from settings")
             If dr.Read() Then
                 If Not IsDBNull(dr("allwaysopen")) Then
                     lstfile = dr("allwaysopen")
@@ -317,20 +317,20 @@ Public Class frmproperty
                 End If
                 chres = GetAttr(Application.StartupPath & "\config.ini")
                 If (chres And FileAttribute.ReadOnly) <> FileAttribute.ReadOnly Then
-                    opencap.executenonquery("update settings set allwaysopen= '" & Replace(capfile_location, "'", "''") & "'")
+                    configDb.executenonquery("update settings set allwaysopen= '" & Replace(capfile_location, "'", "''") & "'")
                 End If
                 chres = Nothing
 
             End If
         End If
-        opencap = Nothing
+        configDb = Nothing
 
     End Sub
 
     Private Sub btncompany_apply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btncompany_apply.Click
         Dim sqlstr As String
         Dim obj As accountcls
-        Dim opencap As DBhandle
+        Dim configDb As DBhandle
         Dim chres As FileAttribute
         sqlstr = "UPDATE company SET name = " & PrepareStr(txtcompanyname.Text) & ", mail_name = " & PrepareStr(txtmail_name.Text) & " ,address1 = " & PrepareStr(txtadd1.Text) & " ,address2 = " & PrepareStr(txtadd2.Text) & _
         " ,address3 = " & PrepareStr(txtadd3.Text) & " ,tin_no = " & PrepareStr(txttinno.Text) & " ,it_no = " & PrepareStr(txtitno.Text) & " ,phone = " & PrepareStr(txtphone.Text) & _
@@ -340,13 +340,13 @@ Public Class frmproperty
         obj = Nothing
         If File.Exists(Application.StartupPath & "\config.ini") = True Then
             'system.io.ioexcepton - Access to path denied
-            opencap = New DBhandle(configstring)
+            configDb = New DBhandle(configstring)
             chres = GetAttr(Application.StartupPath & "\config.ini")
             If (chres And FileAttribute.ReadOnly) <> FileAttribute.ReadOnly Then
-                opencap.executenonquery("update company set name= '" & Replace(txtcompanyname.Text, "'", "''") & "' where path ='" & Replace(capfile_location, "'", "''") & " '")
+                configDb.executenonquery("update company set name= '" & Replace(txtcompanyname.Text, "'", "''") & "' where path ='" & Replace(capfile_location, "'", "''") & " '")
             End If
             chres = Nothing
-            opencap = Nothing
+            configDb = Nothing
         End If
         MsgBox("Company Information Saved", MsgBoxStyle.Exclamation, "Message")
     End Sub
@@ -470,11 +470,11 @@ Public Class frmproperty
 
     Private Sub chkshow_in_startup_page_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkshow_in_startup_page.Click
         Dim chres As FileAttribute
-        Dim opencap As New DBhandle(configstring)
+        Dim configDb As New DBhandle(configstring)
         chres = GetAttr(Application.StartupPath & "\config.ini")
         If (chres And FileAttribute.ReadOnly) <> FileAttribute.ReadOnly Then
             If chkshow_in_startup_page.Checked = True Then
-                opencap.executenonquery("delete from company where path = '" & Replace(capfile_location, "'", "''") & "'")
+                configDb.executenonquery("delete from company where path = '" & Replace(capfile_location, "'", "''") & "'")
             Else
                 ' The path goes in as it is, so the delete above and the start-up list's Delete find it.
                 Dim cn As New OleDb.OleDbConnection(configstring)
@@ -487,7 +487,7 @@ Public Class frmproperty
             End If
         End If
         chres = Nothing
-        opencap = Nothing
+        configDb = Nothing
     End Sub
     Private Sub txtobstock_value_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtobstock_value.KeyPress
         control_handle(txtobstock_value, Me, e, "N", True)

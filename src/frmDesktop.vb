@@ -23,14 +23,14 @@ Public Class frmDesktop
    End Sub
 
    Private Sub Menuopen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menuopen.Click
-      Dim vv As String
-      vv = capfile_location
+      Dim savedLocation As String
+      savedLocation = capfile_location
       ' open_company_file may change capfile_location even when it fails, so the saved path is put
       ' back and the previous company file stays current after a failed or cancelled open.
       If Not open_company_file() Then
-         capfile_location = vv
+         capfile_location = savedLocation
       End If
-      vv = Nothing
+      savedLocation = Nothing
    End Sub
 
    Private Sub frmDesktop_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -103,10 +103,10 @@ Public Class frmaccount_info
         If flexgrid.Row <= 0 Then
             MsgBox("Select Name to Delete", MsgBoxStyle.Question, "Message")
         Else
-            Dim name As Object = Trim(CStr(flexgrid(flexgrid.Row, 0)))
+            Dim headName As String = Trim(CStr(flexgrid(flexgrid.Row, 0)))
             Dim rcount As Integer = 0
             Dim par As accountcls = New accountcls
-            Dim dr As OleDb.OleDbDataReader = par.stpr_head_find_name(CStr(name))
+            Dim dr As OleDb.OleDbDataReader = par.stpr_head_find_name(headName)
             If dr.Read() Then
                 ' Only a group name exactly equal to "Cash-in-hand" blocks the delete here.
                 If dr("group_name") = "Cash-in-hand" Then
@@ -117,7 +117,7 @@ Public Class frmaccount_info
             End If
             dr.Close()
             ' Quotes are doubled so a name containing an apostrophe stays one SQL literal.
-            dr = par.selectsql("SELECT count(*) as cnt FROM CASHBOOK WHERE head= '" & Replace(CStr(name), "'", "''") & "'")
+            dr = par.selectsql("SELECT count(*) as cnt FROM CASHBOOK WHERE head= '" & Replace(headName, "'", "''") & "'")
             If dr.Read() Then
                 ' A null count leaves rcount at 0, which lets the delete go ahead.
                 If Not IsDBNull(dr("cnt")) Then rcount = dr("cnt")
@@ -131,9 +131,9 @@ Public Class frmaccount_info
                 Exit Sub
             End If
             ' DefaultButton2 makes No the default, so pressing Enter does not delete the ledger.
-            Dim n As Integer = MsgBox("Do you want to Delete the Ledger : " & name & "", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "Delete ?")
+            Dim n As Integer = MsgBox("Do you want to Delete the Ledger : " & headName & "", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.DefaultButton2, "Delete ?")
             If n = MsgBoxResult.Yes Then
-                par.executenonquery("Delete * from Heads where head = '" & Replace(CStr(name), "'", "''") & "'")
+                par.executenonquery("Delete * from Heads where head = '" & Replace(headName, "'", "''") & "'")
             End If
             ' The grid is reloaded whether or not the user confirmed the delete.
             PopulateListFromDS()

@@ -328,15 +328,15 @@ Public Class frmgledger_repo
             .AllowSorting = False
         End With
 
-        Dim TxtparticularsColumn As New DataGridTextBoxColumn
-        With TxtparticularsColumn
+        Dim TxtdateColumn As New DataGridTextBoxColumn
+        With TxtdateColumn
             .MappingName = "date"
             .HeaderText = "Date"
             .Width = 70
             .ReadOnly = True
 
         End With
-        ts.GridColumnStyles.Add(TxtparticularsColumn)
+        ts.GridColumnStyles.Add(TxtdateColumn)
 
 
         Dim txtparticularColumn As New DataGridTextBoxColumn
@@ -541,23 +541,23 @@ Public Class frmgledger_repo
 
     End Sub
     Private Sub print_repo()
-        Dim re As String
+        Dim vchNo As String
         Dim sl_no As Integer
-        Dim tapr As String
+        Dim title As String
 
-        tapr = ""
+        title = ""
 
-        tapr = "GENERAL LEDGER Between Date : " + CStr(dtb.Value) + " ,  " + CStr(dte.Value)
+        title = "GENERAL LEDGER Between Date : " + CStr(dtb.Value) + " ,  " + CStr(dte.Value)
 
         sl_no = 0
 
-        Dim db7 As New DBhandle(cinistring)
+        Dim reportDb As New DBhandle(cinistring)
 
         ' Every row in the database GLPRINT table is deleted, then refilled from dstask, because
         ' the report reads that table through cinistring.
-        db7.executenonquery("delete * from GLPRINT")
+        reportDb.executenonquery("delete * from GLPRINT")
         Dim vratype As String = ""
-        re = ""
+        vchNo = ""
         Dim cninsert As New OleDbConnection(cinistring)
         Dim cmdinsert As OleDbCommand
         cninsert.Open()
@@ -568,12 +568,12 @@ Public Class frmgledger_repo
                 ' bill_no "B7" stores "B7".
                 If dstask.GLPRINT.Item(sl_no).vrano > 0 Or Len(dstask.GLPRINT.Item(sl_no).bill_no) > 0 Then
                     If dstask.GLPRINT.Item(sl_no).vrano > 0 Then
-                        re = CStr(dstask.GLPRINT.Item(sl_no).vrano)
+                        vchNo = CStr(dstask.GLPRINT.Item(sl_no).vrano)
                     Else
-                        re = dstask.GLPRINT.Item(sl_no).bill_no
+                        vchNo = dstask.GLPRINT.Item(sl_no).bill_no
                     End If
                 Else
-                    re = dstask.GLPRINT.Item(sl_no).bill_no
+                    vchNo = dstask.GLPRINT.Item(sl_no).bill_no
                 End If
                 If Not IsDBNull(dstask.GLPRINT.Item(sl_no).vratype) Then
                     vratype = dstask.GLPRINT.Item(sl_no).vratype
@@ -589,10 +589,10 @@ Public Class frmgledger_repo
                 cmdinsert.Parameters.AddWithValue("debit", dstask.GLPRINT.Item(sl_no).Debit)
                 cmdinsert.Parameters.AddWithValue("credit", dstask.GLPRINT.Item(sl_no).Credit)
                 cmdinsert.Parameters.AddWithValue("balance", dstask.GLPRINT.Item(sl_no).BALANCE)
-                cmdinsert.Parameters.AddWithValue("vrano", re)
+                cmdinsert.Parameters.AddWithValue("vrano", vchNo)
                 cmdinsert.Parameters.AddWithValue("vratype", vratype)
                 cmdinsert.Parameters.AddWithValue("type", dstask.GLPRINT.Item(sl_no).Type)
-                cmdinsert.Parameters.AddWithValue("title", tapr)
+                cmdinsert.Parameters.AddWithValue("title", title)
                 cmdinsert.ExecuteNonQuery()
                 cmdinsert.Dispose()
 

@@ -148,15 +148,15 @@ Public Class frmheads
 
     End Sub
     Private Sub populatecmbunder()
-        Dim listing As Integer
+        Dim groupIndex As Integer
 
         ' arrange all groups in array ascending order
         Array.Sort(gpunder)
 
         'find item position using binary search method
         ' return -1 if the value not found
-        listing = Array.BinarySearch(gpunder, Trim(cmbunder.Text))
-        If listing < 0 Then
+        groupIndex = Array.BinarySearch(gpunder, Trim(cmbunder.Text))
+        If groupIndex < 0 Then
             txtname.Enabled = False
             txtadd1.Enabled = False
             txtadd2.Enabled = False
@@ -254,18 +254,18 @@ Public Class frmheads
 
     End Function
     ''' <summary>
-    ''' A True value for types opens a new head. With False, the record for head is loaded. A from
+    ''' A True value for isNew opens a new head. With False, the record for head is loaded. A from
     ''' value of "purchase" or "sales" then overrides the loaded group.
     ''' </summary>
-    Public Overloads Sub Showdialog(ByVal types As Boolean, ByVal head As String, ByVal from As String)
+    Public Overloads Sub Showdialog(ByVal isNew As Boolean, ByVal head As String, ByVal from As String)
         Dim myreader As OleDb.OleDbDataReader
-        Dim accountables As accountcls
+        Dim accounttable As accountcls
 
         head_id = head
-        new_head = types
+        new_head = isNew
 
-        accountables = New accountcls
-        myreader = accountables.selectsql("select * from Groups order by group_type ")
+        accounttable = New accountcls
+        myreader = accounttable.selectsql("select * from Groups order by group_type ")
         cmbunder.Items.Clear()
 
         Do While myreader.Read()
@@ -278,7 +278,7 @@ Public Class frmheads
 
         If new_head = False Then
             txthead.Text = head
-            myreader = accountables.stpr_head_find_name(head)
+            myreader = accounttable.stpr_head_find_name(head)
             If myreader.Read() Then
                 ' Clearing first means any column that is null in the record keeps its blank
                 ' default instead of an earlier value.
@@ -291,7 +291,7 @@ Public Class frmheads
         myreader.Close()
         myreader = Nothing
 
-        accountables = Nothing
+        accounttable = Nothing
 
         ' These run after Fillfield, so they replace the stored group of an existing head.
         If StrComp(from, "purchase") = 0 Then cmbunder.Text = "Trade Creditor"

@@ -20,12 +20,12 @@ Public Class frminvoice_details_repo
 #End Region
 
     ''' <summary>
-    ''' dst only ever holds the table from the latest extract. print_repo reads stockrepo_table, so
+    ''' dst only ever holds the table from the latest extract. print_repo reads invoice_table, so
     ''' it prints what the last extract produced, while the title and layout follow the checkboxes
     ''' as they are at print time.
     ''' </summary>
     Dim dst As New DataSet
-    Dim stockrepo_table As New DataTable
+    Dim invoice_table As New DataTable
 
     ''' <summary>
     ''' The range starts at fyear and ends at login_date.
@@ -45,14 +45,14 @@ Public Class frminvoice_details_repo
         Dim temp As Int16 = 0
         Dim dr As OleDb.OleDbDataReader
         Dim clsmod As New clsmodules
-        stockrepo_table = clsmod.create_invoicedetails_table()
+        invoice_table = clsmod.create_invoicedetails_table()
         clsmod = Nothing
         ' Dropping the previous table leaves dst holding only the one just created.
         dst.Tables.Clear()
-        dst.Tables.Add(stockrepo_table)
+        dst.Tables.Add(invoice_table)
 
         Dim newrw As DataRow
-        Dim groupread As New accountcls
+        Dim ac As New accountcls
         Dim inv As New Inventorycls
         Dim dr2 As OleDb.OleDbDataReader
         ' An empty item name drops the item filter and lists every item in the range.
@@ -61,34 +61,34 @@ Public Class frminvoice_details_repo
                 temp = 1
                 ' Dates are passed as OLE Automation numbers, and BETWEEN includes both ends. A
                 ' time of day adds a fraction to the day number, for example 6 PM adds 0.75.
-                dr = groupread.selectsql("select * from purchase_invoice where item = '" & sqltext(itemname) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " order by item,type, head,bill_dt ")
+                dr = ac.selectsql("select * from purchase_invoice where item = '" & sqltext(itemname) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " order by item,type, head,bill_dt ")
             End If
 
             If rbtnpurchase.Checked = True Then
                 temp = 1
-                dr = groupread.selectsql("select * from purchase_invoice where item = '" & sqltext(itemname) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='P' order by  item,head,bill_dt")
+                dr = ac.selectsql("select * from purchase_invoice where item = '" & sqltext(itemname) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='P' order by  item,head,bill_dt")
             End If
 
             If rbtnpurchase_return.Checked = True Then
                 temp = 1
-                dr = groupread.selectsql("select * from purchase_invoice where item = '" & sqltext(itemname) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='R' order by item, head,bill_dt")
+                dr = ac.selectsql("select * from purchase_invoice where item = '" & sqltext(itemname) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='R' order by item, head,bill_dt")
             End If
 
         Else
 
             If rbtnall.Checked = True Then
                 temp = 1
-                dr = groupread.selectsql("select * from purchase_invoice where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " order by item,type, head,bill_dt")
+                dr = ac.selectsql("select * from purchase_invoice where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " order by item,type, head,bill_dt")
             End If
 
             If rbtnpurchase.Checked = True Then
                 temp = 1
-                dr = groupread.selectsql("select * from purchase_invoice where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='P' order by item, head,bill_dt")
+                dr = ac.selectsql("select * from purchase_invoice where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='P' order by item, head,bill_dt")
             End If
 
             If rbtnpurchase_return.Checked = True Then
                 temp = 1
-                dr = groupread.selectsql("select * from purchase_invoice where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='R' order by item, head,bill_dt")
+                dr = ac.selectsql("select * from purchase_invoice where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='R' order by item, head,bill_dt")
             End If
         End If
 
@@ -96,7 +96,7 @@ Public Class frminvoice_details_repo
         ' purchase query runs and dr stays unassigned, so this loop must be skipped.
         If temp = 1 Then
             Do While dr.Read
-                newrw = stockrepo_table.NewRow
+                newrw = invoice_table.NewRow
                 newrw("particular") = dr("head")
                 newrw("item") = dr("item")
                 newrw("date") = dr("bill_dt")
@@ -126,7 +126,7 @@ Public Class frminvoice_details_repo
                 Else
                     newrw("vch_type") = "Purchase Return"
                 End If
-                stockrepo_table.Rows.Add(newrw)
+                invoice_table.Rows.Add(newrw)
             Loop
             dr.Close()
         End If
@@ -136,38 +136,38 @@ Public Class frminvoice_details_repo
         If itemname.Length > 0 Then
             If rbtnall.Checked = True Then
                 temp = 1
-                dr = groupread.selectsql("select * from sales_invoice where item = '" & sqltext(itemname) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " order by item,type, bill_no")
+                dr = ac.selectsql("select * from sales_invoice where item = '" & sqltext(itemname) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " order by item,type, bill_no")
             End If
             If rbtnsalesbill.Checked = True Then
                 temp = 1
-                dr = groupread.selectsql("select * from sales_invoice where item = '" & sqltext(itemname) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='S' order by item, bill_no")
+                dr = ac.selectsql("select * from sales_invoice where item = '" & sqltext(itemname) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='S' order by item, bill_no")
             End If
             If rbtnsales_return.Checked = True Then
                 temp = 1
-                dr = groupread.selectsql("select * from sales_invoice where item = '" & sqltext(itemname) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='C' order by item, bill_no ")
+                dr = ac.selectsql("select * from sales_invoice where item = '" & sqltext(itemname) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='C' order by item, bill_no ")
             End If
         Else
 
             If rbtnall.Checked = True Then
                 temp = 1
-                dr = groupread.selectsql("select * from sales_invoice where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " order by item,type, bill_no")
+                dr = ac.selectsql("select * from sales_invoice where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " order by item,type, bill_no")
             End If
 
             If rbtnsalesbill.Checked = True Then
                 temp = 1
-                dr = groupread.selectsql("select * from sales_invoice where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='S' order by item, bill_no")
+                dr = ac.selectsql("select * from sales_invoice where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='S' order by item, bill_no")
             End If
 
             If rbtnsales_return.Checked = True Then
                 temp = 1
-                dr = groupread.selectsql("select * from sales_invoice where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='C' order by item, bill_no")
+                dr = ac.selectsql("select * from sales_invoice where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='C' order by item, bill_no")
             End If
         End If
         ' The same guard applies to sales. With Purchase or Purchase Return selected no sales
         ' query runs, so only the purchase rows read above are kept.
         If temp = 1 Then
             Do While dr.Read
-                newrw = stockrepo_table.NewRow
+                newrw = invoice_table.NewRow
                 ' For each sales line a second lookup fetches the party. The name is used when
                 ' present, otherwise the head. If the lookup returns no row, particular stays
                 ' DBNull and prints blank.
@@ -200,31 +200,31 @@ Public Class frminvoice_details_repo
                 If IsDBNull(dr("batch_dt")) = False Then
                     newrw("batch_dt") = dr("batch_dt")
                 End If
-                stockrepo_table.Rows.Add(newrw)
+                invoice_table.Rows.Add(newrw)
             Loop
             dr.Close()
         End If
         dr2 = Nothing
         dr = Nothing
         inv = Nothing
-        groupread = Nothing
+        ac = Nothing
         temp = 0
         ' A count of 1 keeps only the fixed header row and clears the previous result.
         flex_item.Rows.Count = 1
         ' counter is Int16, so a table with more than 32,767 rows overflows it.
-        For counter = 0 To stockrepo_table.Rows.Count - 1
+        For counter = 0 To invoice_table.Rows.Count - 1
             flex_item.Rows.Add()
-            flex_item(flex_item.Rows.Count - 1, 0) = stockrepo_table.Rows(counter)("item")
-            If stockrepo_table.Rows(counter)("batch_no") & "" = "Null" Then
+            flex_item(flex_item.Rows.Count - 1, 0) = invoice_table.Rows(counter)("item")
+            If invoice_table.Rows(counter)("batch_no") & "" = "Null" Then
                 flex_item(flex_item.Rows.Count - 1, 1) = ""
             Else
-                flex_item(flex_item.Rows.Count - 1, 1) = stockrepo_table.Rows(counter)("batch_no")
+                flex_item(flex_item.Rows.Count - 1, 1) = invoice_table.Rows(counter)("batch_no")
             End If
-            flex_item(flex_item.Rows.Count - 1, 2) = stockrepo_table.Rows(counter)("vch_type")
-            flex_item(flex_item.Rows.Count - 1, 3) = stockrepo_table.Rows(counter)("vch_no")
-            flex_item(flex_item.Rows.Count - 1, 4) = stockrepo_table.Rows(counter)("date")
-            flex_item(flex_item.Rows.Count - 1, 5) = stockrepo_table.Rows(counter)("qty")
-            flex_item(flex_item.Rows.Count - 1, 6) = stockrepo_table.Rows(counter)("value")
+            flex_item(flex_item.Rows.Count - 1, 2) = invoice_table.Rows(counter)("vch_type")
+            flex_item(flex_item.Rows.Count - 1, 3) = invoice_table.Rows(counter)("vch_no")
+            flex_item(flex_item.Rows.Count - 1, 4) = invoice_table.Rows(counter)("date")
+            flex_item(flex_item.Rows.Count - 1, 5) = invoice_table.Rows(counter)("qty")
+            flex_item(flex_item.Rows.Count - 1, 6) = invoice_table.Rows(counter)("value")
         Next
         ' The three grids occupy the same place in the panel; only the one for the current mode is
         ' shown.
@@ -243,32 +243,32 @@ Public Class frminvoice_details_repo
         Dim temp As Int16 = 0
         Dim dr As OleDb.OleDbDataReader
         Dim clsmod As New clsmodules
-        stockrepo_table = clsmod.create_invoicedetails_table()
+        invoice_table = clsmod.create_invoicedetails_table()
         clsmod = Nothing
         dst.Tables.Clear()
-        dst.Tables.Add(stockrepo_table)
+        dst.Tables.Add(invoice_table)
 
         Dim newrw As DataRow
-        Dim groupread As New accountcls
+        Dim ac As New accountcls
         Dim ldate As Date
         Dim vatdr As OleDb.OleDbDataReader
         If rbtnall.Checked = True Then
             temp = 1
-            dr = groupread.selectsql("select * from purchase_details where bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " order by head,bill_dt ")
+            dr = ac.selectsql("select * from purchase_details where bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " order by head,bill_dt ")
         End If
 
         If rbtnpurchase.Checked = True Then
             temp = 1
-            dr = groupread.selectsql("select * from purchase_details where bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type= 'P' order by head,bill_dt ")
+            dr = ac.selectsql("select * from purchase_details where bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type= 'P' order by head,bill_dt ")
         End If
 
         If rbtnpurchase_return.Checked = True Then
             temp = 1
-            dr = groupread.selectsql("select * from purchase_details where bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type= 'R' order by head,bill_dt ")
+            dr = ac.selectsql("select * from purchase_details where bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type= 'R' order by head,bill_dt ")
         End If
         If temp = 1 Then
             Do While dr.Read
-                newrw = stockrepo_table.NewRow
+                newrw = invoice_table.NewRow
                 newrw("particular") = dr("head")
                 newrw("date") = dr("bill_dt")
                 newrw("vch_no") = dr("bill_no")
@@ -278,7 +278,7 @@ Public Class frminvoice_details_repo
                 ' VAT is summed from the line table for the same bill number and date. An
                 ' aggregate without GROUP BY returns one row even when nothing matches, so Read
                 ' succeeds and vat_amt can be DBNull, which print_repo prints as 0.
-                vatdr = groupread.selectsql("select sum(vat_amt) as vat_amt from Purchase_invoice where bill_no = '" & sqltext(dr("bill_no")) & "' and bill_dt=" & ldate.ToOADate)
+                vatdr = ac.selectsql("select sum(vat_amt) as vat_amt from Purchase_invoice where bill_no = '" & sqltext(dr("bill_no")) & "' and bill_dt=" & ldate.ToOADate)
                 If vatdr.Read = True Then
                     newrw("vat_amt") = vatdr("vat_amt")
                     newrw("vat_per") = 0
@@ -291,7 +291,7 @@ Public Class frminvoice_details_repo
                     newrw("vch_type") = "Purchase Return"
                 End If
 
-                stockrepo_table.Rows.Add(newrw)
+                invoice_table.Rows.Add(newrw)
             Loop
             dr.Close()
         End If
@@ -302,21 +302,21 @@ Public Class frminvoice_details_repo
             temp = 1
             ' Sales headers are ordered by bill number only, while purchases are ordered by party
             ' and date.
-            dr = groupread.selectsql("select * from sales_details where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " order by bill_no")
+            dr = ac.selectsql("select * from sales_details where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " order by bill_no")
         End If
 
         If rbtnsalesbill.Checked = True Then
             temp = 1
-            dr = groupread.selectsql("select * from sales_details where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='S' order by bill_no")
+            dr = ac.selectsql("select * from sales_details where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='S' order by bill_no")
         End If
 
         If rbtnsales_return.Checked = True Then
             temp = 1
-            dr = groupread.selectsql("select * from sales_details where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='C' order by bill_no")
+            dr = ac.selectsql("select * from sales_details where   bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type='C' order by bill_no")
         End If
         If temp = 1 Then
             Do While dr.Read
-                newrw = stockrepo_table.NewRow
+                newrw = invoice_table.NewRow
                 If IsDBNull(dr("name")) = False Then
                     newrw("particular") = dr("name")
                 Else
@@ -327,7 +327,7 @@ Public Class frminvoice_details_repo
                 newrw("amount") = dr("net_amount")
                 ldate = Nothing
                 ldate = dr("bill_dt")
-                vatdr = groupread.selectsql("select sum(vat_amt) as vat_amt from sales_invoice where bill_no = '" & sqltext(dr("bill_no")) & "' and bill_dt=" & ldate.ToOADate)
+                vatdr = ac.selectsql("select sum(vat_amt) as vat_amt from sales_invoice where bill_no = '" & sqltext(dr("bill_no")) & "' and bill_dt=" & ldate.ToOADate)
                 If vatdr.Read = True Then
                     newrw("vat_amt") = vatdr("vat_amt")
                     newrw("vat_per") = 0
@@ -340,21 +340,21 @@ Public Class frminvoice_details_repo
                     newrw("vch_type") = "Sales Return"
                 End If
                 newrw("type") = dr("type")
-                stockrepo_table.Rows.Add(newrw)
+                invoice_table.Rows.Add(newrw)
             Loop
             dr.Close()
         End If
         dr = Nothing
-        groupread = Nothing
+        ac = Nothing
         temp = 0
         flex_invoice.Rows.Count = 1
-        For counter = 0 To stockrepo_table.Rows.Count - 1
+        For counter = 0 To invoice_table.Rows.Count - 1
             flex_invoice.Rows.Add()
-            flex_invoice(flex_invoice.Rows.Count - 1, 0) = stockrepo_table.Rows(counter)("date")
-            flex_invoice(flex_invoice.Rows.Count - 1, 1) = stockrepo_table.Rows(counter)("vch_no")
-            flex_invoice(flex_invoice.Rows.Count - 1, 2) = stockrepo_table.Rows(counter)("particular")
-            flex_invoice(flex_invoice.Rows.Count - 1, 3) = stockrepo_table.Rows(counter)("amount")
-            flex_invoice(flex_invoice.Rows.Count - 1, 4) = stockrepo_table.Rows(counter)("vch_type")
+            flex_invoice(flex_invoice.Rows.Count - 1, 0) = invoice_table.Rows(counter)("date")
+            flex_invoice(flex_invoice.Rows.Count - 1, 1) = invoice_table.Rows(counter)("vch_no")
+            flex_invoice(flex_invoice.Rows.Count - 1, 2) = invoice_table.Rows(counter)("particular")
+            flex_invoice(flex_invoice.Rows.Count - 1, 3) = invoice_table.Rows(counter)("amount")
+            flex_invoice(flex_invoice.Rows.Count - 1, 4) = invoice_table.Rows(counter)("vch_type")
         Next
         flex_invoice.Visible = True
         flex_item.Visible = False
@@ -366,10 +366,10 @@ Public Class frminvoice_details_repo
     ''' until then.
     ''' </summary>
     Private Sub Menupreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menupreview.Click
-        Dim x As New frmStatus
-        x.Show("Please Wait Opening Report")
+        Dim status As New frmStatus
+        status.Show("Please Wait Opening Report")
         print_repo()
-        x.Dispose()
+        status.Dispose()
     End Sub
     ''' <summary>
     ''' Runs each time the form is entered, so the date label stays current.
@@ -384,8 +384,8 @@ Public Class frminvoice_details_repo
     ''' other. This handler is Public so Menurefresh (F5) can call it.
     ''' </summary>
     Public Sub btnextract_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnextract.Click
-        Dim x As New frmStatus
-        x.Show("Please Wait Extracting Data")
+        Dim status As New frmStatus
+        status.Show("Please Wait Extracting Data")
         If chkindledger.Checked = True Then
             extract_item(cmbselect.Text)
         Else
@@ -395,8 +395,8 @@ Public Class frminvoice_details_repo
                 extract_invoice()
             End If
         End If
-        x.Close()
-        x = Nothing
+        status.Close()
+        status = Nothing
     End Sub
     ''' <summary>
     ''' Fills the item list from all items, and the party list from Trade Debtor ledgers followed by
@@ -405,16 +405,16 @@ Public Class frminvoice_details_repo
     Sub update_cmb()
         cmbselect.Items.Clear()
         Dim i As Integer
-        Dim x As New Inventorycls
+        Dim inv As New Inventorycls
         Dim dr As OleDb.OleDbDataReader
 
-        dr = x.stpr_item_getall
+        dr = inv.stpr_item_getall
         While dr.Read
             cmbselect.Items.Add(dr("name"))
         End While
         dr.Close()
         dr = Nothing
-        x = Nothing
+        inv = Nothing
         cmbparty.Items.Clear()
         Dim fgrp As New accountcls
         fgrp.groups_ledger("Trade Debtor", dstask)
@@ -457,8 +457,8 @@ Public Class frminvoice_details_repo
 
     Sub print_repo()
 
-        Dim userdate As String, amount As Decimal
-        Dim mno As String = ""
+        Dim batchDate As String, amount As Decimal
+        Dim title As String = ""
         Dim dbwrite As DBhandle
         Dim billdate As Date
         Dim preview As frmpreview
@@ -466,12 +466,12 @@ Public Class frminvoice_details_repo
         Dim itemname, particular As String
         Dim qty, rate, vat_amt, vat_per As Decimal
         If chkindledger.Checked = True Then
-            mno = "Itemwise Details" & " between date " & dtb.Value.ToShortDateString & ", " & dte.Value.ToShortDateString
+            title = "Itemwise Details" & " between date " & dtb.Value.ToShortDateString & ", " & dte.Value.ToShortDateString
         Else
             If chkpartywise.Checked = True Then
-                mno = "Invoice Details " & " between date " & dtb.Value.ToShortDateString & ", " & dte.Value.ToShortDateString & " Party -" & cmbparty.Text
+                title = "Invoice Details " & " between date " & dtb.Value.ToShortDateString & ", " & dte.Value.ToShortDateString & " Party -" & cmbparty.Text
             Else
-                mno = "Invoice Details" & " between date " & dtb.Value.ToShortDateString & ", " & dte.Value.ToShortDateString
+                title = "Invoice Details" & " between date " & dtb.Value.ToShortDateString & ", " & dte.Value.ToShortDateString
             End If
         End If
         dbwrite = New DBhandle(cinistring)
@@ -490,52 +490,52 @@ Public Class frminvoice_details_repo
 
 
         ' Null cells are turned into empty text or 0 before the insert.
-        For cnt = 0 To stockrepo_table.Rows.Count - 1
-            billdate = stockrepo_table.Rows(cnt)("date")
-            If IsDBNull(stockrepo_table.Rows(cnt)("batch_dt")) = False Then
+        For cnt = 0 To invoice_table.Rows.Count - 1
+            billdate = invoice_table.Rows(cnt)("date")
+            If IsDBNull(invoice_table.Rows(cnt)("batch_dt")) = False Then
                 ' batch_dt is written to the report table as text, empty when null.
-                userdate = stockrepo_table.Rows(cnt)("batch_dt")
+                batchDate = invoice_table.Rows(cnt)("batch_dt")
             Else
-                userdate = ""
+                batchDate = ""
             End If
-            If IsDBNull(stockrepo_table.Rows(cnt)("particular")) = False Then
-                particular = stockrepo_table.Rows(cnt)("particular")
+            If IsDBNull(invoice_table.Rows(cnt)("particular")) = False Then
+                particular = invoice_table.Rows(cnt)("particular")
             Else
                 particular = ""
             End If
-            If IsDBNull(stockrepo_table.Rows(cnt)("item")) = False Then
-                itemname = stockrepo_table.Rows(cnt)("item")
+            If IsDBNull(invoice_table.Rows(cnt)("item")) = False Then
+                itemname = invoice_table.Rows(cnt)("item")
             Else
                 itemname = ""
             End If
-            If IsDBNull(stockrepo_table.Rows(cnt)("vat_per")) = False Then
-                vat_per = stockrepo_table.Rows(cnt)("vat_per")
+            If IsDBNull(invoice_table.Rows(cnt)("vat_per")) = False Then
+                vat_per = invoice_table.Rows(cnt)("vat_per")
             Else
                 vat_per = 0
             End If
 
-            If IsDBNull(stockrepo_table.Rows(cnt)("vat_amt")) = False Then
-                vat_amt = stockrepo_table.Rows(cnt)("vat_amt")
+            If IsDBNull(invoice_table.Rows(cnt)("vat_amt")) = False Then
+                vat_amt = invoice_table.Rows(cnt)("vat_amt")
             Else
                 vat_amt = 0
             End If
-            If IsDBNull(stockrepo_table.Rows(cnt)("qty")) = False Then
-                qty = stockrepo_table.Rows(cnt)("qty")
+            If IsDBNull(invoice_table.Rows(cnt)("qty")) = False Then
+                qty = invoice_table.Rows(cnt)("qty")
             Else
                 qty = 0
             End If
-            If IsDBNull(stockrepo_table.Rows(cnt)("amount")) = False Then
-                amount = stockrepo_table.Rows(cnt)("amount")
+            If IsDBNull(invoice_table.Rows(cnt)("amount")) = False Then
+                amount = invoice_table.Rows(cnt)("amount")
             Else
                 amount = 0
             End If
-            If IsDBNull(stockrepo_table.Rows(cnt)("value")) = False Then
-                rate = stockrepo_table.Rows(cnt)("value")
+            If IsDBNull(invoice_table.Rows(cnt)("value")) = False Then
+                rate = invoice_table.Rows(cnt)("value")
             Else
                 rate = 0
             End If
-            ' mno is stored on every row as the report title, and nos is always 1.
-            dbwrite.executenonquery("insert into Invoice_repo (vch_date,item_name,particular,vch_type,vch_no,qty,rate,amount,batch_no,batch_dt,vat_per,Vat_amt,nos,title) values(" & billdate.ToOADate & ",'" & sqltext(itemname) & "','" & sqltext(particular) & "','" & sqltext(stockrepo_table.Rows(cnt)("vch_type")) & "','" & sqltext(stockrepo_table.Rows(cnt)("vch_no")) & "'," & qty & "," & rate & "," & amount & ",'" & sqltext(stockrepo_table.Rows(cnt)("batch_no")) & "','" & sqltext(userdate) & "'," & vat_per & "," & vat_amt & ",1,'" & sqltext(mno) & "')")
+            ' The title is stored on every row, and nos is always 1.
+            dbwrite.executenonquery("insert into Invoice_repo (vch_date,item_name,particular,vch_type,vch_no,qty,rate,amount,batch_no,batch_dt,vat_per,Vat_amt,nos,title) values(" & billdate.ToOADate & ",'" & sqltext(itemname) & "','" & sqltext(particular) & "','" & sqltext(invoice_table.Rows(cnt)("vch_type")) & "','" & sqltext(invoice_table.Rows(cnt)("vch_no")) & "'," & qty & "," & rate & "," & amount & ",'" & sqltext(invoice_table.Rows(cnt)("batch_no")) & "','" & sqltext(batchDate) & "'," & vat_per & "," & vat_amt & ",1,'" & sqltext(title) & "')")
 
         Next
         dbwrite = Nothing
@@ -576,30 +576,30 @@ Public Class frminvoice_details_repo
         Dim temp As Int16 = 0
         Dim dr As OleDb.OleDbDataReader
         Dim clsmod As New clsmodules
-        stockrepo_table = clsmod.create_invoicedetails_table()
+        invoice_table = clsmod.create_invoicedetails_table()
         clsmod = Nothing
         dst.Tables.Clear()
-        dst.Tables.Add(stockrepo_table)
+        dst.Tables.Add(invoice_table)
 
         Dim newrw As DataRow
-        Dim groupread As New accountcls
+        Dim ac As New accountcls
         If rbtnall.Checked = True Then
             temp = 1
-            dr = groupread.selectsql("select * from Purchase_invoice where head='" & sqltext(cmbparty.Text) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " order by head,bill_dt ")
+            dr = ac.selectsql("select * from Purchase_invoice where head='" & sqltext(cmbparty.Text) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " order by head,bill_dt ")
         End If
 
         If rbtnpurchase.Checked = True Then
             temp = 1
-            dr = groupread.selectsql("select * from Purchase_invoice where  head='" & sqltext(cmbparty.Text) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type= 'P' order by head,bill_dt ")
+            dr = ac.selectsql("select * from Purchase_invoice where  head='" & sqltext(cmbparty.Text) & "' and bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type= 'P' order by head,bill_dt ")
         End If
 
         If rbtnpurchase_return.Checked = True Then
             temp = 1
-            dr = groupread.selectsql("select * from Purchase_invoice where head='" & sqltext(cmbparty.Text) & "' and  bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type= 'R' order by head,bill_dt ")
+            dr = ac.selectsql("select * from Purchase_invoice where head='" & sqltext(cmbparty.Text) & "' and  bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and type= 'R' order by head,bill_dt ")
         End If
         If temp = 1 Then
             Do While dr.Read
-                newrw = stockrepo_table.NewRow
+                newrw = invoice_table.NewRow
                 newrw("item") = dr("item")
                 newrw("batch_no") = dr("batch_no")
                 newrw("date") = dr("bill_dt")
@@ -616,7 +616,7 @@ Public Class frminvoice_details_repo
                 If dr("type") = "O" Then
                     newrw("vch_type") = "Opening Balance"
                 End If
-                stockrepo_table.Rows.Add(newrw)
+                invoice_table.Rows.Add(newrw)
             Loop
             dr.Close()
         End If
@@ -627,21 +627,21 @@ Public Class frminvoice_details_repo
             ' The party is matched on sales_details, joined to the lines on both bill number and
             ' type. These queries have no ORDER BY, so sales rows come in whatever order the
             ' database returns them.
-            dr = groupread.selectsql("select sales_invoice.bill_no AS bill_no, sales_invoice.bill_dt AS bill_dt, sales_invoice.item AS item, sales_invoice.type AS type, sales_invoice.batch_no AS batch_no, sales_invoice.qty AS qty, sales_invoice.rate AS rate FROM sales_invoice, sales_details where   sales_details.bill_no=sales_invoice.bill_no And sales_details.type=sales_invoice.type And sales_details.head='" & sqltext(cmbparty.Text) & "' and   sales_invoice.bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate)
+            dr = ac.selectsql("select sales_invoice.bill_no AS bill_no, sales_invoice.bill_dt AS bill_dt, sales_invoice.item AS item, sales_invoice.type AS type, sales_invoice.batch_no AS batch_no, sales_invoice.qty AS qty, sales_invoice.rate AS rate FROM sales_invoice, sales_details where   sales_details.bill_no=sales_invoice.bill_no And sales_details.type=sales_invoice.type And sales_details.head='" & sqltext(cmbparty.Text) & "' and   sales_invoice.bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate)
         End If
 
         If rbtnsalesbill.Checked = True Then
             temp = 1
-            dr = groupread.selectsql("select sales_invoice.bill_no AS bill_no, sales_invoice.bill_dt AS bill_dt, sales_invoice.item AS item, sales_invoice.type AS type, sales_invoice.batch_no AS batch_no, sales_invoice.qty AS qty, sales_invoice.rate AS rate FROM sales_invoice, sales_details where   sales_details.bill_no=sales_invoice.bill_no and sales_details.type=sales_invoice.type and sales_details.head='" & sqltext(cmbparty.Text) & "' and   sales_invoice.bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and sales_details.type='S'")
+            dr = ac.selectsql("select sales_invoice.bill_no AS bill_no, sales_invoice.bill_dt AS bill_dt, sales_invoice.item AS item, sales_invoice.type AS type, sales_invoice.batch_no AS batch_no, sales_invoice.qty AS qty, sales_invoice.rate AS rate FROM sales_invoice, sales_details where   sales_details.bill_no=sales_invoice.bill_no and sales_details.type=sales_invoice.type and sales_details.head='" & sqltext(cmbparty.Text) & "' and   sales_invoice.bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and sales_details.type='S'")
         End If
 
         If rbtnsales_return.Checked = True Then
             temp = 1
-            dr = groupread.selectsql("select sales_invoice.bill_no AS bill_no, sales_invoice.bill_dt AS bill_dt, sales_invoice.item AS item, sales_invoice.type AS type, sales_invoice.batch_no AS batch_no, sales_invoice.qty AS qty, sales_invoice.rate AS rate FROM sales_invoice, sales_details where sales_details.bill_no=sales_invoice.bill_no and sales_details.type=sales_invoice.type and sales_details.head='" & sqltext(cmbparty.Text) & "' and   sales_invoice.bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and sales_details.type='C'")
+            dr = ac.selectsql("select sales_invoice.bill_no AS bill_no, sales_invoice.bill_dt AS bill_dt, sales_invoice.item AS item, sales_invoice.type AS type, sales_invoice.batch_no AS batch_no, sales_invoice.qty AS qty, sales_invoice.rate AS rate FROM sales_invoice, sales_details where sales_details.bill_no=sales_invoice.bill_no and sales_details.type=sales_invoice.type and sales_details.head='" & sqltext(cmbparty.Text) & "' and   sales_invoice.bill_dt between " & dtb.Value.ToOADate & " and " & dte.Value.ToOADate & " and sales_details.type='C'")
         End If
         If temp = 1 Then
             Do While dr.Read
-                newrw = stockrepo_table.NewRow
+                newrw = invoice_table.NewRow
                 newrw("item") = dr("item")
                 newrw("batch_no") = dr("batch_no")
                 newrw("date") = dr("bill_dt")
@@ -654,29 +654,29 @@ Public Class frminvoice_details_repo
                     newrw("vch_type") = "Sales Return"
                 End If
                 newrw("type") = dr("type")
-                stockrepo_table.Rows.Add(newrw)
+                invoice_table.Rows.Add(newrw)
             Loop
             dr.Close()
         End If
         dr = Nothing
-        groupread = Nothing
+        ac = Nothing
         temp = 0
         flex_party.Rows.Count = 1
-        For counter = 0 To stockrepo_table.Rows.Count - 1
+        For counter = 0 To invoice_table.Rows.Count - 1
             flex_party.Rows.Add()
-            flex_party(flex_party.Rows.Count - 1, 0) = stockrepo_table.Rows(counter)("item")
-            If stockrepo_table.Rows(counter)("batch_no") & "" = "Null" Then
+            flex_party(flex_party.Rows.Count - 1, 0) = invoice_table.Rows(counter)("item")
+            If invoice_table.Rows(counter)("batch_no") & "" = "Null" Then
                 flex_party(flex_party.Rows.Count - 1, 1) = ""
             Else
-                flex_party(flex_party.Rows.Count - 1, 1) = stockrepo_table.Rows(counter)("batch_no")
+                flex_party(flex_party.Rows.Count - 1, 1) = invoice_table.Rows(counter)("batch_no")
             End If
-            flex_party(flex_party.Rows.Count - 1, 2) = stockrepo_table.Rows(counter)("vch_no")
-            flex_party(flex_party.Rows.Count - 1, 3) = stockrepo_table.Rows(counter)("date")
-            flex_party(flex_party.Rows.Count - 1, 4) = stockrepo_table.Rows(counter)("qty")
-            flex_party(flex_party.Rows.Count - 1, 5) = stockrepo_table.Rows(counter)("value")
+            flex_party(flex_party.Rows.Count - 1, 2) = invoice_table.Rows(counter)("vch_no")
+            flex_party(flex_party.Rows.Count - 1, 3) = invoice_table.Rows(counter)("date")
+            flex_party(flex_party.Rows.Count - 1, 4) = invoice_table.Rows(counter)("qty")
+            flex_party(flex_party.Rows.Count - 1, 5) = invoice_table.Rows(counter)("value")
             ' The table's amount column is not set in this mode. The product is computed only for
             ' the grid, for example 4 × 12.50 shows 50.
-            flex_party(flex_party.Rows.Count - 1, 6) = stockrepo_table.Rows(counter)("qty") * stockrepo_table.Rows(counter)("value")
+            flex_party(flex_party.Rows.Count - 1, 6) = invoice_table.Rows(counter)("qty") * invoice_table.Rows(counter)("value")
         Next
         flex_invoice.Visible = False
         flex_item.Visible = False
