@@ -298,7 +298,7 @@ Public Class frmsales_info
             Next
         End If
         dr.Close()
-        Dim inword As String = New towords().a(Val(txtnetamount.Text))
+        Dim inword As String = New towords().AmountToWords(Val(txtnetamount.Text))
         Dim cn As New OleDb.OleDbConnection(cinistring)
         cn.Open()
         Call New OleDb.OleDbCommand("delete * from bill", cn).ExecuteNonQuery()

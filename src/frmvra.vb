@@ -721,7 +721,7 @@ Public Class frmvra
             Dim to_words As New towords
             Dim inword As String
             ' The amount in words comes from the credit total.
-            inword = to_words.a(Val(CDec(txttcredit.Text)))
+            inword = to_words.AmountToWords(Val(CDec(txttcredit.Text)))
 
             to_words = Nothing
             Dim vrasubhead As String
@@ -795,7 +795,7 @@ Public Class frmvra
             ac = Nothing
             Dim to_words As New towords
             Dim inword As String
-            inword = to_words.a(Val(CDec(txttcredit.Text)))
+            inword = to_words.AmountToWords(Val(CDec(txttcredit.Text)))
 
             to_words = Nothing
             'send to vra table

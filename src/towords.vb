@@ -149,7 +149,7 @@ Public Class towords
     ''' Example: 12345678.5 gives "One Crore Twenty Three Lakh Forty Five Thousand Six Hundred
     ''' Seventy Eight and Paise Fifty Only".
     ''' </summary>
-    Public Shadows Function a(ByVal varNum) As String
+    Public Function AmountToWords(ByVal varNum) As String
         Dim digits, dot_pos As Short
         Dim strNum, strNum1, strNum2 As String
 
@@ -233,6 +233,6 @@ Public Class towords
 
         strNum1 = strNum1 & " Only"
 
-        a = LTrim(strNum1)
+        AmountToWords = LTrim(strNum1)
     End Function
 End Class

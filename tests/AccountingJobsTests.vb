@@ -345,7 +345,7 @@ Public Class AccountingJobsTests
         Assert.Equal("2", v.txtno.Text)
         Assert.Equal("Two Hundred Fifty Only", Value("select inword from vra", procedure.cinistring))
         ' The same amount as a Decimal with zero paise has no paise in words.
-        Assert.Equal("Two Hundred Fifty Only", New towords().a(250.00D))
+        Assert.Equal("Two Hundred Fifty Only", New towords().AmountToWords(250.00D))
         Assert.Equal("Receipt", Value("select type from vra", procedure.cinistring))
 
         ' Find brings it back, modify replaces its lines, delete removes it.
