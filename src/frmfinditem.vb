@@ -86,9 +86,9 @@ Public Class frmfinditem
                 Accept()
             Case Keys.Escape
                 e.Handled = True
-                ' Escape leaves no current row.
-                flex_grd.Row = -1
                 Me.Close()
+                ' Escape leaves no current row; set after Close, whose validation refills the grid.
+                flex_grd.Row = -1
         End Select
     End Sub
 

@@ -321,6 +321,7 @@ Public Class InventoryJobsTests
         ac.executenonquery("INSERT into heads (head,ob,obtype,group_name) VALUES ('Mark Agencies',0,'CR','Trade Creditor')")
         Dim frm = PurchaseForm()
         Dim keyUp = Sub(k As Keys) frm.GetType().GetMethod("cmbname_KeyUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, New Object() {frm.cmbname, New KeyEventArgs(k)})
+        Dim press = Sub(find As frmfinditem, k As Keys) find.GetType().GetMethod("flex_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(find, New Object() {find.flex_grd, New KeyEventArgs(k)})
         Dim listed As New List(Of String)
         ' In the finder: the Tools group is chosen, the first row listed is picked with Enter.
         Dim f1 = Sub(f As Form)
@@ -330,12 +331,16 @@ Public Class InventoryJobsTests
                          listed.Add(find.flex_grd(i, 0) & "/" & find.flex_grd(i, 1))
                      Next
                      find.flex_grd.Row = 1
-                     find.GetType().GetMethod("flex_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(find, New Object() {find.flex_grd, New KeyEventArgs(Keys.Return)})
+                     press(find, Keys.Return)
                  End Sub
         Dim opened = Answering(f1, Sub() keyUp(Keys.F1))
         Assert.Equal("frmfinditem", opened(0).Split(":"c)(0))
         Assert.Equal(New String() {"Spanner/Tools"}, listed.ToArray())
         Assert.Equal("Spanner", frm.cmbname.Text)
+        ' Escape in the finder leaves the item cell as it was.
+        frm.cmbname.Text = ""
+        Answering(Sub(f) press(DirectCast(f, frmfinditem), Keys.Escape), Sub() keyUp(Keys.F1))
+        Assert.Equal("", frm.cmbname.Text)
         ' Ctrl+Enter opens the item window, then reloads the lists with the bill's party and date kept.
         frm.cmbtype.Text = "Mark Agencies"
         frm.dt.Value = login_date.AddDays(-2)
